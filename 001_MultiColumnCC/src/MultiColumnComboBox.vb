@@ -1,0 +1,3 @@
+Partial Class MultiColumnComboBox
+
+End Class

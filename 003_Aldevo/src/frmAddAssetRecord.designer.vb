@@ -1,0 +1,24 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmAddAssetRecord
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents mrowAddAssetRecord As GrapeCity.Win.MultiRow.GcMultiRow
+    Private MrowAddAssetRecord1 As mrowAddAssetRecord
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents cmdSaveClose As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmApplyNetConvert
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents radS_Kana314 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana313 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana312 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana311 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana215 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana214 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana213 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana212 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana211 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana115 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana114 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana113 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana112 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana111 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana45 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana85 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana35 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana75 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana25 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana65 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana15 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana55 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana05 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana44 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana84 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana34 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana74 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana24 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana64 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana14 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana54 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana04 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana43 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana83 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana33 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana73 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana23 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana63 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana13 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana53 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana03 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana00 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana42 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana82 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana32 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana72 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana22 As System.Windows.Forms.RadioButton
+End Class

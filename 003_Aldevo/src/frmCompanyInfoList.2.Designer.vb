@@ -1,0 +1,55 @@
+Partial Class frmCompanyInfoList
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents radS_Kana34 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana74 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana24 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana64 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana14 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana54 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana04 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana43 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana83 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana33 As System.Windows.Forms.RadioButton
+    Friend WithEvents txtCompanyCD As System.Windows.Forms.TextBox
+    Friend WithEvents lblAddress As System.Windows.Forms.Label
+    Friend WithEvents lblKessanDate As System.Windows.Forms.Label
+    Friend WithEvents lblZipCD As System.Windows.Forms.Label
+    Friend WithEvents radS_Kana73 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents txtFAX As System.Windows.Forms.TextBox
+    Friend WithEvents radS_Kana23 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana63 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana13 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana53 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana03 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana00 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana42 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana82 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana32 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana72 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana22 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana62 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana12 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana52 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana02 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana91 As System.Windows.Forms.RadioButton
+    Friend WithEvents panSearch As System.Windows.Forms.Panel
+    Friend WithEvents cmdSearchClear As System.Windows.Forms.Button
+    Friend WithEvents txtS_UserStaffNM As System.Windows.Forms.TextBox
+    Friend WithEvents txtS_TEL As System.Windows.Forms.TextBox
+    Friend WithEvents txtS_ShortNM As System.Windows.Forms.TextBox
+    Friend WithEvents txtS_TRN As System.Windows.Forms.TextBox
+    Friend WithEvents radS_Kana41 As System.Windows.Forms.RadioButton
+    Friend WithEvents panS_Kana As System.Windows.Forms.Panel
+    Friend WithEvents radS_Kana81 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana31 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana71 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana21 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana61 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana11 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana51 As System.Windows.Forms.RadioButton
+    Friend WithEvents radS_Kana01 As System.Windows.Forms.RadioButton
+    Friend WithEvents cmbSort As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdNext As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,184 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmReissueList
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim dataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.cmdAdd = New System.Windows.Forms.Button()
+        Me.cmdDel = New System.Windows.Forms.Button()
+        Me.cmdEdit = New System.Windows.Forms.Button()
+        Me.cmdPrint = New System.Windows.Forms.Button()
+        Me.cmdClose = New System.Windows.Forms.Button()
+        Me.dgvList = New System.Windows.Forms.DataGridView()
+        Me.Title = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.AddDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ID = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Label6 = New System.Windows.Forms.Label()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'cmdAdd
+        '
+        Me.cmdAdd.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdAdd.Location = New System.Drawing.Point(11, 500)
+        Me.cmdAdd.Margin = New System.Windows.Forms.Padding(5)
+        Me.cmdAdd.Name = "cmdAdd"
+        Me.cmdAdd.Size = New System.Drawing.Size(98, 30)
+        Me.cmdAdd.TabIndex = 25
+        Me.cmdAdd.Text = "新規作成(&N)"
+        Me.cmdAdd.UseVisualStyleBackColor = True
+        '
+        'cmdDel
+        '
+        Me.cmdDel.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdDel.Location = New System.Drawing.Point(215, 500)
+        Me.cmdDel.Margin = New System.Windows.Forms.Padding(5)
+        Me.cmdDel.Name = "cmdDel"
+        Me.cmdDel.Size = New System.Drawing.Size(98, 30)
+        Me.cmdDel.TabIndex = 27
+        Me.cmdDel.Text = "削除(&D)"
+        Me.cmdDel.UseVisualStyleBackColor = True
+        '
+        'cmdEdit
+        '
+        Me.cmdEdit.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdEdit.Location = New System.Drawing.Point(113, 500)
+        Me.cmdEdit.Margin = New System.Windows.Forms.Padding(5)
+        Me.cmdEdit.Name = "cmdEdit"
+        Me.cmdEdit.Size = New System.Drawing.Size(98, 30)
+        Me.cmdEdit.TabIndex = 26
+        Me.cmdEdit.Text = "編集(&E)"
+        Me.cmdEdit.UseVisualStyleBackColor = True
+        '
+        'cmdPrint
+        '
+        Me.cmdPrint.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdPrint.Location = New System.Drawing.Point(591, 500)
+        Me.cmdPrint.Margin = New System.Windows.Forms.Padding(5)
+        Me.cmdPrint.Name = "cmdPrint"
+        Me.cmdPrint.Size = New System.Drawing.Size(98, 30)
+        Me.cmdPrint.TabIndex = 28
+        Me.cmdPrint.Text = "印刷(&P)"
+        Me.cmdPrint.UseVisualStyleBackColor = True
+        '
+        'cmdClose
+        '
+        Me.cmdClose.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdClose.Location = New System.Drawing.Point(485, 500)
+        Me.cmdClose.Margin = New System.Windows.Forms.Padding(5)
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.Size = New System.Drawing.Size(98, 30)
+        Me.cmdClose.TabIndex = 29
+        Me.cmdClose.Text = "戻る(&B)"
+        Me.cmdClose.UseVisualStyleBackColor = True
+        '
+        'dgvList
+        '
+        Me.dgvList.AllowUserToAddRows = False
+        Me.dgvList.AllowUserToDeleteRows = False
+        Me.dgvList.AllowUserToResizeRows = False
+        Me.dgvList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgvList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Title, Me.AddDate, Me.ID})
+        Me.dgvList.Location = New System.Drawing.Point(11, 42)
+        Me.dgvList.Margin = New System.Windows.Forms.Padding(5)
+        Me.dgvList.MultiSelect = False
+        Me.dgvList.Name = "dgvList"
+        Me.dgvList.ReadOnly = True
+        Me.dgvList.RowHeadersVisible = False
+        Me.dgvList.RowTemplate.Height = 21
+        Me.dgvList.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgvList.Size = New System.Drawing.Size(678, 450)
+        Me.dgvList.TabIndex = 24
+        '
+        'Title
+        '
+        Me.Title.HeaderText = "題名"
+        Me.Title.Name = "Title"
+        Me.Title.ReadOnly = True
+        Me.Title.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Title.Width = 468
+        '
+        'AddDate
+        '
+        dataGridViewCellStyle1.Format = "gyy""年""MM""月""dd""日"""
+        dataGridViewCellStyle1.NullValue = Nothing
+        Me.AddDate.DefaultCellStyle = dataGridViewCellStyle1
+        Me.AddDate.HeaderText = "作成日付"
+        Me.AddDate.Name = "AddDate"
+        Me.AddDate.ReadOnly = True
+        Me.AddDate.Width = 190
+        '
+        'ID
+        '
+        Me.ID.HeaderText = "ID"
+        Me.ID.Name = "ID"
+        Me.ID.ReadOnly = True
+        Me.ID.Visible = False
+        '
+        'Label6
+        '
+        Me.Label6.BackColor = System.Drawing.Color.Gray
+        Me.Label6.ForeColor = System.Drawing.Color.White
+        Me.Label6.Location = New System.Drawing.Point(11, 10)
+        Me.Label6.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(678, 28)
+        Me.Label6.TabIndex = 76
+        Me.Label6.Text = "宅地建物取引業者免許証再交付申請書"
+        Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'frmReissueList
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
+        Me.ClientSize = New System.Drawing.Size(700, 537)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.cmdAdd)
+        Me.Controls.Add(Me.cmdDel)
+        Me.Controls.Add(Me.cmdEdit)
+        Me.Controls.Add(Me.cmdPrint)
+        Me.Controls.Add(Me.cmdClose)
+        Me.Controls.Add(Me.dgvList)
+        Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Margin = New System.Windows.Forms.Padding(4)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmReissueList"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "リスト:宅地建物取引業者免許証再交付申請書"
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents cmdAdd As System.Windows.Forms.Button
+    Friend WithEvents cmdDel As System.Windows.Forms.Button
+    Friend WithEvents cmdEdit As System.Windows.Forms.Button
+    Friend WithEvents cmdPrint As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents dgvList As System.Windows.Forms.DataGridView
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Title As DataGridViewTextBoxColumn
+    Friend WithEvents AddDate As DataGridViewTextBoxColumn
+    Friend WithEvents ID As DataGridViewTextBoxColumn
+End Class
