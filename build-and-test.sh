@@ -1,0 +1,27 @@
+#!/bin/bash
+# Builds every part (Aldevo.sln) and runs all tests under Mono.
+# Starts Xvfb (display :99) and cupsd with its PDF printer where they aren't running.
+set -eo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+if [ -z "$DISPLAY" ]; then
+    export DISPLAY=:99
+    if ! pgrep -x Xvfb >/dev/null; then
+        Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+        sleep 2
+    fi
+fi
+pgrep -x cupsd >/dev/null || cupsd
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
+dotnet build Aldevo.sln
+log=$(mktemp)
+set +e
+dotnet test Aldevo.sln --no-build 2>&1 | tee "$log"
+rc=${PIPESTATUS[0]}
+set -e
+summary=$(grep -E "(Passed|Failed)! +- +Failed: " "$log" | tail -1)
+failed=$(sed -E 's/.*Failed: +([0-9]+).*/\1/' <<<"$summary")
+passed=$(sed -E 's/.*Passed: +([0-9]+).*/\1/' <<<"$summary")
+rm -f "$log"
+echo "tests: ${passed:-0} passed, ${failed:-0} failed"
+exit $rc
