@@ -1,3 +1,9 @@
+Imports System.IO
+Imports System.Net
+Imports System.Threading
+Imports Microsoft.Win32
+
+<Collection("AutoUpdate")>
 Public Class AutoUpdateTests
 
     <Fact>
@@ -12,5 +18,190 @@ Public Class AutoUpdateTests
         Assert.Equal("", p.gvarZeroToEmpty(0))
         Assert.Equal("", p.gvarZeroToEmpty(DBNull.Value))
         Assert.Equal(3, p.gvarZeroToEmpty(3))
+    End Sub
+
+    <Fact>
+    Public Sub AnUpdateListNoNewerThanAppVersionDownloadsNothing()
+        Using run As New UpdaterRun
+            run.ServeUpdate("1.0.0", "1.0.0 new.txt files/new.txt")
+            run.Run()
+            Assert.Equal("Latest Version", run.Setting("VerupResult"))
+            Assert.False(File.Exists(Path.Combine(run.AppPath, "new.txt")))
+            Assert.Equal("auto", run.Started)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnUnreachableSiteStartsTheAppAtOnce()
+        Using run As New UpdaterRun
+            run.Run(serve:=False)
+            Assert.Equal("SupportText Download Failed", run.Setting("VerupResult"))
+            Assert.Equal(1, run.Boxes.Count)
+            Assert.Equal("auto", run.Started)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithoutDBConStrTheFilesStayButTheVersionIsNotRecorded()
+        Using run As New UpdaterRun
+            run.ServeUpdate("1.0.1", "1.0.1 new.txt files/new.txt")
+            run.Run()
+            Assert.Equal("DBUpdate DBConStr Nothing", run.Setting("VerupResult"))
+            Assert.Equal("new.txt", File.ReadAllText(Path.Combine(run.AppPath, "new.txt")))
+            Assert.Equal(100, CLng(run.Setting("AppVersion")))
+            Assert.Equal("auto", run.Started)
+        End Using
+    End Sub
+End Class
+
+''' <summary>
+''' One start of AutoUpdate.exe as its My.Application starts it, on its own thread, with its settings in
+''' HKLM\Software\Jalravik (restored afterwards) and UpdateSite on an HTTP server at 127.0.0.1 serving the files
+''' a test makes. The app it starts is a script that writes its arguments to started.txt. Message boxes are
+''' answered and their captions kept in Boxes; the support text shown at the first one is kept in Support.
+''' </summary>
+Public Class UpdaterRun
+    Implements IDisposable
+
+    Private Const KeyPath As String = "Software\Jalravik"
+    Public ReadOnly AppPath As String = Path.Combine(Path.GetTempPath(), "autoupdate-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Boxes As New List(Of String)
+    Public Support As String
+    Private ReadOnly files As New Dictionary(Of String, Byte())
+    Private ReadOnly saved As New List(Of Object())
+    Private ReadOnly port As Integer
+    Private listener As HttpListener
+
+    Public Sub New()
+        Save(KeyPath)
+        Registry.LocalMachine.DeleteSubKeyTree(KeyPath, False)
+        Directory.CreateDirectory(AppPath)
+        File.WriteAllText(Path.Combine(AppPath, "app.sh"), "#!/bin/sh" & vbLf & "echo ""$@"" > """ & AppPath & "/started.txt""" & vbLf)
+        Process.Start("chmod", "+x " & AppPath & "/app.sh").WaitForExit()
+        Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        port = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        SetSetting("AppName", "TestApp") : SetSetting("AppID", "Apply10") : SetSetting("AppPath", AppPath)
+        SetSetting("AppEXE", "app.sh") : SetSetting("UpdateSite", "http://127.0.0.1:" & port)
+        SetSetting("VERUP_FNAME", "hint.ini") : SetSetting("AppVersion", 100)
+    End Sub
+
+    Public Sub SetSetting(name As String, value As Object, Optional subKey As String = "")
+        Registry.SetValue(Registry.LocalMachine.Name & "\" & KeyPath & subKey, name, value)
+    End Sub
+
+    Public Function Setting(name As String) As Object
+        Return Registry.GetValue(Registry.LocalMachine.Name & "\" & KeyPath, name, Nothing)
+    End Function
+
+    Public Sub Serve(name As String, text As String)
+        files(name) = System.Text.Encoding.UTF8.GetBytes(text)
+    End Sub
+
+    ''' <summary>The support text, an update list of entries "update local server" and each file they name.</summary>
+    Public Sub ServeUpdate(total As String, ParamArray entries As String())
+        Serve("hint.ini", "お知らせ")
+        Dim xml = "<updates total=""" & total & """>"
+        For Each entry In entries
+            Dim p = entry.Split(" "c)
+            xml &= String.Format("<file update=""{0}"" local=""{1}"" server=""{2}"" file=""{3}""/>", p(0), p(1), p(2), Path.GetFileName(p(2)))
+            If Not files.ContainsKey(p(2)) Then Serve(p(2), p(1))
+        Next
+        Serve("Apply10Update.xml", xml & "</updates>")
+    End Sub
+
+    ''' <summary>The arguments the started app got, or Nothing when it was not started.</summary>
+    Public ReadOnly Property Started As String
+        Get
+            Dim f = Path.Combine(AppPath, "started.txt")
+            For i = 1 To 50
+                If File.Exists(f) AndAlso File.ReadAllText(f).EndsWith(vbLf) Then Return File.ReadAllText(f).Trim()
+                Thread.Sleep(100)
+            Next
+            Return Nothing
+        End Get
+    End Property
+
+    Public Sub Run(Optional serve As Boolean = True)
+        If serve Then
+            listener = New HttpListener
+            listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+            listener.Start()
+            Dim server As New Thread(
+                Sub()
+                    Try
+                        Do
+                            Dim c = listener.GetContext()
+                            Dim body As Byte() = Nothing
+                            If files.TryGetValue(c.Request.Url.AbsolutePath.TrimStart("/"c), body) Then
+                                c.Response.OutputStream.Write(body, 0, body.Length)
+                            Else
+                                c.Response.StatusCode = 404
+                            End If
+                            c.Response.Close()
+                        Loop
+                    Catch ex As Exception
+                    End Try
+                End Sub) With {.IsBackground = True}
+            server.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Dim ui As New Thread(
+            Sub()
+                Try
+                    Dim answer As New Windows.Forms.Timer With {.Interval = 300}
+                    AddHandler answer.Tick,
+                        Sub()
+                            For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().ToArray()
+                                If f.InvokeRequired Then Continue For
+                                If TypeOf f Is AutoUpdate.frmAutoUpdate Then
+                                    If Support Is Nothing Then Support = f.Controls.Find("rtxtSupport", True)(0).Text
+                                Else
+                                    Boxes.Add(f.Text)
+                                    f.Close()
+                                End If
+                            Next
+                        End Sub
+                    answer.Start()
+                    Dim main = GetType(AutoUpdate.frmAutoUpdate).Assembly.EntryPoint
+                    main.Invoke(Nothing, If(main.GetParameters().Length = 0, Nothing, New Object() {New String() {}}))
+                    answer.Dispose()
+                    ' The form closed in its Load stays listed under Mono; a later message box would take it as owner.
+                    For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) Not x.InvokeRequired).ToArray()
+                        f.Dispose()
+                    Next
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        Assert.True(ui.Join(120000), "the updater did not end")
+        If failure IsNot Nothing Then Throw failure
+    End Sub
+
+    Private Sub Save(subPath As String)
+        Using k = Registry.LocalMachine.OpenSubKey(subPath)
+            If k Is Nothing Then Return
+            saved.Add({subPath, Nothing, Nothing, Nothing})
+            For Each n In k.GetValueNames()
+                saved.Add({subPath, n, k.GetValue(n), k.GetValueKind(n)})
+            Next
+            For Each s In k.GetSubKeyNames()
+                Save(subPath & "\" & s)
+            Next
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If listener IsNot Nothing Then listener.Close()
+        Directory.Delete(AppPath, True)
+        Registry.LocalMachine.DeleteSubKeyTree(KeyPath, False)
+        For Each v In saved
+            Using k = Registry.LocalMachine.CreateSubKey(CStr(v(0)))
+                If v(1) IsNot Nothing Then k.SetValue(CStr(v(1)), v(2), CType(v(3), RegistryValueKind))
+            End Using
+        Next
     End Sub
 End Class

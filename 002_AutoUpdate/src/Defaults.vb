@@ -12,6 +12,6 @@ Module Defaults
     ''' <summary>
     ''' Resolved beside the executable, not the working directory.
     ''' </summary>
-    Public gstrJalravikUpdate0MDB As String = Application.StartupPath & "\JalravikUpdate0.mdb"
+    Public gstrApply10Update0MDB As String = Application.StartupPath & "\JalravikUpdate0.mdb"
 
 End Module

@@ -7,6 +7,8 @@ Imports System.Runtime.InteropServices
 Imports System.Text
 
 Friend Module mdlOtherSoft
+' AutoUpdate (002) builds this file for AccessMdb alone.
+#If Not AUTOUPDATE Then
 
     Private mclsCP As New clsCommonProc
     Private mclsDB As New clsDatabase
@@ -430,6 +432,7 @@ Friend Module mdlOtherSoft
         Return Replace(CStr(value), "'", "''")
     End Function
 
+#End If
     Public Class AccessMdb
         Private _con As OleDbConnection = Nothing
         Private _trn As OleDbTransaction = Nothing

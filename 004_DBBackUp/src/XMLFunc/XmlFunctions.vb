@@ -33,11 +33,26 @@ Public Class XmlFunctions
     Public Class FileDetails
         Property Table As String
         Property [Type] As String
+        Property Update As String
+        Property Local As String
+        Property Server As String
+        Property File As String
 
     End Class
 
     Public Function GetFiles() As List(Of FileDetails)
         Dim result As New List(Of FileDetails)
+
+        ' An update list (updates/file) gives the program files; a backup list (db/table) the tables.
+        XMLSNode("updates/file")
+        For Each node As XmlNode In nodelist
+            Dim _filDtls As New FileDetails
+            _filDtls.Update = node.Attributes.GetNamedItem("update").Value
+            _filDtls.Local = node.Attributes.GetNamedItem("local").Value
+            _filDtls.Server = node.Attributes.GetNamedItem("server").Value
+            _filDtls.File = node.Attributes.GetNamedItem("file").Value
+            result.Add(_filDtls)
+        Next
 
         XMLSNode("db/table")
 
