@@ -62,52 +62,19 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public NotInheritable Class OleDbCommand
-        Inherits StandInCommand
-
-        Private ReadOnly _parameters As New OleDbParameterCollection
+        Inherits StandInCommand(Of OleDbConnection, OleDbTransaction, OleDbParameterCollection)
 
         Public Sub New()
+            MyBase.New("", Nothing, Nothing)
         End Sub
 
         Public Sub New(cmdText As String, connection As OleDbConnection)
-            CommandText = cmdText
-            Me.Connection = connection
+            MyBase.New(cmdText, connection, Nothing)
         End Sub
 
         Public Sub New(cmdText As String, connection As OleDbConnection, transaction As OleDbTransaction)
-            Me.New(cmdText, connection)
-            Me.Transaction = transaction
+            MyBase.New(cmdText, connection, transaction)
         End Sub
-
-        Public Shadows Property Connection As OleDbConnection
-            Get
-                Return DirectCast(DbConnection, OleDbConnection)
-            End Get
-            Set(value As OleDbConnection)
-                DbConnection = value
-            End Set
-        End Property
-
-        Public Shadows Property Transaction As OleDbTransaction
-            Get
-                Return DirectCast(DbTransaction, OleDbTransaction)
-            End Get
-            Set(value As OleDbTransaction)
-                DbTransaction = value
-            End Set
-        End Property
-
-        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
-            Get
-                Return _parameters
-            End Get
-        End Property
-
-        Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
-            Get
-                Return _parameters
-            End Get
-        End Property
 
         Friend Overrides ReadOnly Property Positional As Boolean
             Get
@@ -160,40 +127,15 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public NotInheritable Class OleDbParameterCollection
-        Inherits StandInParameterCollection
+        Inherits StandInParameterCollection(Of OleDbParameter)
 
-        Friend Sub New()
-        End Sub
-
-        Public Shadows Function Add(value As OleDbParameter) As OleDbParameter
-            Return AddParameter(value)
-        End Function
-
-        Public Shadows Function Add(name As String, dataType As OleDbType) As OleDbParameter
+        Public Overloads Function Add(name As String, dataType As OleDbType) As OleDbParameter
             Return AddParameter(New OleDbParameter(name, dataType))
         End Function
 
         Public Function AddWithValue(name As String, value As Object) As OleDbParameter
             Return AddParameter(New OleDbParameter(name, value))
         End Function
-
-        Default Public Shadows Property Item(index As Integer) As OleDbParameter
-            Get
-                Return DirectCast(GetParameter(index), OleDbParameter)
-            End Get
-            Set(value As OleDbParameter)
-                SetParameter(index, value)
-            End Set
-        End Property
-
-        Default Public Shadows Property Item(parameterName As String) As OleDbParameter
-            Get
-                Return DirectCast(GetParameter(parameterName), OleDbParameter)
-            End Get
-            Set(value As OleDbParameter)
-                SetParameter(parameterName, value)
-            End Set
-        End Property
     End Class
 
     ''' <summary>The rows a command read, handed out one by one.</summary>
@@ -354,7 +296,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public NotInheritable Class OleDbDataAdapter
-        Inherits DbDataAdapter
+        Inherits StandInDataAdapter(Of OleDbCommand)
 
         Friend Builder As OleDbCommandBuilder
 
@@ -372,42 +314,6 @@ Namespace Global.System.Data.OleDb
         Public Sub New(selectCommandText As String, selectConnectionString As String)
             SelectCommand = New OleDbCommand(selectCommandText, New OleDbConnection(selectConnectionString))
         End Sub
-
-        Public Shadows Property SelectCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.SelectCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.SelectCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property InsertCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.InsertCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.InsertCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property UpdateCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.UpdateCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.UpdateCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property DeleteCommand As OleDbCommand
-            Get
-                Return DirectCast(MyBase.DeleteCommand, OleDbCommand)
-            End Get
-            Set(value As OleDbCommand)
-                MyBase.DeleteCommand = value
-            End Set
-        End Property
 
         Protected Overrides Function Update(dataRows() As DataRow, tableMapping As Common.DataTableMapping) As Integer
             If Builder IsNot Nothing AndAlso dataRows.Length > 0 Then Builder.MakeCommands(Me, dataRows(0).Table)

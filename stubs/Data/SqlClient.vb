@@ -55,52 +55,19 @@ Namespace Global.System.Data.SqlClient
     End Class
 
     Public NotInheritable Class SqlCommand
-        Inherits StandInCommand
-
-        Private ReadOnly _parameters As New SqlParameterCollection
+        Inherits StandInCommand(Of SqlConnection, SqlTransaction, SqlParameterCollection)
 
         Public Sub New()
+            MyBase.New("", Nothing, Nothing)
         End Sub
 
         Public Sub New(cmdText As String, connection As SqlConnection)
-            CommandText = cmdText
-            Me.Connection = connection
+            MyBase.New(cmdText, connection, Nothing)
         End Sub
 
         Public Sub New(cmdText As String, connection As SqlConnection, transaction As SqlTransaction)
-            Me.New(cmdText, connection)
-            Me.Transaction = transaction
+            MyBase.New(cmdText, connection, transaction)
         End Sub
-
-        Public Shadows Property Connection As SqlConnection
-            Get
-                Return DirectCast(DbConnection, SqlConnection)
-            End Get
-            Set(value As SqlConnection)
-                DbConnection = value
-            End Set
-        End Property
-
-        Public Shadows Property Transaction As SqlTransaction
-            Get
-                Return DirectCast(DbTransaction, SqlTransaction)
-            End Get
-            Set(value As SqlTransaction)
-                DbTransaction = value
-            End Set
-        End Property
-
-        Public Shadows ReadOnly Property Parameters As SqlParameterCollection
-            Get
-                Return _parameters
-            End Get
-        End Property
-
-        Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
-            Get
-                Return _parameters
-            End Get
-        End Property
 
         Friend Overrides ReadOnly Property Positional As Boolean
             Get
@@ -148,40 +115,15 @@ Namespace Global.System.Data.SqlClient
     End Class
 
     Public NotInheritable Class SqlParameterCollection
-        Inherits StandInParameterCollection
+        Inherits StandInParameterCollection(Of SqlParameter)
 
-        Friend Sub New()
-        End Sub
-
-        Public Shadows Function Add(value As SqlParameter) As SqlParameter
-            Return AddParameter(value)
-        End Function
-
-        Public Shadows Function Add(parameterName As String, sqlDbType As SqlDbType) As SqlParameter
+        Public Overloads Function Add(parameterName As String, sqlDbType As SqlDbType) As SqlParameter
             Return AddParameter(New SqlParameter(parameterName, sqlDbType))
         End Function
-
-        Default Public Shadows Property Item(index As Integer) As SqlParameter
-            Get
-                Return DirectCast(GetParameter(index), SqlParameter)
-            End Get
-            Set(value As SqlParameter)
-                SetParameter(index, value)
-            End Set
-        End Property
-
-        Default Public Shadows Property Item(parameterName As String) As SqlParameter
-            Get
-                Return DirectCast(GetParameter(parameterName), SqlParameter)
-            End Get
-            Set(value As SqlParameter)
-                SetParameter(parameterName, value)
-            End Set
-        End Property
     End Class
 
     Public NotInheritable Class SqlDataAdapter
-        Inherits DbDataAdapter
+        Inherits StandInDataAdapter(Of SqlCommand)
 
         Public Sub New()
         End Sub
@@ -189,15 +131,6 @@ Namespace Global.System.Data.SqlClient
         Public Sub New(selectCommand As SqlCommand)
             Me.SelectCommand = selectCommand
         End Sub
-
-        Public Shadows Property SelectCommand As SqlCommand
-            Get
-                Return DirectCast(MyBase.SelectCommand, SqlCommand)
-            End Get
-            Set(value As SqlCommand)
-                MyBase.SelectCommand = value
-            End Set
-        End Property
     End Class
 
 End Namespace

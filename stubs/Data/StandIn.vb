@@ -458,6 +458,117 @@ Namespace Global.SqlStandIn
         End Function
     End Class
 
+    ''' <summary>The typed members of OleDbParameterCollection and SqlParameterCollection.</summary>
+    Public MustInherit Class StandInParameterCollection(Of P As StandInParameter)
+        Inherits StandInParameterCollection
+
+        Public Shadows Function Add(value As P) As P
+            Return AddParameter(value)
+        End Function
+
+        Default Public Shadows Property Item(index As Integer) As P
+            Get
+                Return DirectCast(GetParameter(index), P)
+            End Get
+            Set(value As P)
+                SetParameter(index, value)
+            End Set
+        End Property
+
+        Default Public Shadows Property Item(parameterName As String) As P
+            Get
+                Return DirectCast(GetParameter(parameterName), P)
+            End Get
+            Set(value As P)
+                SetParameter(parameterName, value)
+            End Set
+        End Property
+    End Class
+
+    ''' <summary>The typed members of OleDbCommand and SqlCommand.</summary>
+    Public MustInherit Class StandInCommand(Of TConnection As StandInConnection, TTransaction As StandInTransaction, TParameters As {StandInParameterCollection, New})
+        Inherits StandInCommand
+
+        Private ReadOnly _parameters As New TParameters
+
+        Protected Sub New(cmdText As String, connection As TConnection, transaction As TTransaction)
+            CommandText = cmdText
+            DbConnection = connection
+            DbTransaction = transaction
+        End Sub
+
+        Public Shadows Property Connection As TConnection
+            Get
+                Return DirectCast(DbConnection, TConnection)
+            End Get
+            Set(value As TConnection)
+                DbConnection = value
+            End Set
+        End Property
+
+        Public Shadows Property Transaction As TTransaction
+            Get
+                Return DirectCast(DbTransaction, TTransaction)
+            End Get
+            Set(value As TTransaction)
+                DbTransaction = value
+            End Set
+        End Property
+
+        Public Shadows ReadOnly Property Parameters As TParameters
+            Get
+                Return _parameters
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
+            Get
+                Return _parameters
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The typed members of OleDbDataAdapter and SqlDataAdapter.</summary>
+    Public MustInherit Class StandInDataAdapter(Of TCommand As StandInCommand)
+        Inherits DbDataAdapter
+
+        Public Shadows Property SelectCommand As TCommand
+            Get
+                Return DirectCast(MyBase.SelectCommand, TCommand)
+            End Get
+            Set(value As TCommand)
+                MyBase.SelectCommand = value
+            End Set
+        End Property
+
+        Public Shadows Property InsertCommand As TCommand
+            Get
+                Return DirectCast(MyBase.InsertCommand, TCommand)
+            End Get
+            Set(value As TCommand)
+                MyBase.InsertCommand = value
+            End Set
+        End Property
+
+        Public Shadows Property UpdateCommand As TCommand
+            Get
+                Return DirectCast(MyBase.UpdateCommand, TCommand)
+            End Get
+            Set(value As TCommand)
+                MyBase.UpdateCommand = value
+            End Set
+        End Property
+
+        Public Shadows Property DeleteCommand As TCommand
+            Get
+                Return DirectCast(MyBase.DeleteCommand, TCommand)
+            End Get
+            Set(value As TCommand)
+                MyBase.DeleteCommand = value
+            End Set
+        End Property
+    End Class
+
     Public MustInherit Class StandInCommand
         Inherits DbCommand
 
