@@ -61,7 +61,7 @@ Namespace Global.SqlStandIn
         Private _catalog As String = ""
         Friend Inner As SqliteConnection
         Friend FilePath As String
-        Private _sysAttached As Boolean
+        Private _enlisted As Boolean
 
         Shared Sub New()
             SqliteFunction.RegisterFunction(GetType(IsNumericFunction))
@@ -125,20 +125,30 @@ Namespace Global.SqlStandIn
                 CreateCatalog()
             End If
             Try
-                Inner = New SqliteConnection("Data Source=" & FilePath & ";FailIfMissing=True")
-                Inner.Open()
+                Dim ambient As Transactions.Transaction = Transactions.Transaction.Current
+                If ambient IsNot Nothing Then
+                    _enlisted = True
+                    Inner = ScopeEnlistment.Connection(ambient, FilePath)
+                    Return
+                End If
+                _enlisted = False
+                Inner = OpenFile(FilePath)
             Catch ex As SqliteException
                 Inner = Nothing
                 Throw MakeError(ex.Message, E_FAIL, ex)
             End Try
-            _sysAttached = False
         End Sub
 
+        ''' <summary>Enlist=N: TransactionScope is handled by ScopeEnlistment, not by Mono.Data.Sqlite.</summary>
+        Friend Shared Function OpenFile(file As String) As SqliteConnection
+            Dim con As New SqliteConnection("Data Source=" & file & ";FailIfMissing=True;Enlist=N")
+            con.Open()
+            Return con
+        End Function
+
         Public Overrides Sub Close()
-            If Inner IsNot Nothing Then
-                Inner.Dispose()
-                Inner = Nothing
-            End If
+            If Inner IsNot Nothing AndAlso Not _enlisted Then Inner.Dispose()
+            Inner = Nothing
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
@@ -177,7 +187,7 @@ Namespace Global.SqlStandIn
                 End If
                 Directory.CreateDirectory(DataFolder)
                 Dim temp As String = FilePath & "." & Guid.NewGuid().ToString("N") & ".tmp"
-                Using con As New SqliteConnection("Data Source=" & temp)
+                Using con As New SqliteConnection("Data Source=" & temp & ";Enlist=N")
                     con.Open()
                     Using cmd As SqliteCommand = con.CreateCommand()
                         cmd.CommandText = "PRAGMA journal_mode=WAL"
@@ -239,8 +249,9 @@ Namespace Global.SqlStandIn
         ''' in-memory database "sys", filled from the file's tables and its table StandIn_Comments.
         ''' </summary>
         Friend Sub AttachSys()
-            If _sysAttached Then Return
             Using cmd As SqliteCommand = Inner.CreateCommand()
+                cmd.CommandText = "SELECT count(*) FROM pragma_database_list WHERE name = 'sys'"
+                If CLng(cmd.ExecuteScalar()) > 0 Then Return
                 cmd.CommandText = "ATTACH DATABASE ':memory:' AS sys;" &
                     "CREATE TABLE sys.tables(object_id int, name nvarchar COLLATE RTRIM);" &
                     "CREATE TABLE sys.columns(object_id int, column_id int, name nvarchar COLLATE RTRIM);" &
@@ -257,7 +268,65 @@ Namespace Global.SqlStandIn
                     cmd.ExecuteNonQuery()
                 End If
             End Using
-            _sysAttached = True
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The connections opened inside one TransactionScope share one SQLite connection and transaction per file,
+    ''' committed or rolled back with the scope, as SQL Server enlists them in one distributed transaction.
+    ''' </summary>
+    Friend Class ScopeEnlistment
+        Implements Transactions.IEnlistmentNotification
+
+        Private Shared ReadOnly Open As New Dictionary(Of String, ScopeEnlistment)
+        Private ReadOnly _key As String
+        Private ReadOnly _connection As SqliteConnection
+        Private ReadOnly _transaction As SqliteTransaction
+
+        Private Sub New(key As String, file As String)
+            _key = key
+            _connection = StandInConnection.OpenFile(file)
+            _transaction = _connection.BeginTransaction(IsolationLevel.ReadCommitted)
+        End Sub
+
+        Friend Shared Function Connection(ambient As Transactions.Transaction, file As String) As SqliteConnection
+            Dim key As String = ambient.TransactionInformation.LocalIdentifier & "|" & file
+            SyncLock Open
+                Dim e As ScopeEnlistment = Nothing
+                If Not Open.TryGetValue(key, e) Then
+                    e = New ScopeEnlistment(key, file)
+                    ambient.EnlistVolatile(e, Transactions.EnlistmentOptions.None)
+                    Open(key) = e
+                End If
+                Return e._connection
+            End SyncLock
+        End Function
+
+        Private Sub Finish(commit As Boolean, enlistment As Transactions.Enlistment)
+            SyncLock Open
+                ' Mono's TransactionScope may report the outcome more than once.
+                If Open.Remove(_key) Then
+                    If commit Then _transaction.Commit() Else _transaction.Rollback()
+                    _connection.Dispose()
+                End If
+            End SyncLock
+            enlistment.Done()
+        End Sub
+
+        Public Sub Prepare(preparingEnlistment As Transactions.PreparingEnlistment) Implements Transactions.IEnlistmentNotification.Prepare
+            preparingEnlistment.Prepared()
+        End Sub
+
+        Public Sub Commit(enlistment As Transactions.Enlistment) Implements Transactions.IEnlistmentNotification.Commit
+            Finish(True, enlistment)
+        End Sub
+
+        Public Sub Rollback(enlistment As Transactions.Enlistment) Implements Transactions.IEnlistmentNotification.Rollback
+            Finish(False, enlistment)
+        End Sub
+
+        Public Sub InDoubt(enlistment As Transactions.Enlistment) Implements Transactions.IEnlistmentNotification.InDoubt
+            Finish(False, enlistment)
         End Sub
     End Class
 
