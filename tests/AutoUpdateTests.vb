@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Net
 Imports System.Threading
 Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
 
 <Collection("AutoUpdate")>
 Public Class AutoUpdateTests
@@ -54,6 +55,108 @@ Public Class AutoUpdateTests
     End Sub
 End Class
 
+<Collection("AutoUpdate")>
+Public Class AutoUpdateFullRunTests
+    Implements IClassFixture(Of FullUpdate)
+
+    Private ReadOnly run As FullUpdate
+
+    Public Sub New(fixture As FullUpdate)
+        run = fixture
+    End Sub
+
+    <Fact>
+    Public Sub TheSupportTextIsDownloadedAndShown()
+        Assert.Equal("お知らせ", run.Support)
+        Assert.Equal("お知らせ", File.ReadAllText(Path.Combine(run.AppPath, "hint.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub OnlyFilesNewerThanAppVersionAreDownloaded()
+        Assert.Equal("bin\new.txt", File.ReadAllText(Path.Combine(run.AppPath, "bin", "new.txt")))
+        Assert.False(File.Exists(Path.Combine(run.AppPath, "old.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub AFileOutsideAppPathIsRefused()
+        Assert.False(File.Exists(run.Outside))
+    End Sub
+
+    <Fact>
+    Public Sub TheUpdateMdbAltersTheDatabase()
+        Assert.Contains("データベース更新", run.Boxes)
+        Using con As New SqliteConnection("Data Source=" & run.Catalog)
+            con.Open()
+            Using cmd As New SqliteCommand("SELECT ID || ':' || Note FROM TB_UpdateTest", con)
+                ' The second INSERT ITEMS row of ID 1 finds the row there and adds none.
+                Assert.Equal("1:新しい行", cmd.ExecuteScalar())
+                cmd.CommandText = "SELECT COUNT(*) FROM TB_UpdateTest"
+                Assert.Equal(1L, cmd.ExecuteScalar())
+                cmd.CommandText = "SELECT type FROM pragma_table_info('TB_UpdateTest') WHERE name = 'Note'"
+                Assert.Equal("nvarchar(50)", cmd.ExecuteScalar())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheResultAndTheNewVersionAreRecorded()
+        Assert.Equal("Update Completed", run.Setting("VerupResult"))
+        Assert.Equal(101, CLng(run.Setting("AppVersion")))
+        Assert.False(File.Exists(Path.Combine(run.AppPath, "JalravikUpdate0.mdb")))
+    End Sub
+
+    <Fact>
+    Public Sub TheAppIsStartedWithAuto()
+        Assert.Equal("auto", run.Started)
+    End Sub
+End Class
+
+''' <summary>
+''' One run with a newer update list: a changed file, an older one, one outside AppPath and the update .mdb
+''' (M_Update rows of each kind) for a catalog of the stand-in made empty for it. The updater looks for the
+''' .mdb beside its exe; here that is the test host's folder, so the run points it at AppPath.
+''' </summary>
+Public Class FullUpdate
+    Inherits UpdaterRun
+
+    Public ReadOnly Catalog As String
+    Public ReadOnly Outside As String = AppPath & "-outside.txt"
+    Private ReadOnly mdbField As Reflection.FieldInfo = GetType(AutoUpdate.frmAutoUpdate).Assembly.GetType("AutoUpdate.Defaults").GetField("gstrApply10Update0MDB")
+    Private ReadOnly mdbPath As Object = mdbField.GetValue(Nothing)
+
+    Public Sub New()
+        Dim folder = GetType(AutoUpdate.frmAutoUpdate).Assembly.GetType("SqlStandIn.StandInSettings").GetProperty("DataFolder").GetValue(Nothing)
+        Catalog = Path.Combine(folder, Path.GetFileName(AppPath) & ".db")
+        Directory.CreateDirectory(folder)
+        File.WriteAllBytes(Catalog, {})
+        SetSetting("DBConStr", "Provider=SQLOLEDB;Data Source=127.0.0.1\Jalravik;Initial Catalog=" & Path.GetFileName(AppPath) & ";User ID=sa", "\Config")
+        Dim mdb = Path.GetTempFileName()
+        Using con As New SqliteConnection("Data Source=" & mdb)
+            con.Open()
+            Using cmd As New SqliteCommand("CREATE TABLE M_Update (ID int, TypeID int, TName nvarchar, FName nvarchar, FType nvarchar, FIdentity int, " &
+                                           "FValue nvarchar, FNullType int, FSize int, FItemID int, FItem nvarchar); INSERT INTO M_Update VALUES " &
+                                           "(1, 1, 'TB_UpdateTest', 'ID', 'int', 1, '1,1', 1, NULL, NULL, NULL), (2, 2, 'TB_UpdateTest', 'Note', 'nvarchar', 0, NULL, 0, 10, NULL, NULL), " &
+                                           "(3, 3, 'TB_UpdateTest', NULL, NULL, 1, '1, ''新しい行''', 0, NULL, 1, 'ID, Note'), (4, 4, 'TB_UpdateTest', 'Note', 'nvarchar', 0, NULL, 0, 50, NULL, NULL), " &
+                                           "(5, 3, 'TB_UpdateTest', NULL, NULL, 1, '1, ''二重''', 0, NULL, 1, 'ID, Note')", con)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Files("JalravikUpdate0.mdb") = File.ReadAllBytes(mdb)
+        File.Delete(mdb)
+        mdbField.SetValue(Nothing, AppPath & "\JalravikUpdate0.mdb")
+        ServeUpdate("1.0.1", "1.0.1 bin\new.txt files/new.txt", "1.0.0 old.txt files/old.txt", "1.0.1 ..\" & Path.GetFileName(Outside) & " files/outside.txt",
+                    "1.0.1 JalravikUpdate0.mdb JalravikUpdate0.mdb")
+        Run()
+    End Sub
+
+    Public Overrides Sub Dispose()
+        mdbField.SetValue(Nothing, mdbPath)
+        File.Delete(Catalog)
+        File.Delete(Outside)
+        MyBase.Dispose()
+    End Sub
+End Class
+
 ''' <summary>
 ''' One start of AutoUpdate.exe as its My.Application starts it, on its own thread, with its settings in
 ''' HKLM\Software\Jalravik (restored afterwards) and UpdateSite on an HTTP server at 127.0.0.1 serving the files
@@ -67,7 +170,7 @@ Public Class UpdaterRun
     Public ReadOnly AppPath As String = Path.Combine(Path.GetTempPath(), "autoupdate-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Boxes As New List(Of String)
     Public Support As String
-    Private ReadOnly files As New Dictionary(Of String, Byte())
+    Protected ReadOnly Files As New Dictionary(Of String, Byte())
     Private ReadOnly saved As New List(Of Object())
     Private ReadOnly port As Integer
     Private listener As HttpListener
@@ -96,7 +199,7 @@ Public Class UpdaterRun
     End Function
 
     Public Sub Serve(name As String, text As String)
-        files(name) = System.Text.Encoding.UTF8.GetBytes(text)
+        Files(name) = System.Text.Encoding.UTF8.GetBytes(text)
     End Sub
 
     ''' <summary>The support text, an update list of entries "update local server" and each file they name.</summary>
@@ -106,7 +209,7 @@ Public Class UpdaterRun
         For Each entry In entries
             Dim p = entry.Split(" "c)
             xml &= String.Format("<file update=""{0}"" local=""{1}"" server=""{2}"" file=""{3}""/>", p(0), p(1), p(2), Path.GetFileName(p(2)))
-            If Not files.ContainsKey(p(2)) Then Serve(p(2), p(1))
+            If Not Files.ContainsKey(p(2)) Then Serve(p(2), p(1))
         Next
         Serve("Apply10Update.xml", xml & "</updates>")
     End Sub
@@ -134,7 +237,7 @@ Public Class UpdaterRun
                         Do
                             Dim c = listener.GetContext()
                             Dim body As Byte() = Nothing
-                            If files.TryGetValue(c.Request.Url.AbsolutePath.TrimStart("/"c), body) Then
+                            If Files.TryGetValue(c.Request.Url.AbsolutePath.TrimStart("/"c), body) Then
                                 c.Response.OutputStream.Write(body, 0, body.Length)
                             Else
                                 c.Response.StatusCode = 404
@@ -194,7 +297,7 @@ Public Class UpdaterRun
         End Using
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         If listener IsNot Nothing Then listener.Close()
         Directory.Delete(AppPath, True)
         Registry.LocalMachine.DeleteSubKeyTree(KeyPath, False)
