@@ -34,7 +34,7 @@ Public Class frmAutoUpdate
 
     End Sub
 
-    Private Sub AutoUpdater_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub AutoUpdater_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         lblVersionInfo.Text = "自動更新アプリケーション Version " & CType(4, Decimal).ToString("0.000")
 
