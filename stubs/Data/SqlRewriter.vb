@@ -474,22 +474,21 @@ Namespace Global.SqlStandIn
                 Dim isValue As Boolean = tok.Kind = "s"c OrElse tok.Kind = "n"c OrElse tok.Kind = "p"c OrElse (tok.Kind = "w"c AndAlso tok.Is("true", "false"))
                 If Not isValue Then Continue For
                 Dim negative As Boolean = tok.Kind = "n"c AndAlso i > 0 AndAlso t(i - 1).Text = "-" AndAlso (i < 2 OrElse t(i - 2).Kind = "o"c)
-                Dim target As Integer = -1
                 Dim column As String = Nothing
-                Dim before As Integer = If(negative, i - 2, i - 1)
-                If insertColumns.TryGetValue(i, column) Then
-                ElseIf before >= 1 AndAlso Comparisons.Contains(t(before).Text) AndAlso t(before - 1).Kind = "w"c Then
-                    target = before - 1
-                ElseIf i + 2 < t.Count AndAlso Comparisons.Contains(t(i + 1).Text) AndAlso t(i + 2).Kind = "w"c AndAlso Not (i + 3 < t.Count AndAlso t(i + 3).Text = "(") Then
-                    target = OperandEnd(t, i + 2)
-                Else
-                    target = InListTarget(t, i)
-                End If
                 Dim type As String = Nothing
-                If column IsNot Nothing Then
+                Dim before As Integer = If(negative, i - 2, i - 1)
+                Dim compared As Boolean = before >= 1 AndAlso Comparisons.Contains(t(before).Text)
+                If insertColumns.TryGetValue(i, column) Then
                     type = TypeOfColumn(tables, Nothing, column, con)
-                ElseIf target >= 0 Then
-                    type = ColumnType(t, target, con, tables)
+                ElseIf compared AndAlso t(before - 1).Kind = "w"c Then
+                    type = ColumnType(t, before - 1, con, tables)
+                ElseIf compared AndAlso t(before - 1).Text = ")" AndAlso t(OperandStart(t, before - 1)).Is("datetime") Then
+                    ' A rewritten DATEADD: SQL Server compares the text as a date.
+                    type = "datetime"
+                ElseIf i + 2 < t.Count AndAlso Comparisons.Contains(t(i + 1).Text) AndAlso t(i + 2).Kind = "w"c AndAlso Not (i + 3 < t.Count AndAlso t(i + 3).Text = "(") Then
+                    type = ColumnType(t, OperandEnd(t, i + 2), con, tables)
+                ElseIf InListTarget(t, i) >= 0 Then
+                    type = ColumnType(t, InListTarget(t, i), con, tables)
                 End If
                 If tok.Kind = "p"c Then
                     st.Params.Add(New ParamRef With {.Name = tok.Text, .ColumnType = type})
