@@ -336,8 +336,7 @@ Namespace Global.SqlStandIn
             Dim i As Integer = 0
             While i < t.Count
                 Dim tok As Token = t(i)
-                If tok.Kind = "w"c AndAlso i + 1 < t.Count AndAlso t(i + 1).Text = "(" AndAlso tok.Is("ISNULL", "DATEADD", "CONVERT", "RIGHT") _
-                   AndAlso Not (tok.Is("RIGHT") AndAlso i > 0 AndAlso t(i - 1).Kind = "w"c) Then
+                If tok.Kind = "w"c AndAlso i + 1 < t.Count AndAlso t(i + 1).Text = "(" AndAlso tok.Is("ISNULL", "DATEADD", "CONVERT", "RIGHT") Then
                     Dim close As Integer = Closing(t, i + 1)
                     Dim args As List(Of List(Of Token)) = Arguments(t, i + 1, close)
                     For a As Integer = 0 To args.Count - 1

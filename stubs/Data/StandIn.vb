@@ -737,8 +737,12 @@ Namespace Global.SqlStandIn
                             End Using
                         Else
                             Dim n As Integer = cmd.ExecuteNonQuery()
-                            If st.ChangesSchema Then _connection.SchemaChanged()
-                            affected = If(affected < 0, 0, affected) + Math.Max(n, 0)
+                            If st.ChangesSchema Then
+                                ' DDL counts no rows, as on SQL Server.
+                                _connection.SchemaChanged()
+                            Else
+                                affected = If(affected < 0, 0, affected) + Math.Max(n, 0)
+                            End If
                         End If
                     End Using
                 Next
