@@ -43,6 +43,17 @@ Public Class AutoUpdateTests
     End Sub
 
     <Fact>
+    Public Sub AMissingUpdateListIsReportedAndTheAppStillStarts()
+        Using run As New UpdaterRun
+            run.Serve("hint.ini", "お知らせ")
+            run.Run()
+            Assert.Equal("Exception", run.Setting("VerupResult"))
+            Assert.Equal({"自動更新エラー"}, run.Boxes)
+            Assert.Equal("auto", run.Started)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WithoutDBConStrTheFilesStayButTheVersionIsNotRecorded()
         Using run As New UpdaterRun
             run.ServeUpdate("1.0.1", "1.0.1 new.txt files/new.txt")
