@@ -25,20 +25,16 @@ Public Class AutoUpdateTests
     Public Sub AnUpdateListNoNewerThanAppVersionDownloadsNothing()
         Using run As New UpdaterRun
             run.ServeUpdate("1.0.0", "1.0.0 new.txt files/new.txt")
-            run.Run()
-            Assert.Equal("Latest Version", run.Setting("VerupResult"))
+            run.RunExpecting("Latest Version")
             Assert.False(File.Exists(Path.Combine(run.AppPath, "new.txt")))
-            Assert.Equal("auto", run.Started)
         End Using
     End Sub
 
     <Fact>
     Public Sub AnUnreachableSiteStartsTheAppAtOnce()
         Using run As New UpdaterRun
-            run.Run(serve:=False)
-            Assert.Equal("SupportText Download Failed", run.Setting("VerupResult"))
+            run.RunExpecting("SupportText Download Failed", serve:=False)
             Assert.Equal(1, run.Boxes.Count)
-            Assert.Equal("auto", run.Started)
         End Using
     End Sub
 
@@ -46,10 +42,8 @@ Public Class AutoUpdateTests
     Public Sub AMissingUpdateListIsReportedAndTheAppStillStarts()
         Using run As New UpdaterRun
             run.Serve("hint.ini", "お知らせ")
-            run.Run()
-            Assert.Equal("Exception", run.Setting("VerupResult"))
+            run.RunExpecting("Exception")
             Assert.Equal({"自動更新エラー"}, run.Boxes)
-            Assert.Equal("auto", run.Started)
         End Using
     End Sub
 
@@ -57,11 +51,9 @@ Public Class AutoUpdateTests
     Public Sub WithoutDBConStrTheFilesStayButTheVersionIsNotRecorded()
         Using run As New UpdaterRun
             run.ServeUpdate("1.0.1", "1.0.1 new.txt files/new.txt")
-            run.Run()
-            Assert.Equal("DBUpdate DBConStr Nothing", run.Setting("VerupResult"))
+            run.RunExpecting("DBUpdate DBConStr Nothing")
             Assert.Equal("new.txt", File.ReadAllText(Path.Combine(run.AppPath, "new.txt")))
             Assert.Equal(100, CLng(run.Setting("AppVersion")))
-            Assert.Equal("auto", run.Started)
         End Using
     End Sub
 End Class
@@ -236,6 +228,13 @@ Public Class UpdaterRun
             Return Nothing
         End Get
     End Property
+
+    ''' <summary>Runs the updater; checks the result it recorded and that it started the app all the same.</summary>
+    Public Sub RunExpecting(result As String, Optional serve As Boolean = True)
+        Run(serve)
+        Assert.Equal(result, Setting("VerupResult"))
+        Assert.Equal("auto", Started)
+    End Sub
 
     Public Sub Run(Optional serve As Boolean = True)
         If serve Then
