@@ -310,6 +310,13 @@ Public Class UpdaterRun
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         If listener IsNot Nothing Then listener.Close()
         Directory.Delete(AppPath, True)
+        ' Mono writes a key's values to its file a while after they change; written first, they cannot
+        ' land later on the restored key.
+        For Each name In {KeyPath, KeyPath & "\Config"}
+            Using k = Registry.LocalMachine.OpenSubKey(name, True)
+                If k IsNot Nothing Then k.Flush()
+            End Using
+        Next
         Registry.LocalMachine.DeleteSubKeyTree(KeyPath, False)
         For Each v In saved
             Using k = Registry.LocalMachine.CreateSubKey(CStr(v(0)))
