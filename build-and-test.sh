@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 if [ -z "$DISPLAY" ]; then
     export DISPLAY=:99
-    if ! pgrep -x Xvfb >/dev/null; then
+    if ! pgrep -f "Xvfb :99" >/dev/null; then
         Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
         sleep 2
     fi
