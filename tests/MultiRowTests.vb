@@ -1,0 +1,72 @@
+Imports Aldevo
+Imports GrapeCity.Win.MultiRow
+
+''' <summary>The grids of 003 through its own Template classes, on the MultiRow stand-in.</summary>
+Public Class MultiRowTests
+
+    Private Shared Function Table(ParamArray columns As Object()) As DataTable
+        Dim t As New DataTable
+        For i = 0 To columns.Length - 1 Step 2
+            t.Columns.Add(CStr(columns(i)), CType(columns(i + 1), Type))
+        Next
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub TradeTemplateSumsItsNumberCellsPerRecord()
+        Dim t = Table("ID", GetType(Integer), "SaleLandNumber", GetType(Integer), "SaleBuildNumber", GetType(Integer),
+                      "SaleLandBuildNumber", GetType(Integer), "PeriodFrom", GetType(Date))
+        t.Rows.Add(1, 2, 3, DBNull.Value, #4/1/2020#)
+        Using grid As New GcMultiRow
+            grid.DataSource = t
+            grid.Template = New mrowAddTradePerformance
+            ' one record and the trailing new row
+            Assert.Equal(2, grid.Rows.Count)
+            Dim row = grid.Rows(0)
+            Assert.Equal(5D, row.Cells("SaleNumber").Value)
+            Assert.Equal("5", row.Cells("SaleNumber").DisplayText)
+            row.Cells("txtSaleLandBuildNumber").Value = "10"
+            Assert.Equal(10, t.Rows(0)("SaleLandBuildNumber"))
+            Assert.Equal(15D, row.Cells("SaleNumber").Value)
+            Assert.Equal(DBNull.Value, grid.Rows(1).Cells("txtSaleLandNumber").Value)
+            Assert.Equal(0D, grid.Rows(1).Cells("SaleNumber").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DepositTemplateTakesTypedEntriesIntoANewDataRow()
+        Dim t = Table("ID", GetType(Integer), "DepositYear", GetType(String), "DepositType", GetType(Integer),
+                      "DepositNumber", GetType(Integer), "DepositDate", GetType(Date))
+        Dim errors As New List(Of Exception)
+        Using grid As New GcMultiRow
+            AddHandler grid.DataError, Sub(s, e) errors.Add(e.Exception)
+            AddHandler grid.DefaultValuesNeeded, Sub(s, e) e.Row.Cells("rdoDepositType").Value = 0
+            grid.Template = New mrowEditOtherDocDepositConv
+            grid.DataSource = t
+            Assert.Equal(1, grid.Rows.Count)
+            ' txtDepositNumber is cell 1 of the template's Row
+            grid.CurrentCellPosition = New CellPosition(0, 1)
+            Assert.Equal("txtDepositNumber", grid.CurrentCell.Name)
+            Assert.True(grid.BeginEdit(True))
+            grid.Controls(0).Text = "123"
+            Assert.True(grid.IsCurrentCellDirty)
+            Assert.True(grid.EndEdit())
+            Assert.Equal(1, t.Rows.Count)
+            Assert.Equal(123, t.Rows(0)("DepositNumber"))
+            Assert.Equal(0, t.Rows(0)("DepositType"))
+            Assert.Equal(DBNull.Value, grid.Rows(0).Cells("txtID").Value)
+            Assert.Equal(2, grid.Rows.Count)
+
+            ' a number cell refuses text: DataError, and the table keeps its value
+            grid.BeginEdit(True)
+            grid.Controls(0).Text = "abc"
+            Assert.False(grid.EndEdit())
+            Assert.Single(errors)
+            Assert.Equal(123, t.Rows(0)("DepositNumber"))
+
+            ' the date cell shows the Japanese era
+            grid.Rows(0).Cells("txtDepositDate").Value = #5/1/2020#
+            Assert.Equal("令和02年05月01日", grid.Rows(0).Cells("txtDepositDate").DisplayText)
+        End Using
+    End Sub
+End Class
