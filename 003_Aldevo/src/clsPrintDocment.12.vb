@@ -13,11 +13,6 @@ Imports AdvanceSoftware.VBReport8.CellReport
 
 Partial Public Class clsPrintDocment
 
-    ''' <summary>
-    ''' Must hold a live report before PrintXlsA11 is called; its Document is handed back on
-    ''' success.
-    ''' </summary>
-    Private Property XlsReport1 As CellReport
 
     ''' <summary>
     ''' Fills the officer form for one company, four officers per page. objDocument is set only when

@@ -6,7 +6,6 @@ Imports System.Globalization
 Partial Public Class clsPrintDocment
 
 
-    Private Property XlsReport1 As AdvanceSoftware.VBReport8.CellReport
 
     ''' <summary>
     ''' Builds the employment-history form for every ID row in lngID, with ten job periods per page

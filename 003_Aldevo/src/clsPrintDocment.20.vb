@@ -6,11 +6,6 @@ Imports MultiColumnCC
 Imports GrapeCity.Win.MultiRow
 
 Partial Public Class clsPrintDocment
-    ''' <summary>
-    ''' Every field written in PrintXlsA15 goes into this report, and its Document is what the
-    ''' caller receives.
-    ''' </summary>
-    Private Property XlsReport1 As CellReport
 
 #Region "TA80 学校法人帳簿 　A15　建設資金収支計算書(土地関係)"
     '****************************************************************************************************

@@ -3,7 +3,6 @@ Imports AdvanceSoftware.VBReport8
 
 Partial Public Class clsPrintDocment
 
-    Private Property XlsReport1 As CellReport
 
 #Region " A17三役一覧表  "
     ''' <summary>

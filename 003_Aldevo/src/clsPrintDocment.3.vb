@@ -5,7 +5,6 @@ Imports System.IO
 Partial Public Class clsPrintDocment
 
 
-    Private Property XlsReport1() As AdvanceSoftware.VBReport8.CellReport
 
 
 #Region "役員変更届出書OPTION1のエクセル様式帳票"

@@ -3,7 +3,6 @@ Imports System.Globalization
 Imports AdvanceSoftware.VBReport8
 
 Partial Public Class clsPrintDocment
-    Private Property XlsReport1 As CellReport
 
     Private Sub Print_HeaderB03_12(ByVal intCompanyCD As Integer,
                                     ByVal intNum As Integer)

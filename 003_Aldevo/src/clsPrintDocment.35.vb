@@ -904,7 +904,7 @@ Partial Public Class clsPrintDocment
 
             ' objDocument is ByRef and is replaced only when the report finished with no error. On
             ' every False return the caller's value stays as it was.
-            If Me.XlsReport1.ErrorNo = ErrorNo.NoError Then
+            If Me.XlsReport1.ErrorNo = AdvanceSoftware.VBReport8.ErrorNo.NoError Then
                 objDocument = XlsReport1.Document
                 Return True
             Else

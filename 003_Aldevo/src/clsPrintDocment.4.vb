@@ -5,7 +5,6 @@ Imports System.Drawing
 
 Partial Public Class clsPrintDocment
 
-    Private Property XlsReport1 As CellReport
 
 #Region "A3号様式_EXCEL"
 

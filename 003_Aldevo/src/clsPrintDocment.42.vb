@@ -8,7 +8,6 @@ Imports GrapeCity.Win.MultiRow
 
 Partial Public Class clsPrintDocment
 
-    Private Property XlsReport1 As CellReport
 
     ''' <summary>
     ''' Fills the staff-change template for one change record and returns True with the document in

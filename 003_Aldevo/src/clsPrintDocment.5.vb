@@ -4,10 +4,6 @@ Imports AdvanceSoftware.VBReport8
 
 Partial Public Class clsPrintDocment
 
-    ''' <summary>
-    ''' Both report methods fill this same CellReport instance.
-    ''' </summary>
-    Private Property XlsReport1() As CellReport
 
 #Region "　許可申請書別紙4"
     ''' <summary>

@@ -7,7 +7,6 @@ Imports System.Drawing.Imaging
 
 Partial Public Class clsPrintDocment
 
-    Private Property XlsReport1 As CellReport
 
 #Region " PrintReportE06 "
     ''' <summary>

@@ -7,7 +7,6 @@ Partial Public Class clsPrintDocment
 
     'Common process object
 
-    Private Property XlsReport1 As CellReport
 
     ''' <summary>
     ''' 不具合報告書

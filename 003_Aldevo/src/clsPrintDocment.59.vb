@@ -7,8 +7,6 @@ Partial Public Class clsPrintDocment
 
 #Region "グローバル定数宣言"
 
-    '定型帳票用XLS読込クラス
-    Private Property XlsReport1 As CellReport
 
 #End Region
 

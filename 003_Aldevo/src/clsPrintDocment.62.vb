@@ -11,7 +11,6 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class clsPrintDocment
 
-    Private Property XlsReport1 As CellReport
 
     '==============================================================================================================
     '   許認可申請（権限変更）書（建設業法施行規則様式第二号）（第７条関係）-18（２枚目）
