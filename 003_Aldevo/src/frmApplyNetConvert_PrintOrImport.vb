@@ -127,7 +127,7 @@ Partial Public Class frmApplyNetConvert
             adapter.SelectCommand = New OleDbCommand(mstrCpmpanyInfoSQL, objCon)
 
             Call mclsCP.Set_SearchWhereTextParameter_UseTag(panSearch, adapter, Me.Name)
-            Call mclsCP.Set_SearchWhereTextParameterJapaneseAlphabet_UseTag(panS_Kana, adapter, NameOf(txtS_TRNkana))
+            Call mclsCP.Set_SearchWhereTextParameterJapaneseAlphabet_UseTag(panS_Kana, adapter, "TRNkana")
 
             adapter.SelectCommand.CommandText += mstrCpmpanyInfoOrderby & cmbSort.SelectedValue
             mds.Clear()

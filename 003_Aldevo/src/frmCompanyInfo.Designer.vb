@@ -1289,7 +1289,7 @@ Partial Class frmCompanyInfo
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(984, 712)
+        Me.ClientSize = New System.Drawing.Size(984, 735)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.cmdClose)

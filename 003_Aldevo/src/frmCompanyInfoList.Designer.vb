@@ -1631,7 +1631,7 @@ Partial Class frmCompanyInfoList
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1085, 690)
+        Me.ClientSize = New System.Drawing.Size(1085, 700)
         Me.ControlBox = False
         Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.cmdClose)
