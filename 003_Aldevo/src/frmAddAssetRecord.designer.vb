@@ -17,6 +17,64 @@ Partial Class frmAddAssetRecord
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.mrowAddAssetRecord = New GrapeCity.Win.MultiRow.GcMultiRow()
+        Me.cmdSaveClose = New System.Windows.Forms.Button()
+        Me.cmdClose = New System.Windows.Forms.Button()
+        CType(Me.mrowAddAssetRecord, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'mrowAddAssetRecord
+        '
+        Me.mrowAddAssetRecord.Location = New System.Drawing.Point(10, 10)
+        Me.mrowAddAssetRecord.Name = "mrowAddAssetRecord"
+        Me.mrowAddAssetRecord.Size = New System.Drawing.Size(620, 420)
+        Me.mrowAddAssetRecord.TabIndex = 1
+        '
+        'cmdSaveClose
+        '
+        Me.cmdSaveClose.Location = New System.Drawing.Point(420, 440)
+        Me.cmdSaveClose.Name = "cmdSaveClose"
+        Me.cmdSaveClose.Size = New System.Drawing.Size(98, 30)
+        Me.cmdSaveClose.TabIndex = 2
+        Me.cmdSaveClose.Text = "登録(&C)"
+        Me.cmdSaveClose.UseVisualStyleBackColor = True
+        '
+        'cmdClose
+        '
+        Me.cmdClose.Location = New System.Drawing.Point(525, 440)
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.Size = New System.Drawing.Size(98, 30)
+        Me.cmdClose.TabIndex = 3
+        Me.cmdClose.Text = "閉じる(&X)"
+        Me.cmdClose.UseVisualStyleBackColor = True
+        '
+        'frmAddAssetRecord
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
+        Me.ClientSize = New System.Drawing.Size(640, 505)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.cmdClose)
+        Me.Controls.Add(Me.cmdSaveClose)
+        Me.Controls.Add(Me.mrowAddAssetRecord)
+        Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.Margin = New System.Windows.Forms.Padding(4)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmAddAssetRecord"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "資産調書"
+        CType(Me.mrowAddAssetRecord, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
     Friend WithEvents mrowAddAssetRecord As GrapeCity.Win.MultiRow.GcMultiRow
     Private MrowAddAssetRecord1 As mrowAddAssetRecord
     Friend WithEvents cmdClose As System.Windows.Forms.Button

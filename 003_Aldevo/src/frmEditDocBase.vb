@@ -48,7 +48,7 @@ Public Class frmEditDocBase
     End Sub
 
     Private Sub txtDate_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Call mclsCP.Set_DateBuilder(sender, clsCommon.DateBuilderModeEnum._Normal, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
+        Call mclsCP.Set_DateBuilder(sender, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
     End Sub
 
     Private Sub frmEditDocBase_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -249,7 +249,7 @@ Partial Class frmEditOtherDocClosed
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
-        Me.ClientSize = New System.Drawing.Size(590, 405)
+        Me.ClientSize = New System.Drawing.Size(590, 425)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdClose)
         Me.Controls.Add(Me.cmdSaveClose)

@@ -213,7 +213,7 @@ Partial Class frmEditOtherDocManuscript
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
-        Me.ClientSize = New System.Drawing.Size(590, 445)
+        Me.ClientSize = New System.Drawing.Size(590, 465)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdClose)
         Me.Controls.Add(Me.cmdSaveClose)

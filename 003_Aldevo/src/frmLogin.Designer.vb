@@ -87,7 +87,7 @@ Partial Class frmLogin
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
-        Me.ClientSize = New System.Drawing.Size(380, 145)
+        Me.ClientSize = New System.Drawing.Size(380, 165)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdClose)
         Me.Controls.Add(Me.cmdLogin)

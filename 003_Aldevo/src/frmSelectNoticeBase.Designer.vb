@@ -303,7 +303,7 @@ Partial Class frmSelectNoticeBase
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1014, 546)
+        Me.ClientSize = New System.Drawing.Size(1014, 566)
         Me.ControlBox = False
         Me.Controls.Add(Me.cmdPrint)
         Me.Controls.Add(Me.cmdSaveClose)
