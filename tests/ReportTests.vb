@@ -2,6 +2,9 @@ Imports System.IO
 Imports AdvanceSoftware.VBReport8
 Imports NPOI.HSSF.UserModel
 
+' Windows Forms under Mono must not build forms on two threads at once, so test classes run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class ReportTests
 
     ' Writes a one-sheet .xls template whose cells hold the given texts ("A1", "**name", ...), in
