@@ -160,8 +160,9 @@ Namespace AdvanceSoftware.VBReport8
 
         ' Sizes the white page to the zoom; 1 point of the page is Zoom pixels.
         Private Sub LayoutPage()
-            mSheet.Visible = mDocument IsNot Nothing AndAlso mDocument.Pages.Count > 0
-            If Not mSheet.Visible Then Return
+            Dim shown As Boolean = mDocument IsNot Nothing AndAlso mDocument.Pages.Count > 0
+            mSheet.Visible = shown
+            If Not shown Then Return
             Dim paper As SizeF = mDocument.PaperSize(mPage)
             Dim px As Single = 96.0F / 72.0F
             Dim room As New SizeF(Math.Max(mScroll.ClientSize.Width - 20, 50), Math.Max(mScroll.ClientSize.Height - 20, 50))
