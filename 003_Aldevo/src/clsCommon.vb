@@ -460,6 +460,13 @@ Public Class clsCommon
         dbmMMDD
         dbmYYMM_Slash
         dbmYY
+        '呼出側の別名（年月日・年月・月日・年）
+        GeneralMode = dbmYYYYMMDD : DateOnly = dbmYYYYMMDD : _Normal = dbmYYYYMMDD : Normal = dbmYYYYMMDD
+        _Now = dbmYYYYMMDD : _Today = dbmYYYYMMDD : CurrentDate = dbmYYYYMMDD : _DateYMD = dbmYYYYMMDD
+        FormEntry = dbmYYYYMMDD : AllDateMode = dbmYYYYMMDD : _BirthDate = dbmYYYYMMDD : Selection = dbmYYYYMMDD
+        kara = dbmYYYYMMDD : mPulldown = dbmYYYYMMDD : _jyun = dbmYYYYMMDD : _Text = dbmYYYYMMDD
+        DateTime_ = dbmYYYYMMDD : Empty = dbmYYYYMMDD : _DateBox = dbmYYYYMMDD : _DateBuilderMode = dbmYYYYMMDD
+        MonthYearMode = dbmYYYYMM : _Month = dbmMMDD : _Year = dbmYY
     End Enum
     'オブジェクトタイプ
     Public Enum enmObjectType
@@ -472,6 +479,9 @@ Public Class clsCommon
         _String = 3
         _Label = 4
         _MultiRow = 5
+        '呼出側の別名（テキストボックス）
+        TextBox = _TextBox : TextBoxType = _TextBox : _TextBoxObj = _TextBox : _msTextBox = _TextBox
+        _txtDateBuilder = _TextBox : mTextBox = _TextBox : txt = _TextBox : Date_ = _TextBox
     End Enum
     '和暦・西暦
     Public Enum enmCalendarType
@@ -490,6 +500,7 @@ Public Class clsCommon
         _Add = 1
         _Edit = 2
         _Applicant = 3
+        _Guest = 4
     End Enum
     '新規・変更・更新
     Public Enum enmCorporateLicenseType
@@ -719,6 +730,15 @@ Public Class clsCommon
     '帳票グループ(PrtDocGroupMstID)
     Public Enum enmPrtDocGroupCD
         _LicenseApply = 1
+    End Enum
+    '帳票グループ(TB_Doc.GroupID)
+    Public Enum enmPrtDocGroupID
+        LicenseApplicationDoc = enmPrtDocGroupCD._LicenseApply
+    End Enum
+    '職歴の仮フラグ
+    Public Enum enmTmpFlg
+        _Confirm = 0
+        _Shortened = 1
     End Enum
     '帳票リスト
     Public Enum enmPrtDocListCD
