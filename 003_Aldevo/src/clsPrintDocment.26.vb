@@ -12,6 +12,11 @@ Imports System.IO
 
 Partial Public Class clsPrintDocment
 
+    ' Parts .26, .28 and .38 call mclsCP's gvarNullToEmpty without the field name.
+    Private Function gvarNullToEmpty(ByVal objValue As Object) As Object
+        Return mclsCP.gvarNullToEmpty(objValue)
+    End Function
+
     ''' <summary>
     ''' [B様式第1-12:鉄筋工事業、塗装工事業、防水工事業、内装仕上工事業、機械器具設置工事業、熱絶縁工事業、さく井工事業、建具工事業、水道施設工事業、清掃施設工事業の場合]を印刷します
     ''' </summary>

@@ -52,7 +52,7 @@ Partial Public Class clsPrintDocment
             Using clsApplication As New clsApplication
                 ' Margins come from the document table row keyed by strFileName, not from the
                 ' chosen layout file.
-                Dim dvTB As DataView = clsApplication.GetTBDocData(strFileName)
+                Dim dvTB As DataRow = clsApplication.GetTBDocData(strFileName)
                 setMargin(dvTB)
 
             End Using

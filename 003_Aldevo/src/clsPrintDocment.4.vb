@@ -87,7 +87,7 @@ Partial Public Class clsPrintDocment
             XlsReport1.Cell("").Drawing.LineWeight = 1.5
 
             Dim OLD_YMD As String
-            Dim dataMargin As DataView
+            Dim dataMargin As DataRow
 
             Dim clsApp As New clsApplication
             Try

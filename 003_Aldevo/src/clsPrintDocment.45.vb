@@ -229,7 +229,7 @@ Partial Public Class clsPrintDocment
                 For ix As Integer = 0 To intRowMax - 1
 
                     Select Case Nz(dvTBRegist(ix)("Modtype"), "")
-                        Case enmMod_Type.NM
+                        Case 31
                             If IsDBNull(dvTBRegist(ix)("EntryDate")) = False Then
                                 Dim dtTBRegistDate As DateTime
                                 dtTBRegistDate = CDate(mclsCP.gvarNullToEmpty(dvTBRegist(ix)("EntryDate")))
@@ -312,7 +312,7 @@ Partial Public Class clsPrintDocment
                             Me.XlsReport1.Cell("**氏名_前_氏名").Value = Nz(dvTBRegist(ix)("BefMod"), Nothing)
 
 
-                        Case enmMod_Type.ADD
+                        Case 32
                             If IsDBNull(dvTBRegist(ix)("EntryDate")) = False Then
                                 Dim dtTBRegistDate As DateTime
                                 dtTBRegistDate = CDate(mclsCP.gvarNullToEmpty(dvTBRegist(ix)("EntryDate")))
@@ -465,7 +465,7 @@ Partial Public Class clsPrintDocment
                             Me.XlsReport1.Cell("**住所_前_住所").Value = Nz(dvTBRegist(ix)("Note"), "")
 
 
-                        Case enmMod_Type.REG
+                        Case 33
                             If IsDBNull(dvTBRegist(ix)("EntryDate")) = False Then
                                 Dim dtTBRegistDate As DateTime
                                 dtTBRegistDate = CDate(mclsCP.gvarNullToEmpty(dvTBRegist(ix)("EntryDate")))
@@ -583,7 +583,7 @@ Partial Public Class clsPrintDocment
 
                             Me.XlsReport1.Cell("**本籍_前_本籍").Value = Nz(dvTBRegist(ix)("Note"), "")
 
-                        Case enmMod_Type.PRE
+                        Case 34
                             ' For a trade-name change, ModDate drives the "after" date, while
                             ' EntryDate further down drives the "before" date.
                             If IsDBNull(dvTBRegist(ix)("ModDate")) = False Then

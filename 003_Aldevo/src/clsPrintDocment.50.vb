@@ -66,8 +66,8 @@ Partial Public Class clsPrintDocment
             ' A page on Sheet1 must be open before any cell is written.
             XlsReport1.Page.Start("Sheet1", "1")
 
-            XlsReport1.Cell(cstrStart2).Drawing.FillColor = Color.Transparent
-            XlsReport1.Cell(cstrStart2).Drawing.LineWeight = 1.5
+            XlsReport1.Cell("").Drawing.FillColor = Color.Transparent
+            XlsReport1.Cell("").Drawing.LineWeight = 1.5
 
             Using clsApp As New clsApplication
                 setMargin(clsApp.GetTBDocData(strFileName))

@@ -723,7 +723,7 @@ Partial Public Class clsPrintDocment
             Dim TmpDate As Object
             ' DateSerial rolls an invalid day forward, so a first date of February 29 becomes
             ' March 1 in a year that is not a leap year.
-            TmpDate = DateSerial(Year(JudgeStartDate), Month(FirstDate), Day(FirstDate))
+            TmpDate = DateSerial(Year(JudgeStartDate), Month(FirstDate), Microsoft.VisualBasic.Day(FirstDate))
             If TmpDate > JudgeStartDate Then SetBusYear = SetBusYear - 1
         Else
             ' DateDiff "m" counts month boundaries, not full months. Example: 2010-04-15 to

@@ -326,6 +326,27 @@ Public Class frmPrintOption
         End If
     End Sub
 
+    ''' <summary>
+    ''' 編集ボタン: opens the current form file (standard or user folder, by the radio buttons) in
+    ''' Excel. 保存 (ExcelClose) or 終了 (cmdEnd_Click) ends the edit and sets the buttons back.
+    ''' </summary>
+    Private Sub cmdEdit_Click(sender As Object, e As EventArgs)
+        Try
+            flgClose = False
+            xlApp = New Excel.Application
+            xlBooks = xlApp.Workbooks
+            xlBook = xlBooks.Open(gstrFromFilePath & gPrtOption.strUserLayoutName)
+            cmdEdit.Enabled = False
+            cmdDelete.Enabled = False
+            cmdClose.Enabled = False
+            cmdNext.Enabled = False
+            cmdSave.Enabled = True
+            cmdEnd.Enabled = True
+        Catch ex As Exception
+            Call gErrMsg("frmPrintOption - cmdEdit_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
+    End Sub
+
     ''' <summary>終了ボタンを押すとき</summary>
     Private Sub cmdEnd_Click(sender As Object, e As EventArgs) Handles cmdEnd.Click
         Try
