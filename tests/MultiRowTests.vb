@@ -44,10 +44,18 @@ Public Class MultiRowTests
             grid.Template = New mrowEditOtherDocDepositConv
             grid.DataSource = t
             Assert.Equal(1, grid.Rows.Count)
-            ' txtDepositNumber is cell 1 of the template's Row
+            ' txtDepositNumber is cell 1 of the template's Row; a number cell refuses text:
+            ' DataError, and the new row stays new
             grid.CurrentCellPosition = New CellPosition(0, 1)
             Assert.Equal("txtDepositNumber", grid.CurrentCell.Name)
             Assert.True(grid.BeginEdit(True))
+            grid.Controls(0).Text = "abc"
+            Assert.False(grid.EndEdit())
+            Assert.Single(errors)
+            Assert.Equal(0, t.Rows.Count)
+            Assert.Equal(1, grid.Rows.Count)
+
+            grid.BeginEdit(True)
             grid.Controls(0).Text = "123"
             Assert.True(grid.IsCurrentCellDirty)
             Assert.True(grid.EndEdit())
@@ -56,13 +64,6 @@ Public Class MultiRowTests
             Assert.Equal(0, t.Rows(0)("DepositType"))
             Assert.Equal(DBNull.Value, grid.Rows(0).Cells("txtID").Value)
             Assert.Equal(2, grid.Rows.Count)
-
-            ' a number cell refuses text: DataError, and the table keeps its value
-            grid.BeginEdit(True)
-            grid.Controls(0).Text = "abc"
-            Assert.False(grid.EndEdit())
-            Assert.Single(errors)
-            Assert.Equal(123, t.Rows(0)("DepositNumber"))
 
             ' the date cell shows the Japanese era
             grid.Rows(0).Cells("txtDepositDate").Value = #5/1/2020#

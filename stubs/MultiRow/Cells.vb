@@ -65,7 +65,12 @@ Public MustInherit Class Cell
         End Get
         Set(value As Object)
             Dim r = GridRow
-            If r IsNot Nothing AndAlso r.IsNewRow Then r.Grid.CommitNewRow(r)
+            If r IsNot Nothing AndAlso r.IsNewRow Then
+                ' a value the column refuses leaves the new row as it is
+                Dim t = TryCast(r.Grid.DataSource, DataTable)
+                If t IsNot Nothing AndAlso t.Columns.Contains(DataField) Then ToColumnValue(value, t.Columns(DataField).DataType)
+                r.Grid.CommitNewRow(r)
+            End If
             Dim col = BoundColumn(r)
             If col IsNot Nothing Then
                 r.DataRow(col) = ToColumnValue(value, col.DataType)
@@ -249,7 +254,8 @@ Namespace InputMan
 
         Public Property ShortcutKeys As New List(Of ShortcutDictionaryEntry)
 
-        Public Sub New(ByVal autoConvert As Boolean)
+        ''' <param name="initialization">True would make default shortcuts; the code passes False and adds its own.</param>
+        Public Sub New(ByVal initialization As Boolean)
         End Sub
     End Class
 
