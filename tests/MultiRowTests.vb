@@ -70,4 +70,22 @@ Public Class MultiRowTests
             Assert.Equal("令和02年05月01日", grid.Rows(0).Cells("txtDepositDate").DisplayText)
         End Using
     End Sub
+    <Fact>
+    Public Sub UpdateLicenseListShowsOneLinePerCompanyWithTheEraExpiry()
+        Dim t = Table("ExpDate", GetType(Date), "TRN", GetType(String), "LicenseNumber2", GetType(Integer))
+        t.Rows.Add(#3/31/2025#, "みどり不動産", 15)
+        t.Rows.Add(DBNull.Value, "あおば住宅", 3)
+        Using f As New frmUpdateLicenseList
+            Dim grid = f.mrowUpdateLicense
+            grid.DataSource = t
+            ' the designer turns the new row off
+            Assert.Equal(2, grid.Rows.Count)
+            Assert.Equal("令和07年03月31日", grid.Rows(0).Cells("txtExpDate").DisplayText)
+            Assert.Equal("", grid.Rows(1).Cells("txtExpDate").DisplayText)
+            Assert.Equal("あおば住宅", grid.Rows(1).Cells("txtTRN").Value)
+            ' CompanyCD is not in the query's table: the cell reads DBNull
+            Assert.Equal(DBNull.Value, grid.Rows(0).Cells("txtCompanyCD").Value)
+            Assert.Throws(Of ArgumentException)(Function() grid.Rows(0).Cells("ExpDate"))
+        End Using
+    End Sub
 End Class

@@ -700,7 +700,7 @@ Public Class GcMultiRow
             End If
             Dim text = c.FormatValue(v)
             If text <> "" Then
-                Dim flags = TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis
+                Dim flags = TextFormatFlags.NoPrefix
                 Dim wrap = TypeOf c Is HeaderCell OrElse TypeOf c Is LabelCell OrElse st.Multiline = MultiRowTriState.True OrElse st.WordWrap = MultiRowTriState.True
                 If wrap Then flags = flags Or TextFormatFlags.WordBreak
                 Dim align = st.TextAlign
