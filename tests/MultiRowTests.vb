@@ -65,8 +65,9 @@ Public Class MultiRowTests
             Assert.Equal(DBNull.Value, grid.Rows(0).Cells("txtID").Value)
             Assert.Equal(2, grid.Rows.Count)
 
-            ' the date cell shows the Japanese era
-            grid.Rows(0).Cells("txtDepositDate").Value = #5/1/2020#
+            ' the date builder hands the era text to the date cell: the table gets the date
+            grid.Rows(0).Cells("txtDepositDate").Value = "令和2年5月1日"
+            Assert.Equal(#5/1/2020#, t.Rows(0)("DepositDate"))
             Assert.Equal("令和02年05月01日", grid.Rows(0).Cells("txtDepositDate").DisplayText)
         End Using
     End Sub

@@ -83,10 +83,15 @@ Public MustInherit Class Cell
         End Set
     End Property
 
-    Friend Shared Function ToColumnValue(value As Object, type As Type) As Object
+    ''' <summary>The value as the bound column's type; a date text in a cell formatted with the era
+    ''' (gg) is read in the Japanese calendar.</summary>
+    Private Function ToColumnValue(value As Object, type As Type) As Object
         If value Is Nothing OrElse IsDBNull(value) Then Return DBNull.Value
         If TypeOf value Is String AndAlso CStr(value) = "" Then Return DBNull.Value
         If type.IsInstanceOfType(value) Then Return value
+        If type Is GetType(Date) AndAlso TypeOf value Is String AndAlso Style IsNot Nothing AndAlso Style.Format.Contains("g") Then
+            Return Date.Parse(CStr(value), JapaneseEra)
+        End If
         Return Convert.ChangeType(value, type, CultureInfo.CurrentCulture)
     End Function
 
@@ -98,6 +103,17 @@ Public MustInherit Class Cell
     End Property
 
     Private Shared mJapaneseEra As CultureInfo
+
+    Private Shared ReadOnly Property JapaneseEra As CultureInfo
+        Get
+            If mJapaneseEra Is Nothing Then
+                Dim ci = CType(New CultureInfo("ja-JP").Clone(), CultureInfo)
+                ci.DateTimeFormat.Calendar = New JapaneseCalendar()
+                mJapaneseEra = ci
+            End If
+            Return mJapaneseEra
+        End Get
+    End Property
 
     Friend Overridable Function FormatValue(v As Object) As String
         If v Is Nothing OrElse IsDBNull(v) Then
@@ -118,12 +134,7 @@ Public MustInherit Class Cell
             End If
         End If
         If TypeOf v Is Date AndAlso fmt.Contains("g") Then
-            If mJapaneseEra Is Nothing Then
-                Dim ci = CType(New CultureInfo("ja-JP").Clone(), CultureInfo)
-                ci.DateTimeFormat.Calendar = New JapaneseCalendar()
-                mJapaneseEra = ci
-            End If
-            Return CDate(v).ToString(fmt, mJapaneseEra)
+            Return CDate(v).ToString(fmt, JapaneseEra)
         End If
         Dim f = TryCast(v, IFormattable)
         If f IsNot Nothing Then Return f.ToString(fmt, CultureInfo.CurrentCulture)
