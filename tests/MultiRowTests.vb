@@ -44,10 +44,18 @@ Public Class MultiRowTests
             grid.Template = New mrowEditOtherDocDepositConv
             grid.DataSource = t
             Assert.Equal(1, grid.Rows.Count)
-            ' txtDepositNumber is cell 1 of the template's Row
+            ' txtDepositNumber is cell 1 of the template's Row; a number cell refuses text:
+            ' DataError, and the new row stays new
             grid.CurrentCellPosition = New CellPosition(0, 1)
             Assert.Equal("txtDepositNumber", grid.CurrentCell.Name)
             Assert.True(grid.BeginEdit(True))
+            grid.Controls(0).Text = "abc"
+            Assert.False(grid.EndEdit())
+            Assert.Single(errors)
+            Assert.Equal(0, t.Rows.Count)
+            Assert.Equal(1, grid.Rows.Count)
+
+            grid.BeginEdit(True)
             grid.Controls(0).Text = "123"
             Assert.True(grid.IsCurrentCellDirty)
             Assert.True(grid.EndEdit())
@@ -57,16 +65,28 @@ Public Class MultiRowTests
             Assert.Equal(DBNull.Value, grid.Rows(0).Cells("txtID").Value)
             Assert.Equal(2, grid.Rows.Count)
 
-            ' a number cell refuses text: DataError, and the table keeps its value
-            grid.BeginEdit(True)
-            grid.Controls(0).Text = "abc"
-            Assert.False(grid.EndEdit())
-            Assert.Single(errors)
-            Assert.Equal(123, t.Rows(0)("DepositNumber"))
-
-            ' the date cell shows the Japanese era
-            grid.Rows(0).Cells("txtDepositDate").Value = #5/1/2020#
+            ' the date builder hands the era text to the date cell: the table gets the date
+            grid.Rows(0).Cells("txtDepositDate").Value = "令和2年5月1日"
+            Assert.Equal(#5/1/2020#, t.Rows(0)("DepositDate"))
             Assert.Equal("令和02年05月01日", grid.Rows(0).Cells("txtDepositDate").DisplayText)
+        End Using
+    End Sub
+    <Fact>
+    Public Sub UpdateLicenseListShowsOneLinePerCompanyWithTheEraExpiry()
+        Dim t = Table("ExpDate", GetType(Date), "TRN", GetType(String), "LicenseNumber2", GetType(Integer))
+        t.Rows.Add(#3/31/2025#, "みどり不動産", 15)
+        t.Rows.Add(DBNull.Value, "あおば住宅", 3)
+        Using f As New frmUpdateLicenseList
+            Dim grid = f.mrowUpdateLicense
+            grid.DataSource = t
+            ' the designer turns the new row off
+            Assert.Equal(2, grid.Rows.Count)
+            Assert.Equal("令和07年03月31日", grid.Rows(0).Cells("txtExpDate").DisplayText)
+            Assert.Equal("", grid.Rows(1).Cells("txtExpDate").DisplayText)
+            Assert.Equal("あおば住宅", grid.Rows(1).Cells("txtTRN").Value)
+            ' CompanyCD is not in the query's table: the cell reads DBNull
+            Assert.Equal(DBNull.Value, grid.Rows(0).Cells("txtCompanyCD").Value)
+            Assert.Throws(Of ArgumentException)(Function() grid.Rows(0).Cells("ExpDate"))
         End Using
     End Sub
 End Class

@@ -65,7 +65,12 @@ Public MustInherit Class Cell
         End Get
         Set(value As Object)
             Dim r = GridRow
-            If r IsNot Nothing AndAlso r.IsNewRow Then r.Grid.CommitNewRow(r)
+            If r IsNot Nothing AndAlso r.IsNewRow Then
+                ' a value the column refuses leaves the new row as it is
+                Dim t = TryCast(r.Grid.DataSource, DataTable)
+                If t IsNot Nothing AndAlso t.Columns.Contains(DataField) Then ToColumnValue(value, t.Columns(DataField).DataType)
+                r.Grid.CommitNewRow(r)
+            End If
             Dim col = BoundColumn(r)
             If col IsNot Nothing Then
                 r.DataRow(col) = ToColumnValue(value, col.DataType)
@@ -78,10 +83,15 @@ Public MustInherit Class Cell
         End Set
     End Property
 
-    Friend Shared Function ToColumnValue(value As Object, type As Type) As Object
+    ''' <summary>The value as the bound column's type; a date text in a cell formatted with the era
+    ''' (gg) is read in the Japanese calendar.</summary>
+    Private Function ToColumnValue(value As Object, type As Type) As Object
         If value Is Nothing OrElse IsDBNull(value) Then Return DBNull.Value
         If TypeOf value Is String AndAlso CStr(value) = "" Then Return DBNull.Value
         If type.IsInstanceOfType(value) Then Return value
+        If type Is GetType(Date) AndAlso TypeOf value Is String AndAlso Style IsNot Nothing AndAlso Style.Format.Contains("g") Then
+            Return Date.Parse(CStr(value), JapaneseEra)
+        End If
         Return Convert.ChangeType(value, type, CultureInfo.CurrentCulture)
     End Function
 
@@ -93,6 +103,17 @@ Public MustInherit Class Cell
     End Property
 
     Private Shared mJapaneseEra As CultureInfo
+
+    Private Shared ReadOnly Property JapaneseEra As CultureInfo
+        Get
+            If mJapaneseEra Is Nothing Then
+                Dim ci = CType(New CultureInfo("ja-JP").Clone(), CultureInfo)
+                ci.DateTimeFormat.Calendar = New JapaneseCalendar()
+                mJapaneseEra = ci
+            End If
+            Return mJapaneseEra
+        End Get
+    End Property
 
     Friend Overridable Function FormatValue(v As Object) As String
         If v Is Nothing OrElse IsDBNull(v) Then
@@ -113,12 +134,7 @@ Public MustInherit Class Cell
             End If
         End If
         If TypeOf v Is Date AndAlso fmt.Contains("g") Then
-            If mJapaneseEra Is Nothing Then
-                Dim ci = CType(New CultureInfo("ja-JP").Clone(), CultureInfo)
-                ci.DateTimeFormat.Calendar = New JapaneseCalendar()
-                mJapaneseEra = ci
-            End If
-            Return CDate(v).ToString(fmt, mJapaneseEra)
+            Return CDate(v).ToString(fmt, JapaneseEra)
         End If
         Dim f = TryCast(v, IFormattable)
         If f IsNot Nothing Then Return f.ToString(fmt, CultureInfo.CurrentCulture)
@@ -249,7 +265,8 @@ Namespace InputMan
 
         Public Property ShortcutKeys As New List(Of ShortcutDictionaryEntry)
 
-        Public Sub New(ByVal autoConvert As Boolean)
+        ''' <param name="initialization">True would make default shortcuts; the code passes False and adds its own.</param>
+        Public Sub New(ByVal initialization As Boolean)
         End Sub
     End Class
 
