@@ -7,15 +7,16 @@ Imports NPOI.HSSF.UserModel
 
 Public Class ReportTests
 
-    ' Writes a one-sheet .xls template whose cells hold the given texts ("A1", "**name", ...), in
+    ' Writes an .xls template whose cells hold the given texts ("A1" or "Sheet2!A1", then the text), in
     ' a new folder frm under the temp folder, and returns that folder in the code's "\frm\" form.
     Private Shared Function MakeTemplate(name As String, ParamArray cells() As String) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "rt" & Guid.NewGuid().ToString("N"), "frm")
         Directory.CreateDirectory(dir)
         Using book As New HSSFWorkbook()
-            Dim sheet = book.CreateSheet("Sheet1")
+            book.CreateSheet("Sheet1")
             For i As Integer = 0 To cells.Length - 1 Step 2
                 Dim ref As New NPOI.SS.Util.CellReference(cells(i))
+                Dim sheet = If(book.GetSheet(If(ref.SheetName, "Sheet1")), book.CreateSheet(ref.SheetName))
                 Dim row = If(sheet.GetRow(ref.Row), sheet.CreateRow(ref.Row))
                 row.CreateCell(ref.Col).SetCellValue(cells(i + 1))
             Next
@@ -44,5 +45,58 @@ Public Class ReportTests
             Assert.Same(report.Document, control.Document)
             Assert.Equal("A4_0501.xls", control.PrintDocumentName)
         End Using
+    End Sub
+
+    ' The report of a database table (frmDBBrowserList): column names along row 1, the rows
+    ' below, read through the OleDb stand-in from a new Apply10 catalog with its master rows.
+    <Fact>
+    Public Sub DBTableReportHoldsTheTableRowsUnderTheirColumnNames()
+        Dim dbDir As String = Path.Combine(Path.GetTempPath(), "rt" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dbDir)
+        Try
+            Aldevo.gstrFromFilePath = MakeTemplate("DBBrowser", "A1", "")
+            Dim report As AdvanceSoftware.VBReport8.Document = Nothing
+            Assert.True(New Aldevo.clsPrintDocment().PrintXls_DBTable(report, "DBBrowser", "TB_CorporateType"))
+
+            Dim sheet = report.Book.GetSheetAt(0)
+            Assert.Equal(1, report.Pages.Count)
+            Assert.Equal({"ID", "CorporateCD", "CorporateType", "ShortNM", "CorporateTypeKana"},
+                         Enumerable.Range(0, 5).Select(Function(c) sheet.GetRow(0).GetCell(c).StringCellValue))
+            Assert.Equal(1, sheet.GetRow(1).GetCell(1).NumericCellValue)
+            Assert.Equal("株式会社", sheet.GetRow(1).GetCell(2).StringCellValue)
+            Assert.Equal("（有）", sheet.GetRow(2).GetCell(3).StringCellValue)
+        Finally
+            Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Nothing)
+        End Try
+    End Sub
+
+    ' A blank form (frmFormFileList): one page per sheet Sheet1..SheetCnt, each with the row's
+    ' margins (millimetres) as its left and top page margins.
+    <Fact>
+    Public Sub FrameReportHasOnePagePerSheetWithTheFormsMargins()
+        Aldevo.gstrFromFilePath = MakeTemplate("A4_4K", "A1", "第一面", "Sheet2!A1", "第二面")
+        Aldevo.gPrtOption.blnMarginLocal = False
+        Dim docs As New DataTable()
+        For Each name As String In {"Form", "SheetCnt", "XlsMarginLeft", "XlsMarginTop"}
+            docs.Columns.Add(name)
+        Next
+        Dim row As DataRow = docs.Rows.Add("A4_4K", 2, 15, 10)
+
+        Dim report As AdvanceSoftware.VBReport8.Document = Nothing
+        Assert.True(New Aldevo.clsPrintDocment().PrintXls_Frame(report, row))
+        Assert.Equal({"第一面", "第二面"}, report.Pages.Select(Function(p) p.Sheet.GetRow(0).GetCell(0).StringCellValue))
+        For Each page In report.Pages
+            Assert.Equal(15 / 25.4, page.Sheet.GetMargin(NPOI.SS.UserModel.MarginType.LeftMargin), 6)
+            Assert.Equal(10 / 25.4, page.Sheet.GetMargin(NPOI.SS.UserModel.MarginType.TopMargin), 6)
+        Next
+    End Sub
+
+    ' Without its template the report fails through ErrorNo, and the caller's document stays as passed.
+    <Fact>
+    Public Sub MissingTemplateFailsTheReportAndLeavesTheDocument()
+        Aldevo.gstrFromFilePath = MakeTemplate("A4_0501", "A1", "")
+        Dim report As AdvanceSoftware.VBReport8.Document = Nothing
+        Assert.False(New Aldevo.clsPrintDocment().PrintXls_Mock(report, "A4_0502"))
+        Assert.Null(report)
     End Sub
 End Class
