@@ -14,6 +14,9 @@ fi
 pgrep -x cupsd >/dev/null || cupsd
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 dotnet build Aldevo.sln
+# The SQL Server stand-in's setup (registry entries and folders of the instance Apply10) and its tools on the PATH.
+mono stubs/SqlTools/bin/SqlServerSetup.exe
+export PATH="$PWD/stubs/SqlTools/bin:$PATH"
 log=$(mktemp)
 set +e
 dotnet test Aldevo.sln --no-build 2>&1 | tee "$log"
