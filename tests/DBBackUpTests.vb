@@ -1,6 +1,74 @@
 Imports System.IO
+Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
 
+' Mono keeps the registry in memory per application domain and writes it out later, so the tests read what the
+' programs wrote, and write what they read, through a domain of their own each time (unloading it writes out).
+Public Class RegistryAccess
+    Inherits MarshalByRefObject
+
+    Public Function GetValue(key As String, name As String) As Object
+        Return Registry.GetValue(key, name, Nothing)
+    End Function
+
+    Public Sub SetValue(key As String, name As String, value As Object)
+        If value IsNot Nothing Then
+            Registry.SetValue(key, name, value)
+        Else
+            Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(key.Substring("HKEY_LOCAL_MACHINE\".Length), True)
+                If k IsNot Nothing Then k.DeleteValue(name, False)
+            End Using
+        End If
+    End Sub
+
+    Public Shared Function Use(Of T)(action As Func(Of RegistryAccess, T)) As T
+        Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            Return action(CType(domain.CreateInstanceAndUnwrap(GetType(RegistryAccess).Assembly.FullName, GetType(RegistryAccess).FullName), RegistryAccess))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Function
+End Class
+
+' 004_DBBackUp with the SQL Server stand-in: SMO (stubs/Smo), bcp and sqlcmd (stubs/SqlTools/bin on the PATH of
+' the processes started here) over a catalog folder of the test's own (ALDEVO_DB_DIR), made from 003's
+' Apply10.sql. The form runs in DBBackUpDriver (tests/DBBackUpDriver), from the checkout root as README shows.
 Public Class DBBackUpTests
+    Implements IDisposable
+
+    Private Const AldevoKey As String = "HKEY_LOCAL_MACHINE\Software\Aldevo"
+    Private Shared ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly Root As String = Path.GetFullPath(Path.Combine(Bin, "..", "..", "..", ".."))
+    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "dbbackup-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Catalog As String = Path.Combine(Work, "data", "Apply10.db")
+    Private ReadOnly Saved As New Dictionary(Of String, Object)
+    Private ReadOnly Tables As New List(Of String)
+    Private ReadOnly Day As String = Now.ToString("yyyyMMdd")
+
+    Public Sub New()
+        For Each name As String In {"\Config\BackUpPath", "\ExportResult", "\importResult", "\AppVersion"}
+            Saved(name) = GetValue(AldevoKey & Path.GetDirectoryName(name), Path.GetFileName(name))
+        Next
+        Dim xml As New DBBackUp.XMLFunc.XmlFunctions
+        xml.OpenXMLDoc(Path.Combine(Bin, "BackUpTable.xml"))
+        Tables.AddRange(xml.GetFiles().Select(Function(f) f.Table))
+        Directory.CreateDirectory(Path.GetDirectoryName(Catalog))
+        Sql(File.ReadAllText(Path.Combine(Bin, "Apply10.sql")) &
+            "INSERT INTO TB_CompanyInfo (CompanyCD, CompanyNM, FormationDate, DelFlg, Shihonkin) VALUES (1, '株式会社東京建物', '2020-04-01 00:00:00', 0, 10000000);" &
+            "INSERT INTO TB_CompanyInfo (CompanyCD, CompanyNM, FormationDate, DelFlg) VALUES (2, '', NULL, 1);" &
+            "INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, OfficeNM) VALUES (1, 1, '本店');" &
+            "INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, OfficeNM) VALUES (1, 2, '大阪支店');" &
+            "DELETE FROM TB_OfficeMst WHERE OfficeCD = 1;" &
+            "INSERT INTO TB_FORTUNE (ID, BelongCompanyCD, AccountsPayablePrice) VALUES (1, 1, 1234.5);")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each pair In Saved
+            SetValue(AldevoKey & Path.GetDirectoryName(pair.Key), Path.GetFileName(pair.Key), pair.Value)
+        Next
+        Directory.Delete(Work, True)
+    End Sub
 
     <Fact>
     Public Sub XmlFunctionsReadsTheTablesOfABackUpTableFile()
@@ -22,5 +90,140 @@ Public Class DBBackUpTests
         Finally
             File.Delete(path)
         End Try
+    End Sub
+
+    ' Jobs 133 and 132: DBBackUp.exe /bg backs up every table of BackUpTable.xml to the folder BackUpPath
+    ' names, without a dialog; a second run of the day takes the next number.
+    <Fact>
+    Public Sub BackgroundRunBacksUpEveryTableIntoTheNextFolderOfTheDay()
+        SetValue(AldevoKey & "\Config", "BackUpPath", Work)
+        Run("DBBackUp.exe", "/bg")
+        Run("DBBackUp.exe", "/bg")
+        For Each folder As String In {"bk_1", "bk_2"}
+            Dim dir As String = Path.Combine(Work, "宅建業_" & Day & folder)
+            Assert.All(Tables, Sub(t) Assert.Equal(0, New FileInfo(Path.Combine(dir, t & "_err.log")).Length))
+            Dim csv As String() = File.ReadAllLines(Path.Combine(dir, "TB_CompanyInfo.csv"), Text.Encoding.GetEncoding(932))
+            Assert.Equal(2, csv.Length)
+            Assert.StartsWith("1,,,,,,,,0,,,,,,,,株式会社東京建物,,,,,,2020-04-01 00:00:00.000,,,,,,10000000.0000,", csv(0))
+            Assert.StartsWith("2,,,,,,,,1,,,,,,,," & vbNullChar & ",,,,,,,", csv(1))
+        Next
+        Assert.Equal(Tables.Last() & " Exported", GetValue(AldevoKey, "ExportResult"))
+    End Sub
+
+    ' Jobs 132 and 134: back up, change rows, restore from the backup's folder: the rows are as backed up.
+    <Fact>
+    Public Sub RestoreFromTheBackUpFolderReturnsChangedRowsToTheirBackedUpValues()
+        Dim before As List(Of String) = Snapshot()
+        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work))
+        ChangeRows()
+        Assert.Equal({"データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
+                     Run("DBBackUpDriver.exe", "cmdImport", Path.Combine(Work, "宅建業_" & Day & "bk_1")))
+        Assert.Equal(before, Snapshot())
+        Assert.Equal(Tables.Last() & " imported", GetValue(AldevoKey, "importResult"))
+    End Sub
+
+    ' Jobs 135, 136 and 137: Ctrl + double-click on the hidden label switches to the old mode, whose backup is a
+    ' .bak of the whole database; restoring it returns changed rows to their backed-up values.
+    <Fact>
+    Public Sub OldModeBackUpAndRestoreOfTheWholeDatabase()
+        Dim before As List(Of String) = Snapshot()
+        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データのバックアップが正常に終了しました。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work, "old"))
+        Dim bak As String = Directory.GetFiles(Path.Combine(Work, "宅建業_" & Day & "bk_1"), "*_Aldevo_0_054.bak").Single()
+        File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
+        ChangeRows()
+        Assert.Equal(3, Run("DBBackUpDriver.exe", "cmdImport", bak, "old").Count)
+        File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
+        Assert.Equal(before, Snapshot())
+    End Sub
+
+    ' A table that fails stops the loop there: the tables before it are backed up, none after it.
+    <Fact>
+    Public Sub AFailingTableStopsTheBackUpAtThatTable()
+        Sql("DROP TABLE [" & Tables(5) & "]")
+        Assert.Equal({Tables(5) & "テーブルのバックアップに失敗しました。|クリックスサポートセンターにお問合せください。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work))
+        Dim dir As String = Path.Combine(Work, "宅建業_" & Day & "bk_1")
+        Assert.True(File.Exists(Path.Combine(dir, Tables(4) & ".csv")))
+        Assert.NotEqual(0, New FileInfo(Path.Combine(dir, Tables(5) & "_err.log")).Length)
+        Assert.False(File.Exists(Path.Combine(dir, Tables(6) & "_formatfile.xml")))
+        Assert.Equal(Tables(4) & " Exported", GetValue(AldevoKey, "ExportResult"))
+    End Sub
+
+    ' Old mode: a .bak that SqlVerify rejects stops the restore with its message; the data stays.
+    <Fact>
+    Public Sub OldModeRestoreOfADamagedBackUpLeavesTheDatabaseAsItWas()
+        Dim bak As String = Path.Combine(Work, "damaged.bak")
+        File.WriteAllText(bak, "not a backup")
+        ChangeRows()
+        Dim before As List(Of String) = Snapshot()
+        Dim messages As List(Of String) = Run("DBBackUpDriver.exe", "cmdImport", bak, "old")
+        File.Delete(Path.Combine(BackupDirectory(), "damaged.bak"))
+        Assert.Equal(before, Snapshot())
+        Assert.Equal(2, messages.Count)
+        Assert.Contains("not a database", messages(1))
+    End Sub
+
+    ' Starts a program of the tests' output folder from the checkout root, with the stand-in's tools on the
+    ' PATH and the test's catalog folder; returns the messages DBBackUpDriver reports.
+    Private Function Run(program As String, ParamArray args As String()) As List(Of String)
+        Dim info As New ProcessStartInfo("mono", String.Join(" ", {Path.Combine(Bin, program)}.Concat(args).Select(Function(a) """" & a & """"))) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Root}
+        info.EnvironmentVariables("PATH") = Path.Combine(Root, "stubs", "SqlTools", "bin") & ":" & info.EnvironmentVariables("PATH")
+        info.EnvironmentVariables("ALDEVO_DB_DIR") = Path.GetDirectoryName(Catalog)
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using p As Process = Process.Start(info)
+            Dim lines As New List(Of String)
+            Do
+                Dim line As String = p.StandardOutput.ReadLine()
+                If line Is Nothing Then Exit Do
+                If line.StartsWith("msgbox: ") Then lines.Add(line.Substring(8))
+            Loop
+            Assert.True(p.WaitForExit(120000))
+            Return lines
+        End Using
+    End Function
+
+    Private Sub ChangeRows()
+        Sql("UPDATE TB_CompanyInfo SET CompanyNM = '変更', FormationDate = '2021-01-01 00:00:00', DelFlg = 1 WHERE CompanyCD = 1;" &
+            "DELETE FROM TB_OfficeMst;" &
+            "INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, OfficeNM) VALUES (1, 3, '追加');" &
+            "UPDATE TB_FORTUNE SET AccountsPayablePrice = NULL;")
+    End Sub
+
+    ' Every row of the tables of BackUpTable.xml, as text.
+    Private Function Snapshot() As List(Of String)
+        Dim rows As New List(Of String)
+        Using con As New SqliteConnection("Data Source=" & Catalog)
+            con.Open()
+            For Each t As String In Tables
+                Using cmd As New SqliteCommand("SELECT * FROM [" & t & "] ORDER BY 1", con), rd As SqliteDataReader = cmd.ExecuteReader()
+                    While rd.Read()
+                        rows.Add(t & ": " & String.Join(" | ", Enumerable.Range(0, rd.FieldCount).Select(Function(i) If(rd.IsDBNull(i), "NULL", Convert.ToString(rd.GetValue(i))))))
+                    End While
+                End Using
+            Next
+        End Using
+        Return rows
+    End Function
+
+    Private Sub Sql(text As String)
+        Using con As New SqliteConnection("Data Source=" & Catalog), cmd As New SqliteCommand(text, con)
+            con.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function BackupDirectory() As String
+        Return CStr(GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Microsoft SQL Server\MSSQL10_50.APPLY10\MSSQLServer", "BackupDirectory"))
+    End Function
+
+    Private Shared Function GetValue(key As String, name As String) As Object
+        Return RegistryAccess.Use(Function(r) r.GetValue(key, name))
+    End Function
+
+    Private Shared Sub SetValue(key As String, name As String, value As Object)
+        RegistryAccess.Use(Function(r)
+                               r.SetValue(key, name, value)
+                               Return True
+                           End Function)
     End Sub
 End Class

@@ -809,7 +809,7 @@ Public Class frmDBBackup
 
                 ' The log and error file names differ from the export's, so a restore never reads
                 ' an export's error file.
-                valEXE = SchemaName & TableName & " in """ & strBackupPath & TableName & ".csv""" & " -S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db & " -f """ & strBackupPath & TableName & "_formatfile.xml""" & " -t, -o """ & strBackupPath & TableName & "_input.log"", -e """ & strBackupPath & TableName & "_err_imp.log"""
+                valEXE = SchemaName & TableName & " in """ & strBackupPath & TableName & ".csv""" & " -S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db & " -f """ & strBackupPath & TableName & "_formatfile.xml""" & " -t, -o """ & strBackupPath & TableName & "_input.log"", -e """ & strBackupPath & TableName & "_err_imp.log""" & " -E"
                 ' delete文実行用Query生成
                 Dim app As New Process
                 app.StartInfo.FileName = "sqlcmd"

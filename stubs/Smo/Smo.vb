@@ -1,6 +1,6 @@
 ' Stand-in for SQL Server Management Objects: Microsoft.SqlServer.Management.Smo Server, Backup, Restore,
 ' BackupDeviceItem and the enum members 003/004 frmDBBackup use. A database is the SQL Server stand-in's
-' SQLite file of that catalog; a backup (.bak) is a whole copy of it made with VACUUM INTO, and a restore
+' SQLite file of that catalog (stubs/Data); a backup (.bak) is a whole copy of it made with VACUUM INTO, and a restore
 ' puts a verified copy in place of the catalog's file.
 Imports System.IO
 Imports Mono.Data.Sqlite
@@ -64,7 +64,7 @@ Namespace Microsoft.SqlServer.Management.Smo
         Public Property LogTruncation As BackupTruncateLogType
 
         Public Sub SqlBackup(srv As Server)
-            Dim source As String = SqlServerInstance.CatalogFile(Database)
+            Dim source As String = Path.Combine(SqlStandIn.StandInSettings.DataFolder, Database & ".db")
             If Not File.Exists(source) Then Throw New InvalidOperationException("Database '" & Database & "' does not exist.")
             For Each target As String In DeviceFiles(srv)
                 If Initialize Then File.Delete(target)
@@ -105,7 +105,7 @@ Namespace Microsoft.SqlServer.Management.Smo
         End Function
 
         Public Sub SqlRestore(srv As Server)
-            Dim target As String = SqlServerInstance.CatalogFile(Database)
+            Dim target As String = Path.Combine(SqlStandIn.StandInSettings.DataFolder, Database & ".db")
             If File.Exists(target) AndAlso Not ReplaceDatabase Then Throw New InvalidOperationException("Database '" & Database & "' already exists.")
             Dim bak As String = DeviceFiles(srv).Single()
             File.Copy(bak, target & ".restore", True)

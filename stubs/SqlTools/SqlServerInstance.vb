@@ -1,6 +1,5 @@
 ' Part of the SQL Server stand-in (SMO, bcp, sqlcmd and their setup): the one local instance, Apply10,
-' as SQL Server 2008 R2 registers it: its uninstall entry, its default backup directory and its catalogs.
-Imports System.IO
+' as SQL Server 2008 R2 registers it: its uninstall entry and its default backup directory.
 Imports Microsoft.Win32
 
 Public Module SqlServerInstance
@@ -24,9 +23,4 @@ Public Module SqlServerInstance
         Return CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\" & ServerKey, "BackupDirectory", Nothing))
     End Function
 
-    Public Function CatalogFile(catalog As String) As String
-        Dim folder As String = Environment.GetEnvironmentVariable("SQLSERVER_DATA")
-        If String.IsNullOrEmpty(folder) Then folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "sqlserver")
-        Return Path.Combine(folder, catalog & ".db")
-    End Function
 End Module

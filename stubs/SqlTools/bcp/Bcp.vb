@@ -1,13 +1,14 @@
-' Stand-in for the SQL Server bcp utility, on the SQL Server stand-in's SQLite files: the runs that
-' 004 frmDBBackup starts. "format nul -x" writes an XML format file of the table, "out" writes the rows
-' as character data (-c, code page 932) through a format file, "in" reads them back into the table.
+' Stand-in for the SQL Server bcp utility, on the SQL Server stand-in (stubs/Data, through its SqlClient): the
+' runs that 004 frmDBBackup starts. "format nul -x" writes an XML format file of the table, "out" writes the
+' rows as character data (-c, code page 932) through a format file, "in" reads them back into the table.
 ' Options: -c, -x, -f format file, -t field terminator, -S server, -U, -P, -d catalog, -o output file,
 ' -e error file, -E keep identity values. As bcp, an empty field is NULL and a NUL character is ''.
+Imports System.Data.Common
+Imports System.Data.SqlClient
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
 Imports System.Xml
-Imports Mono.Data.Sqlite
 
 Module Bcp
     Private ReadOnly Ansi As Encoding = Encoding.GetEncoding(932)
@@ -37,13 +38,11 @@ Module Bcp
         If opt.ContainsKey("e") Then File.WriteAllText(opt("e"), "")
         Try
             If Not SqlServerInstance.IsThisMachine(opt("S")) Then Throw New IOException("Unable to connect to server " & opt("S") & ".")
-            Dim catalog As String = SqlServerInstance.CatalogFile(opt("d"))
-            If Not File.Exists(catalog) Then Throw New IOException("Cannot open database """ & opt("d") & """ requested by the login.")
             Dim table As String = args(0).Split("."c).Last().Trim("["c, "]"c)
-            Using con As New SqliteConnection("Data Source=" & catalog)
+            Using con As New SqlConnection("Data Source=" & opt("S") & ";Initial Catalog=" & opt("d"))
                 con.Open()
-                Dim columns As List(Of Field) = TableColumns(con, table, If(opt.ContainsKey("t"), opt("t"), "\t"))
-                If columns.Count = 0 Then Throw New InvalidDataException("Invalid object name '" & args(0) & "'.")
+                If Not con.Schema().ContainsKey(table) Then Throw New InvalidDataException("Invalid object name '" & args(0) & "'.")
+                Dim columns As List(Of Field) = TableColumns(con.Schema()(table), If(opt.ContainsKey("t"), opt("t"), "\t"))
                 If args(1) <> "format" Then log.WriteLine("Starting copy...")
                 Select Case args(1)
                     Case "format"
@@ -65,20 +64,11 @@ Module Bcp
         End Try
     End Function
 
-    ' The table's columns with their SQL Server types; an INTEGER PRIMARY KEY is the identity column.
-    Private Function TableColumns(con As SqliteConnection, table As String, terminator As String) As List(Of Field)
-        Dim result As New List(Of Field)
-        Using cmd As New SqliteCommand("SELECT name, type, pk FROM pragma_table_info(@table)", con)
-            cmd.Parameters.AddWithValue("@table", table)
-            Using rd As SqliteDataReader = cmd.ExecuteReader()
-                While rd.Read()
-                    Dim type As String = rd.GetString(1).ToUpperInvariant()
-                    result.Add(New Field With {.Name = rd.GetString(0), .SqlType = SqlType(type), .Identity = type = "INTEGER" AndAlso rd.GetInt64(2) = 1,
-                                               .Terminator = terminator})
-                End While
-            End Using
-        End Using
-        If result.Count > 0 Then result.Last().Terminator = "\r\n"
+    ' The table's columns with their SQL Server types, the last one ending the row.
+    Private Function TableColumns(table As SqlStandIn.TableInfo, terminator As String) As List(Of Field)
+        Dim result As List(Of Field) = table.Columns.Select(Function(c) New Field With {.Name = c, .SqlType = SqlType(table.Types(c).ToUpperInvariant()),
+                                                                                        .Identity = c = table.Identity, .Terminator = terminator}).ToList()
+        result.Last().Terminator = "\r\n"
         Return result
     End Function
 
@@ -140,10 +130,10 @@ Module Bcp
         Return result
     End Function
 
-    Private Function CopyOut(con As SqliteConnection, table As String, fields As List(Of Field), path As String) As Integer
+    Private Function CopyOut(con As SqlConnection, table As String, fields As List(Of Field), path As String) As Integer
         Dim rows As Integer = 0
-        Using cmd As New SqliteCommand("SELECT " & String.Join(", ", fields.Select(Function(f) "[" & f.Name & "]")) & " FROM [" & table & "]", con),
-              rd As SqliteDataReader = cmd.ExecuteReader(),
+        Using cmd As New SqlCommand("SELECT " & String.Join(", ", fields.Select(Function(f) "[" & f.Name & "]")) & " FROM [" & table & "]", con),
+              rd As DbDataReader = cmd.ExecuteReader(),
               w As New StreamWriter(path, False, Ansi)
             While rd.Read()
                 For i As Integer = 0 To fields.Count - 1
@@ -165,13 +155,14 @@ Module Bcp
         Return Convert.ToString(value, Inv)
     End Function
 
-    Private Function CopyIn(con As SqliteConnection, table As String, fields As List(Of Field), path As String, keepIdentity As Boolean) As Integer
+    ' Each field goes to its column as text, NULL or '', converted to the column's type as the server does.
+    Private Function CopyIn(con As SqlConnection, table As String, fields As List(Of Field), path As String, keepIdentity As Boolean) As Integer
         Dim text As String = File.ReadAllText(path, Ansi)
         Dim targets As List(Of Field) = fields.Where(Function(f) keepIdentity OrElse Not f.Identity).ToList()
         Dim rows As Integer = 0
-        Using tran As SqliteTransaction = con.BeginTransaction(),
-              cmd As New SqliteCommand("INSERT INTO [" & table & "] (" & String.Join(", ", targets.Select(Function(f) "[" & f.Name & "]")) & ") VALUES (" &
-                                       String.Join(", ", targets.Select(Function(f, i) "@p" & i)) & ")", con, tran)
+        Using tran As SqlTransaction = con.BeginTransaction(),
+              cmd As New SqlCommand("INSERT INTO [" & table & "] (" & String.Join(", ", targets.Select(Function(f) "[" & f.Name & "]")) & ") VALUES (" &
+                                    String.Join(", ", targets.Select(Function(f, i) "@p" & i)) & ")", con, tran)
             Dim pos As Integer = 0
             While pos < text.Length
                 Dim values As New Dictionary(Of Field, String)
@@ -183,7 +174,8 @@ Module Bcp
                 Next
                 cmd.Parameters.Clear()
                 For i As Integer = 0 To targets.Count - 1
-                    cmd.Parameters.AddWithValue("@p" & i, ParseValue(values(targets(i)), targets(i).SqlType, rows + 1))
+                    Dim value As String = values(targets(i))
+                    cmd.Parameters.Add(New SqlParameter("@p" & i, If(value = "", DBNull.Value, If(value = vbNullChar, "", CObj(value)))))
                 Next
                 cmd.ExecuteNonQuery()
                 rows += 1
@@ -191,22 +183,5 @@ Module Bcp
             tran.Commit()
         End Using
         Return rows
-    End Function
-
-    Private Function ParseValue(text As String, sqlType As String, row As Integer) As Object
-        If text = "" Then Return DBNull.Value
-        If text = vbNullChar Then Return ""
-        Try
-            Select Case sqlType
-                Case "SQLINT", "SQLBIGINT", "SQLSMALLINT", "SQLTINYINT" : Return Long.Parse(text, Inv)
-                Case "SQLBIT" : Return text <> "0"
-                Case "SQLDATETIME" : Return DateTime.Parse(text, Inv)
-                Case "SQLMONEY", "SQLDECIMAL" : Return Decimal.Parse(text, NumberStyles.Float, Inv)
-                Case "SQLFLT8" : Return Double.Parse(text, Inv)
-                Case Else : Return text
-            End Select
-        Catch ex As FormatException
-            Throw New InvalidDataException("Row " & row & ": Invalid character value for cast specification (" & sqlType & "): " & text)
-        End Try
     End Function
 End Module

@@ -1,0 +1,58 @@
+' Test driver of 004_DBBackUp, started by tests/DBBackUpTests.vb: shows frmDBBackup as DBBackUp.exe does, in a
+' process whose Application.StartupPath holds DBBackUp.exe and its BackUpTable.xml, presses one button and
+' answers what that opens as a user would: the folder or .bak to pick, Yes to the switch to old mode, No to
+' the version-up offer, OK to every other message. Each message goes to stdout as a line "msgbox: <text>",
+' its line breaks as |.
+' Arguments: the button (cmdBackup or cmdImport), the folder or file to pick, and "old" to switch to the old
+' mode first by Ctrl + double-click on lblHidden (xdotool; near its top, as Mono shows the form's bottom cut off).
+Imports System.Reflection
+Imports System.Threading
+
+Module DBBackUpDriver
+    Sub Main(args As String())
+        Dim frm As New DBBackUp.frmDBBackup
+        AddHandler frm.Shown,
+            Sub()
+                Using Answering(frm, args(1))
+                    If args.Length > 2 Then
+                        Dim label As Control = frm.Controls("lblHidden")
+                        Using xdo As Process = Process.Start("xdotool", "mousemove --window " & label.Handle.ToInt64() & " " & label.Width \ 2 & " 5 keydown ctrl click --repeat 2 --delay 100 1 keyup ctrl")
+                            Do Until xdo.HasExited
+                                Application.DoEvents()
+                                Thread.Sleep(20)
+                            Loop
+                        End Using
+                        Application.DoEvents()
+                    End If
+                    CType(frm.Controls(args(0)), Button).PerformClick()
+                End Using
+                frm.Close()
+            End Sub
+        Application.Run(frm)
+    End Sub
+
+    Private Function Answering(frm As Form, pick As String) As IDisposable
+        Dim done As New HashSet(Of Form)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                For Each dlg As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot frm AndAlso Not done.Contains(f)).ToList()
+                    done.Add(dlg)
+                    Dim owner As Object = dlg.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(dlg)
+                    If TypeOf owner Is FolderBrowserDialog Then
+                        CType(owner, FolderBrowserDialog).SelectedPath = pick
+                        dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                    ElseIf TypeOf owner Is OpenFileDialog Then
+                        dlg.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "*.bak").Text = pick
+                        dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                    Else
+                        Dim text As String = CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg))
+                        Console.WriteLine("msgbox: " & text.Replace(vbCrLf, "|"))
+                        dlg.DialogResult = If(text.Contains("旧形式"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Return timer
+    End Function
+End Module
