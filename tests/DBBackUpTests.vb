@@ -97,8 +97,8 @@ Public Class DBBackUpTests
     <Fact>
     Public Sub BackgroundRunBacksUpEveryTableIntoTheNextFolderOfTheDay()
         SetValue(AldevoKey & "\Config", "BackUpPath", Work)
-        Run("DBBackUp.exe", "/bg")
-        Run("DBBackUp.exe", "/bg")
+        Run(Root, "DBBackUp.exe", "/bg")
+        Run(Root, "DBBackUp.exe", "/bg")
         For Each folder As String In {"bk_1", "bk_2"}
             Dim dir As String = Path.Combine(Work, "宅建業_" & Day & folder)
             Assert.All(Tables, Sub(t) Assert.Equal(0, New FileInfo(Path.Combine(dir, t & "_err.log")).Length))
@@ -114,10 +114,10 @@ Public Class DBBackUpTests
     <Fact>
     Public Sub RestoreFromTheBackUpFolderReturnsChangedRowsToTheirBackedUpValues()
         Dim before As List(Of String) = Snapshot()
-        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work))
+        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work))
         ChangeRows()
         Assert.Equal({"データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
-                     Run("DBBackUpDriver.exe", "cmdImport", Path.Combine(Work, "宅建業_" & Day & "bk_1")))
+                     Run(Root, "DBBackUpDriver.exe", "cmdImport", Path.Combine(Work, "宅建業_" & Day & "bk_1")))
         Assert.Equal(before, Snapshot())
         Assert.Equal(Tables.Last() & " imported", GetValue(AldevoKey, "importResult"))
     End Sub
@@ -127,11 +127,11 @@ Public Class DBBackUpTests
     <Fact>
     Public Sub OldModeBackUpAndRestoreOfTheWholeDatabase()
         Dim before As List(Of String) = Snapshot()
-        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データのバックアップが正常に終了しました。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work, "old"))
+        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work, "old"))
         Dim bak As String = Directory.GetFiles(Path.Combine(Work, "宅建業_" & Day & "bk_1"), "*_Aldevo_0_054.bak").Single()
         File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
         ChangeRows()
-        Assert.Equal(3, Run("DBBackUpDriver.exe", "cmdImport", bak, "old").Count)
+        Assert.Equal(3, Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "old").Count)
         File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
         Assert.Equal(before, Snapshot())
     End Sub
@@ -140,7 +140,7 @@ Public Class DBBackUpTests
     <Fact>
     Public Sub AFailingTableStopsTheBackUpAtThatTable()
         Sql("DROP TABLE [" & Tables(5) & "]")
-        Assert.Equal({Tables(5) & "テーブルのバックアップに失敗しました。|クリックスサポートセンターにお問合せください。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work))
+        Assert.Equal({Tables(5) & "テーブルのバックアップに失敗しました。|クリックスサポートセンターにお問合せください。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work))
         Dim dir As String = Path.Combine(Work, "宅建業_" & Day & "bk_1")
         Assert.True(File.Exists(Path.Combine(dir, Tables(4) & ".csv")))
         Assert.NotEqual(0, New FileInfo(Path.Combine(dir, Tables(5) & "_err.log")).Length)
@@ -155,18 +155,26 @@ Public Class DBBackUpTests
         File.WriteAllText(bak, "not a backup")
         ChangeRows()
         Dim before As List(Of String) = Snapshot()
-        Dim messages As List(Of String) = Run("DBBackUpDriver.exe", "cmdImport", bak, "old")
+        Dim messages As List(Of String) = Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "old")
         File.Delete(Path.Combine(BackupDirectory(), "damaged.bak"))
         Assert.Equal(before, Snapshot())
         Assert.Equal(2, messages.Count)
         Assert.Contains("not a database", messages(1))
     End Sub
 
-    ' Starts a program of the tests' output folder from the checkout root, with the stand-in's tools on the
-    ' PATH and the test's catalog folder; returns the messages DBBackUpDriver reports.
-    Private Function Run(program As String, ParamArray args As String()) As List(Of String)
+    ' Started elsewhere than where SqlServerSetup made SQL Server's DATA folder, InstallCheck finds SQL Server
+    ' not installed: the buttons stay disabled and a click backs up nothing.
+    <Fact>
+    Public Sub WithoutTheDataFolderTheButtonsStayDisabled()
+        Assert.Empty(Run(Work, "DBBackUpDriver.exe", "cmdBackup", Work))
+        Assert.False(Directory.Exists(Path.Combine(Work, "宅建業_" & Day & "bk_1")))
+    End Sub
+
+    ' Starts a program of the tests' output folder in the folder given, with the stand-in's tools on the PATH
+    ' and the test's catalog folder; returns the messages DBBackUpDriver reports.
+    Private Function Run(from As String, program As String, ParamArray args As String()) As List(Of String)
         Dim info As New ProcessStartInfo("mono", String.Join(" ", {Path.Combine(Bin, program)}.Concat(args).Select(Function(a) """" & a & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Root}
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = from}
         info.EnvironmentVariables("PATH") = Path.Combine(Root, "stubs", "SqlTools", "bin") & ":" & info.EnvironmentVariables("PATH")
         info.EnvironmentVariables("ALDEVO_DB_DIR") = Path.GetDirectoryName(Catalog)
         info.EnvironmentVariables("MONO_IOMAP") = "all"
