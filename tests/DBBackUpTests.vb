@@ -123,15 +123,19 @@ Public Class DBBackUpTests
     End Sub
 
     ' Jobs 135, 136 and 137: Ctrl + double-click on the hidden label switches to the old mode, whose backup is a
-    ' .bak of the whole database; restoring it returns changed rows to their backed-up values.
+    ' .bak of the whole database (tables outside BackUpTable.xml too); restoring it returns changed rows to their
+    ' backed-up values.
     <Fact>
     Public Sub OldModeBackUpAndRestoreOfTheWholeDatabase()
+        Tables.Add("T_PrefMst")
         Dim before As List(Of String) = Snapshot()
         Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work, "old"))
         Dim bak As String = Directory.GetFiles(Path.Combine(Work, "宅建業_" & Day & "bk_1"), "*_Aldevo_0_054.bak").Single()
         File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
         ChangeRows()
-        Assert.Equal(3, Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "old").Count)
+        Sql("UPDATE T_PrefMst SET GovernorNM = '変更'")
+        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
+                     Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "old"))
         File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
         Assert.Equal(before, Snapshot())
     End Sub
@@ -197,7 +201,7 @@ Public Class DBBackUpTests
             "UPDATE TB_FORTUNE SET AccountsPayablePrice = NULL;")
     End Sub
 
-    ' Every row of the tables of BackUpTable.xml, as text.
+    ' Every row of the tables in Tables, as text.
     Private Function Snapshot() As List(Of String)
         Dim rows As New List(Of String)
         Using con As New SqliteConnection("Data Source=" & Catalog)
