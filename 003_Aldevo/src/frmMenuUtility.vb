@@ -21,7 +21,7 @@ Public Class frmMenuUtility
             Call Me.Show()
 
         Catch ex As Exception
-            Call gErrMsg("frmMenuUtility - cmdApply2Conv_Click", ex.StackTrace, errResumeNext, "")
+            Call gErrMsg("frmMenuUtility - cmdApply2Conv_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
 
     End Sub
@@ -36,7 +36,7 @@ Public Class frmMenuUtility
             Call OBJ.Dispose()
             Call Me.Show()
         Catch ex As Exception
-            Call gErrMsg("frmMenuUtility - cmdDBBrowser_Click", ex.StackTrace, errResumeNext, "")
+            Call gErrMsg("frmMenuUtility - cmdDBBrowser_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
     End Sub
 
@@ -52,7 +52,7 @@ Public Class frmMenuUtility
             Call Me.Show()
 
         Catch ex As Exception
-            Call gErrMsg("frmMenuUtility - cmdFormFileList_Click", ex.StackTrace, errResumeNext, "")
+            Call gErrMsg("frmMenuUtility - cmdFormFileList_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
 
     End Sub
@@ -66,7 +66,7 @@ Public Class frmMenuUtility
             Call OBJ.Dispose()
             Call Me.Show()
         Catch ex As Exception
-            Call gErrMsg("frmMenuUtility - cmdMdbCov_Click", ex.StackTrace, errResumeNext, "")
+            Call gErrMsg("frmMenuUtility - cmdMdbCov_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
     End Sub
 
@@ -88,7 +88,7 @@ Public Class frmMenuUtility
                 Call Me.Show()
             End Using
         Catch ex As Exception
-            Call gErrMsg("frmMenuUtility - cmdRequestList_Click", ex.StackTrace, errResumeNext, "")
+            Call gErrMsg("frmMenuUtility - cmdRequestList_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
     End Sub
 

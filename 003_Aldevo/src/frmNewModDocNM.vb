@@ -107,7 +107,7 @@ Public Class frmNewModDocNM
             Me.Close()
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - frmNewModDocNM_Load"
-            gErrMsg(conProcName, ex.StackTrace, errStop, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
             Me.Close()
         End Try
     End Sub
@@ -128,7 +128,7 @@ Public Class frmNewModDocNM
             End If
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - frmNewModDocNM_KeyDown"
-            gErrMsg(conProcName, ex.StackTrace, errResumeNext, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
     End Sub
     Private Sub txtModDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtModDate.Click
@@ -155,13 +155,13 @@ Public Class frmNewModDocNM
             End If
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
-            gErrMsg(conProcName, ex.StackTrace, errResumeNext, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
     End Sub
     Private Sub cmdClose_Click(ByVal sender As System.Object, _
                           ByVal e As System.EventArgs) Handles cmdClose.Click
 
-        If gMsgbox(msgQuestion, gstrCancelClose, gstrCancelCloseTitle) Then
+        If gMsgbox(enmMsgbox.msgQuestion, gstrCancelClose, gstrCancelCloseTitle) Then
             Me.Close()
         End If
     End Sub
@@ -181,7 +181,7 @@ Public Class frmNewModDocNM
                         daAdapter.Fill(mds)
                     Catch ex As Exception
                         Const conProcName As String = "frmNewModDocNM - Set_SubData"
-                        gErrMsg(conProcName, ex.StackTrace, errStop, "")
+                        gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
                         Throw New GroupCodeException
                     End Try
                 End Using
@@ -196,7 +196,7 @@ Public Class frmNewModDocNM
             End If
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - Set_SubData"
-            gErrMsg(conProcName, ex.StackTrace, errStop, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
             Throw New NewModDocNMException
         End Try
     End Sub
@@ -341,7 +341,7 @@ Public Class frmNewModDocNM
 
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - Set_Combo_StaffMst"
-            gErrMsg(conProcName, ex.StackTrace, errStop, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
             Throw New NewModDocNMException
         Finally
             ' The connection is disposed whether the load succeeded or threw.
@@ -388,7 +388,7 @@ Public Class frmNewModDocNM
             End Using
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - Set_OldExecutive"
-            gErrMsg(conProcName, ex.StackTrace, errStop, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
             Throw New NewModDocNMException
         End Try
     End Function
@@ -545,10 +545,10 @@ Public Class frmNewModDocNM
                     Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
                     gErrMsg(conProcName _
                         , gstrDBConcurrencyException & vbCrLf & exDB.StackTrace _
-                        , errStop, "")
+                        , enmErrMsg.errStop, "")
                 Catch ex As Exception
                     Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
-                    gErrMsg(conProcName, ex.StackTrace, errStop, "")
+                    gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
                 End Try
             End If
 
@@ -575,10 +575,10 @@ Public Class frmNewModDocNM
                     Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
                     gErrMsg(conProcName _
                         , gstrDBConcurrencyException & vbCrLf & exDB.StackTrace _
-                        , errStop, "")
+                        , enmErrMsg.errStop, "")
                 Catch ex As Exception
                     Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
-                    gErrMsg(conProcName, ex.StackTrace, errStop, "")
+                    gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
                 End Try
             End If
             ' Reached after both saves, including after a reported error, so the dialog closes in
@@ -587,7 +587,7 @@ Public Class frmNewModDocNM
 
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - entryExec"
-            gErrMsg(conProcName, ex.StackTrace, errResumeNext, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
 
     End Sub
@@ -621,7 +621,7 @@ Public Class frmNewModDocNM
 
         Catch ex As Exception
             Const conProcName As String = "frmNewModDocNM - Go_FormStaffMstSearch"
-            gErrMsg(conProcName, ex.StackTrace, errResumeNext, "")
+            gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
     End Sub
 
@@ -685,7 +685,7 @@ Public Class frmNewModDocNM
             Catch ex As Exception
                 Const conProcName As String = "frmNewModDocSubExecutive - cmbExecutiveStaffCD_SelectedIndexChanged"
 
-                gErrMsg(conProcName, ex.StackTrace, errStop, "")
+                gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
                 Throw New GroupCodeException
 
             Finally

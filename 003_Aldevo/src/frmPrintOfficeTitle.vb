@@ -115,7 +115,7 @@ Public Class frmPrintOfficeTitle
             Close()
 
         Catch ex As Exception
-            Call gErrMsg("frmPrintOfficeTitle - frmCity_Load", ex.StackTrace, errStop)
+            Call gErrMsg("frmPrintOfficeTitle - frmCity_Load", ex.StackTrace, enmErrMsg.errStop)
             Close()
 
         End Try
@@ -149,7 +149,7 @@ Public Class frmPrintOfficeTitle
             End If
 
         Catch ex As Exception
-            Call gErrMsg("frmPrintOfficeTitle - Set_AllData", ex.StackTrace, errStop)
+            Call gErrMsg("frmPrintOfficeTitle - Set_AllData", ex.StackTrace, enmErrMsg.errStop)
             ' The message is already shown, so a bare exception tells the caller to stop.
             Throw New PrintOfficeTitleException
 
@@ -198,7 +198,7 @@ Public Class frmPrintOfficeTitle
             Close()
 
         Catch ex As Exception
-            Call gErrMsg("frmPrintOfficeTitle - Set_AllData", ex.StackTrace, errStop)
+            Call gErrMsg("frmPrintOfficeTitle - Set_AllData", ex.StackTrace, enmErrMsg.errStop)
             Throw New PrintOfficeTitleException
 
         End Try
@@ -214,7 +214,7 @@ Public Class frmPrintOfficeTitle
                 SendKeys.Send(vbTab)
             End If
         Catch ex As PrintOfficeTitleException
-            Call gErrMsg("frmPrintOfficeTitle - frmPrintOfficeTitle_KeyDown", ex.StackTrace, errResumeNext)
+            Call gErrMsg("frmPrintOfficeTitle - frmPrintOfficeTitle_KeyDown", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 
@@ -222,7 +222,7 @@ Public Class frmPrintOfficeTitle
         Try
             Call Set_PrintData()
         Catch ex As PrintOfficeTitleException
-            Call gErrMsg("frmPrintOfficeTitle - cmdPrint_Click", ex.StackTrace, errStop)
+            Call gErrMsg("frmPrintOfficeTitle - cmdPrint_Click", ex.StackTrace, enmErrMsg.errStop)
         End Try
     End Sub
 
@@ -258,7 +258,7 @@ Public Class frmPrintOfficeTitle
             Call Set_AllData()
 
         Catch ex As PrintOfficeTitleException
-            Call gErrMsg("frmPrintOfficeTitle - cmdOfficeMst_Click", ex.StackTrace, errResumeNext)
+            Call gErrMsg("frmPrintOfficeTitle - cmdOfficeMst_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 
@@ -269,7 +269,7 @@ Public Class frmPrintOfficeTitle
                 dgvOffice.Rows(intRow).Cells("chkPrint").Value = True
             Next
         Catch ex As PrintOfficeTitleException
-            Call gErrMsg("frmPrintOfficeTitle - btnAllPrint_Click", ex.StackTrace, errResumeNext)
+            Call gErrMsg("frmPrintOfficeTitle - btnAllPrint_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 
@@ -281,7 +281,7 @@ Public Class frmPrintOfficeTitle
             Next
 
         Catch ex As PrintOfficeTitleException
-            Call gErrMsg("frmPrintOfficeTitle - btnNoPrint_Click", ex.StackTrace, errResumeNext)
+            Call gErrMsg("frmPrintOfficeTitle - btnNoPrint_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 
@@ -302,7 +302,7 @@ Public Class frmPrintOfficeTitle
             End If
 
         Catch ex As PrintOfficeTitleException
-            Call gErrMsg("frmPrintOfficeTitle - dgvCity_CellClick", ex.StackTrace, errResumeNext)
+            Call gErrMsg("frmPrintOfficeTitle - dgvCity_CellClick", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 

@@ -53,7 +53,7 @@ Public Class frmProxyTextMstList
         Catch ex As ProxyTextMstListException
             Me.Close()
         Catch ex As Exception
-            gErrMsg("frmProxyTextMstList - frmProxyTextMstList_Load", ex.StackTrace, errStop)
+            gErrMsg("frmProxyTextMstList - frmProxyTextMstList_Load", ex.StackTrace, enmErrMsg.errStop)
             Me.Close()
         End Try
 
@@ -68,7 +68,7 @@ Public Class frmProxyTextMstList
                 SendKeys.Send(vbTab)
             End If
         Catch ex As Exception
-            gErrMsg("frmProxyTextMstList - frmProxyTextMstList_KeyDown", ex.StackTrace, errResumeNext)
+            gErrMsg("frmProxyTextMstList - frmProxyTextMstList_KeyDown", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 
@@ -103,7 +103,7 @@ Public Class frmProxyTextMstList
 
         ' Same guard as for Edit, since Delete_Data reads CurrentRow.
         If dgvList.RowCount > 0 Then
-            If (gMsgbox(msgQuestion, gstrDelete) = True) Then
+            If (gMsgbox(enmMsgbox.msgQuestion, gstrDelete) = True) Then
                 Delete_Data()
             End If
         End If
@@ -170,7 +170,7 @@ Public Class frmProxyTextMstList
 
         Catch ex As ProxyTextMstListException
         Catch ex As Exception
-            gErrMsg("frmProxyTextMstList - Go_Form", ex.StackTrace, errResumeNext)
+            gErrMsg("frmProxyTextMstList - Go_Form", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
 
     End Sub
@@ -201,7 +201,7 @@ Public Class frmProxyTextMstList
         Catch ex As Exception
             ' While the form is still loading the error is reported as errStop; after mblnLoad is
             ' cleared it is errResumeNext.
-            gErrMsg("frmProxyTextMstList - Set_AllData", ex.StackTrace, IIf(mblnLoad, errStop, errResumeNext))
+            gErrMsg("frmProxyTextMstList - Set_AllData", ex.StackTrace, IIf(mblnLoad, enmErrMsg.errStop, enmErrMsg.errResumeNext))
             ' The error has already been shown by gErrMsg, so this exception only stops the
             ' caller: Load closes the form and Go_Form ignores it.
             Throw New ProxyTextMstListException
@@ -244,7 +244,7 @@ Public Class frmProxyTextMstList
             End If
 
         Catch ex As Exception
-            gErrMsg("frmProxyTextMstList - Set_SelectDataGridView", ex.StackTrace, errResumeNext)
+            gErrMsg("frmProxyTextMstList - Set_SelectDataGridView", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
 
     End Sub
@@ -267,7 +267,7 @@ Public Class frmProxyTextMstList
             Call Set_AllData()
 
         Catch ex As Exception
-            gErrMsg("frmProxyTextMstList - Delete_Data", ex.StackTrace, errResumeNext)
+            gErrMsg("frmProxyTextMstList - Delete_Data", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
 
     End Sub
@@ -278,7 +278,7 @@ Public Class frmProxyTextMstList
     '***************************************************************************
     Private Sub cmdReadMst_Click(sender As Object, e As EventArgs) Handles cmdReadMst.Click
         Try
-            If gMsgbox(msgQuestion, "登録Ｎｏ１０の委任状文章マスタの再読込み（改行位置調整）を行います。" & vbCrLf &
+            If gMsgbox(enmMsgbox.msgQuestion, "登録Ｎｏ１０の委任状文章マスタの再読込み（改行位置調整）を行います。" & vbCrLf &
                    "よろしいですか？", "マスタ更新確認") = True Then
 
                 ' One element holding the whole text; vbCrLf fixes the line breaks, and the
@@ -306,12 +306,12 @@ Public Class frmProxyTextMstList
                     mclsCP.Exec_SQL("UPDATE TB_ProxyTextMst SET ProxyText = '" & strProxyText(i) & "' WHERE ProxyTextCD = " & CStr(i + 10))
                 Next
 
-                gMsgbox(msgInfo, "登録Ｎｏ１０の委任状文章マスタの再読込み（改行位置調整）が完了しました。", "マスタ更新完了")
+                gMsgbox(enmMsgbox.msgInfo, "登録Ｎｏ１０の委任状文章マスタの再読込み（改行位置調整）が完了しました。", "マスタ更新完了")
 
             End If
 
         Catch ex As Exception
-            gErrMsg("frmProxyTextMstList - cmdReadMst_Click", ex.StackTrace, errResumeNext)
+            gErrMsg("frmProxyTextMstList - cmdReadMst_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
     End Sub
 
