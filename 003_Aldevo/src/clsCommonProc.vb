@@ -392,9 +392,12 @@ Partial Public Class clsCommonProc
 
 #Region "住所"
 
-    ''' <summary>郵便番号（sender の Text）の住所を Address.mdb から引き、txtAddress に入れる</summary>
+    ''' <summary>
+    ''' 郵便番号（sender の Text、123-4567）の住所を Address.mdb から引き、txtAddress に入れる。
+    ''' Address.mdb の郵便番号はハイフンなしの 7 桁なので、ハイフンを除いて引く。
+    ''' </summary>
     Public Sub Set_ZipAddress(ByVal sender As Object, ByVal txtAddress As TextBox, ByRef strBefZip As String)
-        Dim strAddress As String = gstrLoadAddressFromMDB(sender.Text)
+        Dim strAddress As String = gstrLoadAddressFromMDB(Replace(sender.Text, "-", ""))
         If strAddress <> String.Empty Then
             txtAddress.Text = strAddress
             strBefZip = sender.Text
@@ -407,7 +410,7 @@ Partial Public Class clsCommonProc
     ''' </summary>
     Public Sub Set_ZipAddress3(ByVal sender As Object, ByVal txtCityCD As TextBox, ByRef strSearchWord As String,
                                ByRef strCityCode As String, ByRef strAddress As String)
-        strSearchWord = gstrLoadAddressFromMDB2(sender.Text, strCityCode, strAddress)
+        strSearchWord = gstrLoadAddressFromMDB2(Replace(sender.Text, "-", ""), strCityCode, strAddress)
     End Sub
 
 #End Region
