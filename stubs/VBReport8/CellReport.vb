@@ -183,17 +183,9 @@ Namespace AdvanceSoftware.VBReport8
             End If
             Dim page As New ReportPage
             page.Sheet = Book.CloneSheet(index)
+            ' The template's print area, if it has one; otherwise the cells used once the page is filled (Report.End).
             Dim area As String = Book.GetPrintArea(index)
-            If Not String.IsNullOrEmpty(area) Then
-                page.Area = CellRangeAddress.ValueOf(area.Split(","c)(0).Split("!"c).Last().Replace("$", ""))
-            Else
-                Dim lastCol As Integer = 0
-                For r As Integer = 0 To page.Sheet.LastRowNum
-                    Dim row As IRow = page.Sheet.GetRow(r)
-                    If row IsNot Nothing Then lastCol = Math.Max(lastCol, row.LastCellNum - 1)
-                Next
-                page.Area = New CellRangeAddress(0, Math.Max(page.Sheet.LastRowNum, 0), 0, Math.Max(lastCol, 0))
-            End If
+            If Not String.IsNullOrEmpty(area) Then page.Area = CellRangeAddress.ValueOf(area.Split(","c)(0).Split("!"c).Last().Replace("$", ""))
             For Each row As IRow In page.Sheet
                 For Each c As ICell In row
                     If c.CellType = CellType.String AndAlso c.StringCellValue.StartsWith("**") Then
@@ -226,6 +218,13 @@ Namespace AdvanceSoftware.VBReport8
                 If Not Pages.Exists(Function(p) p.Sheet Is s) Then Book.RemoveSheetAt(i)
             Next
             For Each p As ReportPage In Pages
+                If p.Area Is Nothing Then
+                    Dim lastCol As Integer = 0
+                    For Each row As IRow In p.Sheet
+                        lastCol = Math.Max(lastCol, row.LastCellNum - 1)
+                    Next
+                    p.Area = New CellRangeAddress(0, Math.Max(p.Sheet.LastRowNum, 0), 0, lastCol)
+                End If
                 Book.SetPrintArea(Book.GetSheetIndex(p.Sheet), p.Area.FormatAsString())
             Next
             mDocument = New Document(FileName, Book, Pages)
