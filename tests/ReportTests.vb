@@ -1,5 +1,6 @@
 Imports System.IO
 Imports AdvanceSoftware.VBReport8
+Imports Mono.Data.Sqlite
 Imports NPOI.HSSF.UserModel
 
 ' Windows Forms under Mono must not build forms on two threads at once, so test classes run one after another.
@@ -98,5 +99,50 @@ Public Class ReportTests
         Dim report As AdvanceSoftware.VBReport8.Document = Nothing
         Assert.False(New Aldevo.clsPrintDocment().PrintXls_Mock(report, "A4_0502"))
         Assert.Null(report)
+    End Sub
+
+    ' The apology (始末書, E01) as the 68 PrintXls functions work: its TB_Apology row lands in the
+    ' template's "**" marker cells, the date in era form, and a governor's office strikes out the
+    ' bureau lines (four lines drawn).
+    <Fact>
+    Public Sub ApologyReportFillsItsMarkersFromItsDatabaseRow()
+        Dim dbDir As String = Path.Combine(Path.GetTempPath(), "rt" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dbDir)
+        Try
+            Aldevo.gstrFromFilePath = MakeTemplate("E01", "H3", "**提出日_元号", "I3", "**提出日_年", "J3", "**提出日_月", "K3", "**提出日_日",
+                                                   "A5", "**知事", "A6", "**地方整備局長", "C8", "**所在地", "C9", "**商号又は名称",
+                                                   "C10", "**役職", "E10", "**代表氏名", "A13", "**内容")
+            Using app As New Aldevo.clsApplication
+                app.GetTBDocData("E01")
+            End Using
+            Using con As New SqliteConnection("Data Source=" & Path.Combine(dbDir, "Apply10.db"))
+                con.Open()
+                Using cmd As New SqliteCommand("INSERT INTO TB_Apology (ID, Date, Licensee, Sentence, TRN, DaihyouExecutive, Name) VALUES (@ID, @Date, @Licensee, @Sentence, @TRN, @Exec, @Name)", con)
+                    cmd.Parameters.AddWithValue("@ID", 7)
+                    cmd.Parameters.AddWithValue("@Date", New DateTime(2024, 5, 1))
+                    cmd.Parameters.AddWithValue("@Licensee", "東京都知事")
+                    cmd.Parameters.AddWithValue("@Sentence", "帳簿の備付けを怠りました。")
+                    cmd.Parameters.AddWithValue("@TRN", "株式会社 宅建不動産")
+                    cmd.Parameters.AddWithValue("@Exec", "代表取締役")
+                    cmd.Parameters.AddWithValue("@Name", "宅建 太郎")
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+
+            Dim report As AdvanceSoftware.VBReport8.Document = Nothing
+            Assert.True(New Aldevo.clsPrintDocment().PrintXlsE01(report, 1, "E01", 7))
+            Dim sheet = report.Pages(0).Sheet
+            Dim text = Function(a As String) As String
+                           Dim ref As New NPOI.SS.Util.CellReference(a)
+                           Return New NPOI.SS.UserModel.DataFormatter().FormatCellValue(sheet.GetRow(ref.Row).GetCell(ref.Col))
+                       End Function
+            Assert.Equal({"令和", "6", "5", "1"}, {text("H3"), text("I3"), text("J3"), text("K3")})
+            Assert.Equal({"東京都知事", "地方整備局長", "株式会社 宅建不動産", "代表取締役", "宅建 太郎", "帳簿の備付けを怠りました。"},
+                         {text("A5"), text("A6"), text("C9"), text("C10"), text("E10"), text("A13")})
+            Assert.Equal("", text("C8"))
+            Assert.Equal(4, report.Pages(0).Shapes.Count)
+        Finally
+            Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Nothing)
+        End Try
     End Sub
 End Class
