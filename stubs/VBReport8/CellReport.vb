@@ -43,7 +43,7 @@ Namespace AdvanceSoftware.VBReport8
         ''' <summary>Path of the .xls template.</summary>
         Public Property FileName As String
         Public Property TemporaryPath As String
-        ''' <summary>Unit of drawing coordinates, margins and Pos().RowHeight.</summary>
+        ''' <summary>Unit of drawing coordinates and Pos().RowHeight.</summary>
         Public Property ScaleMode As ScaleMode = VBReport8.ScaleMode.Millimeter
         Public ReadOnly Property Report As ReportControl
         Public ReadOnly Property Page As PageControl
@@ -270,16 +270,16 @@ Namespace AdvanceSoftware.VBReport8
         Friend Sub New(owner As CellReport)
             mOwner = owner
         End Sub
-        ''' <summary>Page margins of the current page, in the ScaleMode unit.</summary>
+        ''' <summary>Page margins of the current page, in millimetres.</summary>
         Public Sub Margin(left As Double, right As Double, top As Double, bottom As Double, header As Double, footer As Double)
             If mOwner.CurrentPage Is Nothing Then Return
             Dim s As ISheet = mOwner.CurrentPage.Sheet
-            s.SetMargin(MarginType.LeftMargin, mOwner.ToPoints(left) / 72)
-            s.SetMargin(MarginType.RightMargin, mOwner.ToPoints(right) / 72)
-            s.SetMargin(MarginType.TopMargin, mOwner.ToPoints(top) / 72)
-            s.SetMargin(MarginType.BottomMargin, mOwner.ToPoints(bottom) / 72)
-            s.SetMargin(MarginType.HeaderMargin, mOwner.ToPoints(header) / 72)
-            s.SetMargin(MarginType.FooterMargin, mOwner.ToPoints(footer) / 72)
+            s.SetMargin(MarginType.LeftMargin, left / 25.4)
+            s.SetMargin(MarginType.RightMargin, right / 25.4)
+            s.SetMargin(MarginType.TopMargin, top / 25.4)
+            s.SetMargin(MarginType.BottomMargin, bottom / 25.4)
+            s.SetMargin(MarginType.HeaderMargin, header / 25.4)
+            s.SetMargin(MarginType.FooterMargin, footer / 25.4)
         End Sub
     End Class
 
