@@ -193,7 +193,16 @@ Namespace AdvanceSoftware.VBReport8
                 If Printer.PrinterName <> "" Then pd.PrinterSettings.PrinterName = Printer.PrinterName
                 pd.PrinterSettings.Copies = CShort(Math.Max(Printer.Copies, 1))
                 If Printer.PaperSource IsNot Nothing Then pd.DefaultPageSettings.PaperSource = Printer.PaperSource
-                AddHandler pd.QueryPageSettings, Sub(s, e) e.PageSettings.Landscape = mDocument.Landscape(page)
+                ' Each page on its sheet's paper (page setup codes are PaperKind's numbers) where the printer
+                ' has it, and orientation; Mono takes the first page's from DefaultPageSettings.
+                Dim setPaper = Sub(settings As PageSettings)
+                                   Dim setup = mDocument.Pages(page).Sheet.PrintSetup
+                                   Dim paper = pd.PrinterSettings.PaperSizes.Cast(Of PaperSize)().FirstOrDefault(Function(p) p.Kind = CType(setup.PaperSize, PaperKind))
+                                   If paper IsNot Nothing Then settings.PaperSize = paper
+                                   settings.Landscape = setup.Landscape
+                               End Sub
+                setPaper(pd.DefaultPageSettings)
+                AddHandler pd.QueryPageSettings, Sub(s, e) setPaper(e.PageSettings)
                 AddHandler pd.PrintPage,
                     Sub(s, e)
                         ' The page is drawn in points from the paper's corner.
