@@ -43,7 +43,7 @@ Namespace AdvanceSoftware.VBReport8
         ''' <summary>Path of the .xls template.</summary>
         Public Property FileName As String
         Public Property TemporaryPath As String
-        ''' <summary>Unit of drawing coordinates, margins and Pos().RowHeight.</summary>
+        ''' <summary>Unit of drawing coordinates and Pos().RowHeight.</summary>
         Public Property ScaleMode As ScaleMode = VBReport8.ScaleMode.Millimeter
         Public ReadOnly Property Report As ReportControl
         Public ReadOnly Property Page As PageControl
@@ -183,17 +183,9 @@ Namespace AdvanceSoftware.VBReport8
             End If
             Dim page As New ReportPage
             page.Sheet = Book.CloneSheet(index)
+            ' The template's print area, if it has one; otherwise the cells used once the page is filled (Report.End).
             Dim area As String = Book.GetPrintArea(index)
-            If Not String.IsNullOrEmpty(area) Then
-                page.Area = CellRangeAddress.ValueOf(area.Split(","c)(0).Split("!"c).Last().Replace("$", ""))
-            Else
-                Dim lastCol As Integer = 0
-                For r As Integer = 0 To page.Sheet.LastRowNum
-                    Dim row As IRow = page.Sheet.GetRow(r)
-                    If row IsNot Nothing Then lastCol = Math.Max(lastCol, row.LastCellNum - 1)
-                Next
-                page.Area = New CellRangeAddress(0, Math.Max(page.Sheet.LastRowNum, 0), 0, Math.Max(lastCol, 0))
-            End If
+            If Not String.IsNullOrEmpty(area) Then page.Area = CellRangeAddress.ValueOf(area.Split(","c)(0).Split("!"c).Last().Replace("$", ""))
             For Each row As IRow In page.Sheet
                 For Each c As ICell In row
                     If c.CellType = CellType.String AndAlso c.StringCellValue.StartsWith("**") Then
@@ -226,6 +218,13 @@ Namespace AdvanceSoftware.VBReport8
                 If Not Pages.Exists(Function(p) p.Sheet Is s) Then Book.RemoveSheetAt(i)
             Next
             For Each p As ReportPage In Pages
+                If p.Area Is Nothing Then
+                    Dim lastCol As Integer = 0
+                    For Each row As IRow In p.Sheet
+                        lastCol = Math.Max(lastCol, row.LastCellNum - 1)
+                    Next
+                    p.Area = New CellRangeAddress(0, Math.Max(p.Sheet.LastRowNum, 0), 0, lastCol)
+                End If
                 Book.SetPrintArea(Book.GetSheetIndex(p.Sheet), p.Area.FormatAsString())
             Next
             mDocument = New Document(FileName, Book, Pages)
@@ -271,16 +270,16 @@ Namespace AdvanceSoftware.VBReport8
         Friend Sub New(owner As CellReport)
             mOwner = owner
         End Sub
-        ''' <summary>Page margins of the current page, in the ScaleMode unit.</summary>
+        ''' <summary>Page margins of the current page, in millimetres.</summary>
         Public Sub Margin(left As Double, right As Double, top As Double, bottom As Double, header As Double, footer As Double)
             If mOwner.CurrentPage Is Nothing Then Return
             Dim s As ISheet = mOwner.CurrentPage.Sheet
-            s.SetMargin(MarginType.LeftMargin, mOwner.ToPoints(left) / 72)
-            s.SetMargin(MarginType.RightMargin, mOwner.ToPoints(right) / 72)
-            s.SetMargin(MarginType.TopMargin, mOwner.ToPoints(top) / 72)
-            s.SetMargin(MarginType.BottomMargin, mOwner.ToPoints(bottom) / 72)
-            s.SetMargin(MarginType.HeaderMargin, mOwner.ToPoints(header) / 72)
-            s.SetMargin(MarginType.FooterMargin, mOwner.ToPoints(footer) / 72)
+            s.SetMargin(MarginType.LeftMargin, left / 25.4)
+            s.SetMargin(MarginType.RightMargin, right / 25.4)
+            s.SetMargin(MarginType.TopMargin, top / 25.4)
+            s.SetMargin(MarginType.BottomMargin, bottom / 25.4)
+            s.SetMargin(MarginType.HeaderMargin, header / 25.4)
+            s.SetMargin(MarginType.FooterMargin, footer / 25.4)
         End Sub
     End Class
 
