@@ -89,4 +89,37 @@ Public Class MultiRowTests
             Assert.Throws(Of ArgumentException)(Function() grid.Rows(0).Cells("ExpDate"))
         End Using
     End Sub
+    <Fact>
+    Public Sub DepositConvSavesTheTypedDepositAndEscapeDropsAnEdit()
+        Dim old = Environment.GetEnvironmentVariable("ALDEVO_DB_DIR")
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", IO.Path.Combine(IO.Path.GetTempPath(), "mr" & Guid.NewGuid().ToString("N")))
+        Try
+            Using f As New frmEditOtherDocDepositConv With {.SelectID = 5}
+                f.Show()
+                Dim grid = f.dgvDepositOffice
+                grid.CurrentCellPosition = New CellPosition(0, 1)
+                grid.BeginEdit(True)
+                grid.Controls(0).Text = "1234"
+                grid.EndEdit()
+                grid.Rows(0).Cells("txtDepositDate").Value = "令和2年5月1日"
+                ' Escape runs the form's CustomCancelAction: the typed change is dropped
+                grid.BeginEdit(True)
+                grid.Controls(0).Text = "99"
+                grid.Controls(0).PreProcessMessage(Message.Create(grid.Controls(0).Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero))
+                Assert.False(grid.IsCurrentCellInEditMode)
+                f.cmdSaveClose.PerformClick()
+            End Using
+            Using f As New frmEditOtherDocDepositConv With {.SelectID = 5}
+                f.Show()
+                Assert.Equal(2, f.dgvDepositOffice.Rows.Count)
+                Dim row = f.dgvDepositOffice.Rows(0)
+                Assert.Equal(1, row.Cells("txtID").Value)
+                Assert.Equal(1234, row.Cells("txtDepositNumber").Value)
+                Assert.Equal(0, row.Cells("rdoDepositType").Value)
+                Assert.Equal(#5/1/2020#, row.Cells("txtDepositDate").Value)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", old)
+        End Try
+    End Sub
 End Class

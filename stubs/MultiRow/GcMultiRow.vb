@@ -702,7 +702,7 @@ Public Class GcMultiRow
             If text <> "" Then
                 Dim flags = TextFormatFlags.NoPrefix
                 Dim wrap = TypeOf c Is HeaderCell OrElse TypeOf c Is LabelCell OrElse st.Multiline = MultiRowTriState.True OrElse st.WordWrap = MultiRowTriState.True
-                If wrap Then flags = flags Or TextFormatFlags.WordBreak
+                flags = flags Or If(wrap, TextFormatFlags.WordBreak, TextFormatFlags.SingleLine)
                 Dim align = st.TextAlign
                 If align = MultiRowContentAlignment.NotSet Then align = If(TypeOf c Is HeaderCell, MultiRowContentAlignment.MiddleCenter, MultiRowContentAlignment.MiddleLeft)
                 Select Case align
