@@ -28,22 +28,17 @@ Public Class ReportTests
         Return Path.GetDirectoryName(dir) & "\frm\"
     End Function
 
+    ' The preview (frmPrintViewer) shows the report, and names the print job by the template's file name.
     <Fact>
     Public Sub PreviewShowsTheReportAndNamesThePrintJobByTheTemplateFile()
-        Dim dir As String = MakeTemplate("A4_0501", "B2", "**氏名")
-        Dim report As New CellReport With {.FileName = dir & "A4_0501.xls"}
-        report.Report.Start()
-        report.Report.File()
-        report.Page.Start("Sheet1", "1")
-        report.Cell("**氏名").Value = "宅建 太郎"
-        report.Page.End()
-        report.Report.End()
-        Assert.Equal(ErrorNo.NoError, report.ErrorNo)
+        Aldevo.gstrFromFilePath = MakeTemplate("A4_0501", "B2", "氏名")
+        Dim report As Document = Nothing
+        Assert.True(New Aldevo.clsPrintDocment().PrintXls_Mock(report, "A4_0501"))
 
         Using viewer As New Aldevo.frmPrintViewer()
-            viewer.ReportDocument = report.Document
+            viewer.ReportDocument = report
             Dim control As ViewerControl = viewer.Controls.OfType(Of ViewerControl)().Single()
-            Assert.Same(report.Document, control.Document)
+            Assert.Same(report, control.Document)
             Assert.Equal("A4_0501.xls", control.PrintDocumentName)
         End Using
     End Sub
