@@ -2,8 +2,10 @@ Imports System.IO
 Imports Microsoft.Win32
 Imports Mono.Data.Sqlite
 
-' Mono keeps the registry in memory per application domain and writes it out later, so the tests read what the
-' programs wrote, and write what they read, through a domain of their own each time (unloading it writes out).
+' Mono keeps the registry in memory per application domain and writes a key's values out later, as a whole: the
+' tests read what the programs wrote through a domain of their own (unloading it drops it), and write in this
+' domain, flushed at once.
+
 Public Class RegistryAccess
     Inherits MarshalByRefObject
 
@@ -11,24 +13,22 @@ Public Class RegistryAccess
         Return Registry.GetValue(key, name, Nothing)
     End Function
 
-    Public Sub SetValue(key As String, name As String, value As Object)
-        If value IsNot Nothing Then
-            Registry.SetValue(key, name, value)
-        Else
-            Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(key.Substring("HKEY_LOCAL_MACHINE\".Length), True)
-                If k IsNot Nothing Then k.DeleteValue(name, False)
-            End Using
-        End If
-    End Sub
-
-    Public Shared Function Use(Of T)(action As Func(Of RegistryAccess, T)) As T
+    Public Shared Function Read(key As String, name As String) As Object
         Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
-            Return action(CType(domain.CreateInstanceAndUnwrap(GetType(RegistryAccess).Assembly.FullName, GetType(RegistryAccess).FullName), RegistryAccess))
+            Return CType(domain.CreateInstanceAndUnwrap(GetType(RegistryAccess).Assembly.FullName, GetType(RegistryAccess).FullName), RegistryAccess).GetValue(key, name)
         Finally
             AppDomain.Unload(domain)
         End Try
     End Function
+
+    ' Nothing deletes the value.
+    Public Shared Sub Write(key As String, name As String, value As Object)
+        Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(key.Substring("HKEY_LOCAL_MACHINE\".Length))
+            If value IsNot Nothing Then k.SetValue(name, value) Else k.DeleteValue(name, False)
+            k.Flush()
+        End Using
+    End Sub
 End Class
 
 ' 004_DBBackUp with the SQL Server stand-in: SMO (stubs/Smo), bcp and sqlcmd (stubs/SqlTools/bin on the PATH of
@@ -229,13 +229,10 @@ Public Class DBBackUpTests
     End Function
 
     Private Shared Function GetValue(key As String, name As String) As Object
-        Return RegistryAccess.Use(Function(r) r.GetValue(key, name))
+        Return RegistryAccess.Read(key, name)
     End Function
 
     Private Shared Sub SetValue(key As String, name As String, value As Object)
-        RegistryAccess.Use(Function(r)
-                               r.SetValue(key, name, value)
-                               Return True
-                           End Function)
+        RegistryAccess.Write(key, name, value)
     End Sub
 End Class
