@@ -282,6 +282,117 @@ Partial Public Class frmMdbConv
 
     End Sub
 
+    ''' <summary>
+    ''' 選択したテーブルのみ取り込み: copies each ticked table of dgvTable (every table when mblnAll) from the
+    ''' chosen Build2_be.mdb into Apply10, by the column pairs of T_Build2ConvField in Build2Conv.mdb. Each
+    ''' target table is emptied once first (the data is overwritten); a target that takes its ID from a
+    ''' Get*ID function gets the next one per row. A statement that fails is listed in txtErr.
+    ''' </summary>
+    Private Sub cmdSelectImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSelectImport.Click
+        If Not mblnAll Then
+            If Not gMsgbox(enmMsgbox.msgQuestion, "選択したテーブルのデータを取り込みます。" & vbCrLf _
+                & "現在入力されている既存のデータは上書きされます。" & vbCrLf _
+                & "よろしいですか？", "選択したテーブルのみ取り込み") Then
+                Exit Sub
+            End If
+        End If
+
+        Dim strSQL As String = String.Empty
+        Dim strErr As String
+        Dim cmd As OleDbCommand = Nothing
+        Dim cn As New OleDbConnection(gstrCon)
+        Dim dbConv As New AccessMdb
+        Dim lstCleared As New List(Of String)
+        Me.Cursor = Cursors.WaitCursor
+        ChangeEnabled(False)
+        Try
+            gLog("frmMdbConv-インポート開始-")
+            backUp()
+            txtSendMsg.Text = String.Empty
+            txtErr.Text = String.Empty
+            Connect("", -1, txtPathBuild2Data.Text)
+            dbConv.Connect("", -1, Application.StartupPath & "\Build2Conv.mdb")
+            Dim dtConv As DataTable = dbConv.ExecuteSql("SELECT * FROM T_Build2ConvField ORDER BY ID", -1)
+            cn.Open()
+
+            For Each dgvRow As DataGridViewRow In dgvTable.Rows
+                If Not mblnAll AndAlso Not CBool(mclsCP.gvarNullToZero(dgvRow.Cells(1).Value)) Then
+                    Continue For
+                End If
+                Dim strTable As String = dgvRow.Cells("OriginalTable").Value
+                Dim drConvs As DataRow() = dtConv.AsEnumerable().Where(Function(dr) dr("OriginalTable") = strTable).ToArray()
+                If drConvs.Length = 0 Then
+                    Continue For
+                End If
+                Dim strConvTable As String = drConvs(0)("ConvTable")
+                Dim dtSource As DataTable = ExecuteSql("SELECT * FROM [" & strTable & "]")
+                Dim dtTarget As New DataTable
+                Using da As New OleDbDataAdapter("SELECT * FROM " & strConvTable & " WHERE 1=0", cn)
+                    da.Fill(dtTarget)
+                End Using
+                If Not lstCleared.Contains(strConvTable) Then
+                    lstCleared.Add(strConvTable)
+                    txtErr.AppendText(mstrDoSQL("DELETE FROM " & strConvTable, cmd, cn))
+                End If
+
+                Dim lngCount As Long = 0
+                For Each drSource As DataRow In dtSource.Rows
+                    Dim strFields As String = String.Empty
+                    Dim strValues As String = String.Empty
+                    For Each drConv As DataRow In drConvs
+                        Dim strValue As String = SanitizeSQL(mclsCP.gvarNullToEmpty(drSource(drConv("OriginalField"))).ToString)
+                        strFields &= "," & drConv("ConvField")
+                        If dtTarget.Columns(drConv("ConvField")).DataType Is GetType(DateTime) Then
+                            strValues &= "," & mDataValue(strValue)
+                        Else
+                            strValues &= "," & mValue(dtSource, strValue, drConv("OriginalField"))
+                        End If
+                    Next
+                    Dim lngID As Long = GetNewID(strConvTable)
+                    If lngID > 0 Then
+                        strFields &= ",ID"
+                        strValues &= "," & lngID
+                    End If
+                    strSQL = "INSERT INTO " & strConvTable & " (" & strFields.Substring(1) & ") VALUES (" & strValues.Substring(1) & ")"
+                    strErr = mstrDoSQL(strSQL, cmd, cn)
+                    If strErr = String.Empty Then
+                        lngCount += 1
+                    Else
+                        txtErr.AppendText(strErr & vbCrLf)
+                    End If
+                Next
+                txtSendMsg.AppendText(strTable & " → " & strConvTable & "：" & lngCount & "件" & vbCrLf)
+            Next
+
+            gLog("frmMdbConv-インポート終了-")
+            MsgBox("処理が完了しました。", MsgBoxStyle.OkOnly, "確認")
+        Catch ex As Exception
+            txtErr.AppendText("取り込みでエラーが発生しました。データをご確認ください。" & vbCrLf)
+            gErrMsg("frmMdbConv - cmdSelectImport_Click", ex.Message & vbCrLf & ex.StackTrace & vbCrLf & strSQL, enmErrMsg.errStop, "")
+        Finally
+            cn.Close()
+            If _con IsNot Nothing Then
+                _con.Close()
+            End If
+            dbConv.Disconnect()
+            ChangeEnabled(True)
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>The next ID of the targets that take it from a Get*ID function; 0 for the others.</summary>
+    Private Function GetNewID(ByVal strConvTable As String) As Long
+        Select Case strConvTable.ToUpper
+            Case "TB_SECURITYDEPOSIT" : Return GetSecurityDepositID()
+            Case "TB_SECURITYOFFICE" : Return GetSecurityOfficeID()
+            Case "TB_SECURITYINFO" : Return GetSecurityDepositInfoID()
+            Case "TB_APOLOGY" : Return GetApologyID()
+            Case "TB_PROMISE" : Return GetPromiseID()
+            Case "TB_HISTORY" : Return GetResumeID()
+        End Select
+        Return 0
+    End Function
+
     Private Sub backUp()
         Try
             If Directory.Exists(AppPath & "\DBBackup") = False Then
