@@ -13,13 +13,17 @@ Public Class RegistryAccess
         Return Registry.GetValue(key, name, Nothing)
     End Function
 
-    Public Shared Function Read(key As String, name As String) As Object
+    Private Shared Function InDomain(Of T)(action As Func(Of RegistryAccess, T)) As T
         Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
-            Return CType(domain.CreateInstanceAndUnwrap(GetType(RegistryAccess).Assembly.FullName, GetType(RegistryAccess).FullName), RegistryAccess).GetValue(key, name)
+            Return action(CType(domain.CreateInstanceAndUnwrap(GetType(RegistryAccess).Assembly.FullName, GetType(RegistryAccess).FullName), RegistryAccess))
         Finally
             AppDomain.Unload(domain)
         End Try
+    End Function
+
+    Public Shared Function Read(key As String, name As String) As Object
+        Return InDomain(Function(r) r.GetValue(key, name))
     End Function
 
     ' Nothing deletes the value.
@@ -164,6 +168,22 @@ Public Class DBBackUpTests
         Assert.Equal(before, Snapshot())
         Assert.Equal(2, messages.Count)
         Assert.Contains("not a database", messages(1))
+    End Sub
+
+    ' Jobs 108 and 109: 003's older copy of the screen (frmDBBackup, opened from frmMenuUtility) backs up the whole
+    ' database to a .bak and restores it.
+    <Fact>
+    Public Sub TheMainProgramsCopyBacksUpAndRestoresTheWholeDatabase()
+        Dim before As List(Of String) = Snapshot()
+        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work, "003"))
+        Dim bak As String = Directory.GetFiles(Path.Combine(Work, "宅建業_" & Day & "bk_1"), "*_Aldevo_0_053.bak").Single()
+        File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
+        ChangeRows()
+        Assert.Equal({"【建設業】.NETがインストールされている環境では【宅建業】.NETでバックアップを作成した時点のデータに【建設業】.NETのデータも復元されます。|復元を行いますか？",
+                      "localhost\Apply10", "データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
+                     Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "003"))
+        File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
+        Assert.Equal(before, Snapshot())
     End Sub
 
     ' Started elsewhere than where SqlServerSetup made SQL Server's DATA folder, InstallCheck finds SQL Server

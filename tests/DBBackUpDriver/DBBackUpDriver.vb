@@ -1,20 +1,21 @@
 ' Test driver of 004_DBBackUp, started by tests/DBBackUpTests.vb: shows frmDBBackup as DBBackUp.exe does, in a
 ' process whose Application.StartupPath holds DBBackUp.exe and its BackUpTable.xml, presses one button and
-' answers what that opens as a user would: the folder or .bak to pick, Yes to the switch to old mode, No to
-' the version-up offer, OK to every other message. Each message goes to stdout as a line "msgbox: <text>",
+' answers what that opens as a user would: the folder or .bak to pick, Yes to the switch to old mode and to
+' 003's restore question, No to the version-up offer, OK to every other message. Each message goes to stdout as a line "msgbox: <text>",
 ' its line breaks as |.
 ' Arguments: the button (cmdBackup or cmdImport), the folder or file to pick, and "old" to switch to the old
-' mode first by Ctrl + double-click on lblHidden (xdotool; near its top, as Mono shows the form's bottom cut off).
+' mode first by Ctrl + double-click on lblHidden (xdotool; near its top, as Mono shows the form's bottom cut off)
+' or "003" to show 003's copy of the screen instead.
 Imports System.Reflection
 Imports System.Threading
 
 Module DBBackUpDriver
     Sub Main(args As String())
-        Dim frm As New DBBackUp.frmDBBackup
+        Dim frm As Form = If(args.Length > 2 AndAlso args(2) = "003", CType(New Aldevo.frmDBBackup, Form), New DBBackUp.frmDBBackup)
         AddHandler frm.Shown,
             Sub()
                 Using Answering(frm, args(1))
-                    If args.Length > 2 Then
+                    If args.Length > 2 AndAlso args(2) = "old" Then
                         Dim label As Control = frm.Controls("lblHidden")
                         Using xdo As Process = Process.Start("xdotool", "mousemove --window " & label.Handle.ToInt64() & " " & label.Width \ 2 & " 5 keydown ctrl click --repeat 2 --delay 100 1 keyup ctrl")
                             Do Until xdo.HasExited
@@ -48,7 +49,7 @@ Module DBBackUpDriver
                     Else
                         Dim text As String = CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg))
                         Console.WriteLine("msgbox: " & text.Replace(vbCrLf, "|"))
-                        dlg.DialogResult = If(text.Contains("旧形式"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
+                        dlg.DialogResult = If(text.Contains("旧形式") OrElse text.Contains("復元を行いますか"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
                     End If
                 Next
             End Sub
