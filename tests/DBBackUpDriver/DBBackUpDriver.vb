@@ -11,7 +11,8 @@ Imports System.Threading
 
 Module DBBackUpDriver
     Sub Main(args As String())
-        Dim frm As Form = If(args.Length > 2 AndAlso args(2) = "003", CType(New Aldevo.frmDBBackup, Form), New DBBackUp.frmDBBackup)
+        ' 003's form is made by name, so that the driver builds while 003 leaves that file out.
+        Dim frm As Form = If(args.Length > 2 AndAlso args(2) = "003", CType(Activator.CreateInstance(Assembly.Load("Aldevo").GetType("Aldevo.frmDBBackup", True)), Form), New DBBackUp.frmDBBackup)
         AddHandler frm.Shown,
             Sub()
                 Using Answering(frm, args(1))
