@@ -100,9 +100,10 @@ Public Class DBBackUpTests
     ' names, without a dialog; a second run of the day takes the next number.
     <Fact>
     Public Sub BackgroundRunBacksUpEveryTableIntoTheNextFolderOfTheDay()
-        SetValue(AldevoKey & "\Config", "BackUpPath", Work)
-        Run(Root, "DBBackUp.exe", "/bg")
-        Run(Root, "DBBackUp.exe", "/bg")
+        For i As Integer = 1 To 2
+            SetValue(AldevoKey & "\Config", "BackUpPath", Work)
+            Run(Root, "DBBackUp.exe", "/bg")
+        Next
         For Each folder As String In {"bk_1", "bk_2"}
             Dim dir As String = Path.Combine(Work, "宅建業_" & Day & folder)
             Assert.All(Tables, Sub(t) Assert.Equal(0, New FileInfo(Path.Combine(dir, t & "_err.log")).Length))
