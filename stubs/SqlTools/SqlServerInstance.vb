@@ -22,5 +22,4 @@ Public Module SqlServerInstance
     Public Function BackupDirectory() As String
         Return CStr(Registry.GetValue("HKEY_LOCAL_MACHINE\" & ServerKey, "BackupDirectory", Nothing))
     End Function
-
 End Module
