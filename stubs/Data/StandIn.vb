@@ -251,11 +251,15 @@ Namespace Global.SqlStandIn
         Friend Sub AttachSys()
             Using cmd As SqliteCommand = Inner.CreateCommand()
                 cmd.CommandText = "SELECT count(*) FROM pragma_database_list WHERE name = 'sys'"
-                If CLng(cmd.ExecuteScalar()) > 0 Then Return
-                cmd.CommandText = "ATTACH DATABASE ':memory:' AS sys;" &
-                    "CREATE TABLE sys.tables(object_id int, name nvarchar COLLATE RTRIM);" &
-                    "CREATE TABLE sys.columns(object_id int, column_id int, name nvarchar COLLATE RTRIM);" &
-                    "CREATE TABLE sys.extended_properties(major_id int, minor_id int, name nvarchar, value nvarchar);" &
+                If CLng(cmd.ExecuteScalar()) = 0 Then
+                    cmd.CommandText = "ATTACH DATABASE ':memory:' AS sys"
+                    cmd.ExecuteNonQuery()
+                End If
+                ' Filled again for each query, so they show the tables as they are now.
+                cmd.CommandText = "CREATE TABLE IF NOT EXISTS sys.tables(object_id int, name nvarchar COLLATE RTRIM);" &
+                    "CREATE TABLE IF NOT EXISTS sys.columns(object_id int, column_id int, name nvarchar COLLATE RTRIM);" &
+                    "CREATE TABLE IF NOT EXISTS sys.extended_properties(major_id int, minor_id int, name nvarchar, value nvarchar);" &
+                    "DELETE FROM sys.tables; DELETE FROM sys.columns; DELETE FROM sys.extended_properties;" &
                     "INSERT INTO sys.tables SELECT rowid, name FROM main.sqlite_master WHERE type='table' AND name NOT LIKE 'sqlite%' AND name <> 'StandIn_Comments';" &
                     "INSERT INTO sys.columns SELECT t.object_id, c.cid + 1, c.name FROM sys.tables t, pragma_table_info(t.name, 'main') c;"
                 cmd.ExecuteNonQuery()

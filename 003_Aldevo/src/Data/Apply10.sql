@@ -57,7 +57,8 @@ CREATE TABLE [TB_Apology] (
     [Address] nvarchar COLLATE RTRIM,
     [TRN] nvarchar COLLATE RTRIM,
     [DaihyouExecutive] nvarchar COLLATE RTRIM,
-    [Name] nvarchar COLLATE RTRIM
+    [Name] nvarchar COLLATE RTRIM,
+    [AddDate] datetime
 );
 CREATE TABLE [TB_BUG_REPORT] (
     [BUG_ID] int PRIMARY KEY,
@@ -113,7 +114,8 @@ CREATE TABLE [TB_Closed] (
     [Address] nvarchar COLLATE RTRIM,
     [NotificationDate] datetime,
     [NotificationReason] nvarchar COLLATE RTRIM,
-    [Relationship] int
+    [Relationship] int,
+    [AddDate] datetime
 );
 CREATE TABLE [TB_CompanyInfo] (
     [CompanyCD] int PRIMARY KEY,
@@ -554,7 +556,8 @@ CREATE TABLE [TB_StaffMst] (
     [ExecutiveCD] int,
     [CsvOfficeCD] int,
     [CsvStaffCD] int,
-    [OnLoanFlg] bit
+    [OnLoanFlg] bit,
+    [RegistrySeq] int
 );
 CREATE TABLE [TB_STOCKHOLDER] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
