@@ -113,7 +113,8 @@ Namespace Global.SqlStandIn
             Dim b As New DbConnectionStringBuilder() With {.ConnectionString = _connectionString}
             Dim provider As String = Setting(b, "Provider")
             Dim source As String = Setting(b, "Data Source")
-            If provider.StartsWith("Microsoft.Jet", StringComparison.OrdinalIgnoreCase) Then
+            Dim isJet As Boolean = provider.StartsWith("Microsoft.Jet", StringComparison.OrdinalIgnoreCase)
+            If isJet Then
                 FilePath = LocalPath(source)
                 _catalog = Path.GetFileNameWithoutExtension(FilePath)
                 If Not File.Exists(FilePath) Then Throw MakeError("Could not find file '" & source & "'.", E_FAIL, Nothing)
@@ -128,20 +129,25 @@ Namespace Global.SqlStandIn
                 Dim ambient As Transactions.Transaction = Transactions.Transaction.Current
                 If ambient IsNot Nothing Then
                     _enlisted = True
-                    Inner = ScopeEnlistment.Connection(ambient, FilePath)
+                    Inner = ScopeEnlistment.Connection(ambient, FilePath, isJet)
                     Return
                 End If
                 _enlisted = False
-                Inner = OpenFile(FilePath)
+                Inner = OpenFile(FilePath, isJet)
             Catch ex As SqliteException
                 Inner = Nothing
                 Throw MakeError(ex.Message, E_FAIL, ex)
             End Try
         End Sub
 
-        ''' <summary>Enlist=N: TransactionScope is handled by ScopeEnlistment, not by Mono.Data.Sqlite.</summary>
-        Friend Shared Function OpenFile(file As String) As SqliteConnection
-            Dim con As New SqliteConnection("Data Source=" & file & ";FailIfMissing=True;Enlist=N")
+        ''' <summary>
+        ''' Enlist=N: TransactionScope is handled by ScopeEnlistment, not by Mono.Data.Sqlite. A catalog is kept in WAL
+        ''' mode (Mono.Data.Sqlite would set the rollback journal at each open): there a transaction that has read does
+        ''' not hold off another connection's write, as on SQL Server, where the code relies on it. An .mdb file keeps
+        ''' its mode.
+        ''' </summary>
+        Friend Shared Function OpenFile(file As String, isJet As Boolean) As SqliteConnection
+            Dim con As New SqliteConnection("Data Source=" & file & ";FailIfMissing=True;Enlist=N;Journal Mode=" & If(isJet, "Default", "WAL"))
             con.Open()
             Return con
         End Function
@@ -187,11 +193,9 @@ Namespace Global.SqlStandIn
                 End If
                 Directory.CreateDirectory(DataFolder)
                 Dim temp As String = FilePath & "." & Guid.NewGuid().ToString("N") & ".tmp"
-                Using con As New SqliteConnection("Data Source=" & temp & ";Enlist=N")
+                Using con As New SqliteConnection("Data Source=" & temp & ";Enlist=N;Journal Mode=WAL")
                     con.Open()
                     Using cmd As SqliteCommand = con.CreateCommand()
-                        cmd.CommandText = "PRAGMA journal_mode=WAL"
-                        cmd.ExecuteNonQuery()
                         Using trn As SqliteTransaction = con.BeginTransaction()
                             cmd.CommandText = File.ReadAllText(script)
                             cmd.ExecuteNonQuery()
@@ -287,18 +291,18 @@ Namespace Global.SqlStandIn
         Private ReadOnly _connection As SqliteConnection
         Private ReadOnly _transaction As SqliteTransaction
 
-        Private Sub New(key As String, file As String)
+        Private Sub New(key As String, file As String, isJet As Boolean)
             _key = key
-            _connection = StandInConnection.OpenFile(file)
+            _connection = StandInConnection.OpenFile(file, isJet)
             _transaction = _connection.BeginTransaction(IsolationLevel.ReadCommitted)
         End Sub
 
-        Friend Shared Function Connection(ambient As Transactions.Transaction, file As String) As SqliteConnection
+        Friend Shared Function Connection(ambient As Transactions.Transaction, file As String, isJet As Boolean) As SqliteConnection
             Dim key As String = ambient.TransactionInformation.LocalIdentifier & "|" & file
             SyncLock Open
                 Dim e As ScopeEnlistment = Nothing
                 If Not Open.TryGetValue(key, e) Then
-                    e = New ScopeEnlistment(key, file)
+                    e = New ScopeEnlistment(key, file, isJet)
                     ambient.EnlistVolatile(e, Transactions.EnlistmentOptions.None)
                     Open(key) = e
                 End If
