@@ -20,8 +20,8 @@ Public Class frmEditOtherDocClosed
                     txtTitle.Text = mclsCP.gvarNullToEmpty(dv(0)("Title"))
                     If Not IsDBNull(dv(0)("AddDate")) Then txtAddDate.Text = CDate(dv(0)("AddDate")).ToLongDateString
                     If Not IsDBNull(dv(0)("NotificationDate")) Then txtNotificationDate.Text = CDate(dv(0)("NotificationDate")).ToLongDateString
-                    cmbReason.SelectedValue = mclsCP.gvarNullToZero(dv(0)("NotificationReason"))
-                    cmbRelation.SelectedValue = mclsCP.gvarNullToZero(dv(0)("Relationship"))
+                    cmbReason.SelectedValue = CInt(mclsCP.gvarNullToZero(dv(0)("NotificationReason")))
+                    cmbRelation.SelectedValue = CInt(mclsCP.gvarNullToZero(dv(0)("Relationship")))
                     txtNotificationPersonAddress.Text = mclsCP.gvarNullToEmpty(dv(0)("NotificationPersonAddress"))
                     txtNotificationPersonExecutiveNM.Text = mclsCP.gvarNullToEmpty(dv(0)("NotificationPersonExecutiveNM"))
                     txtNotificationPersonName.Text = mclsCP.gvarNullToEmpty(dv(0)("NotificationPersonName"))

@@ -127,8 +127,8 @@ Partial Class frmSelectNoticeBase
         Me.sConvDataFlg.DataPropertyName = "ConvDataFlg"
         Me.sConvDataFlg.HeaderText = ""
         Me.sConvDataFlg.Name = "sConvDataFlg"
-        Me.sConvDataFlg.Width = 2
         Me.sConvDataFlg.MinimumWidth = 2
+        Me.sConvDataFlg.Width = 2
         '
         'Title
         '
@@ -217,8 +217,8 @@ Partial Class frmSelectNoticeBase
         Me.ConvDataFlg.DataPropertyName = "ConvDataFlg"
         Me.ConvDataFlg.HeaderText = ""
         Me.ConvDataFlg.Name = "ConvDataFlg"
-        Me.ConvDataFlg.Width = 2
         Me.ConvDataFlg.MinimumWidth = 2
+        Me.ConvDataFlg.Width = 2
         '
         'Submit
         '
