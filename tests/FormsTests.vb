@@ -7,6 +7,7 @@ Imports Aldevo.Extensions
 ''' The screens written for issue 7, opened as their callers open them, filled and saved on a UI
 ''' thread; message boxes are answered, and the rows are read back through clsDatabase.
 ''' </summary>
+<Collection("Forms")>
 Public Class FormsTests
 
     Private Shared ReadOnly Setup As New Object
@@ -32,7 +33,7 @@ Public Class FormsTests
         End SyncLock
     End Sub
 
-    Private Shared Sub Exec(strSQL As String, ParamArray nameValues() As Object)
+    Friend Shared Sub Exec(strSQL As String, ParamArray nameValues() As Object)
         Dim prms As Object = AldevoTests.NewParameterList()
         For i As Integer = 0 To nameValues.Length - 1 Step 2
             SqlParameterExtension.AddSqlParameter(prms, AldevoTests.New003("SqlParameter", CStr(nameValues(i)), nameValues(i + 1)))
@@ -41,7 +42,7 @@ Public Class FormsTests
     End Sub
 
     ''' <summary>The rows of strTable whose strKey is intCode, read through 003's OleDb classes.</summary>
-    Private Shared Function Rows(strTable As String, strKey As String, intCode As Integer) As DataTable
+    Friend Shared Function Rows(strTable As String, strKey As String, intCode As Integer) As DataTable
         Dim asm = GetType(SqlParameterExtension).Assembly
         Dim cn As Object = Activator.CreateInstance(asm.GetType("System.Data.OleDb.OleDbConnection", True), gstrCon)
         Dim da As Object = Activator.CreateInstance(asm.GetType("System.Data.OleDb.OleDbDataAdapter", True), "SELECT * FROM " & strTable & " WHERE " & strKey & " = " & intCode, cn)
@@ -54,7 +55,7 @@ Public Class FormsTests
     ''' Runs open() on an STA thread. Every 200 ms each open form is handed once to onForm; a
     ''' message box is answered with answer.
     ''' </summary>
-    Private Shared Function RunUI(open As Action, onForm As Action(Of Form), Optional answer As DialogResult = DialogResult.Yes) As List(Of String)
+    Friend Shared Function RunUI(open As Action, onForm As Action(Of Form), Optional answer As DialogResult = DialogResult.Yes) As List(Of String)
         Dim boxes As New List(Of String)
         Dim failure As Exception = Nothing
         Dim ui As New Thread(
