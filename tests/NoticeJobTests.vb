@@ -18,10 +18,12 @@ Public Class NoticeJobTests
              "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@CP", 1, "@CT", 1, "@Pos", 1, "@Del", False)
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
              "@B", 2, "@O", 21, "@N", "本店", "@C", True, "@City", 13103, "@A1", "芝一丁目")
-        FormsTests.Exec("INSERT INTO TB_StaffMst (BelongCompanyCD,StaffCD,NM,StaffKana,OfficeCD,ExecutiveFlg,ExecutiveNM,EmployeeFlag,Birthday) VALUES (@B,@S,@N,@K,@O,@E,@J,@F,@D)",
-             "@B", 2, "@S", 31, "@N", "鈴木一郎", "@K", "ｽｽﾞｷｲﾁﾛｳ", "@O", 21, "@E", True, "@J", "代表取締役", "@F", True, "@D", New Date(1970, 1, 2))
-        FormsTests.Exec("INSERT INTO TB_StaffMst (BelongCompanyCD,StaffCD,NM,StaffKana,OfficeCD,ExecutiveFlg,EmployeeFlag,Birthday) VALUES (@B,@S,@N,@K,@O,@E,@F,@D)",
-             "@B", 2, "@S", 32, "@N", "田中次郎", "@K", "ﾀﾅｶｼﾞﾛｳ", "@O", 21, "@E", False, "@F", True, "@D", New Date(1985, 3, 4))
+        For Each staff As Object() In {New Object() {31, "鈴木一郎", "ｽｽﾞｷｲﾁﾛｳ", True, New Date(1970, 1, 2)}, New Object() {32, "田中次郎", "ﾀﾅｶｼﾞﾛｳ", False, New Date(1985, 3, 4)}}
+            ' As frmAddStaff saves a staff member: every flag set; 31 is the representative and an officer.
+            FormsTests.Exec("INSERT INTO TB_StaffMst (BelongCompanyCD,StaffCD,NM,StaffKana,OfficeCD,Birthday,ExecutiveFlg,ApplicantFlag,ExecutiveNM,EmployeeFlag,DecreeNo2ServantFlag,FullTimeTradingChiefFlag,ResidentBuildingTradingChiefFlag) " &
+                            "VALUES (@B,@S,@N,@K,@O,@D,@E,@A,@J,@F,@F2,@F3,@F4)", "@B", 2, "@S", staff(0), "@N", staff(1), "@K", staff(2), "@O", 21, "@D", staff(4),
+                            "@E", staff(3), "@A", staff(3), "@J", If(CBool(staff(3)), "代表取締役", ""), "@F", True, "@F2", False, "@F3", False, "@F4", True)
+        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -62,17 +64,61 @@ Public Class NoticeJobTests
         Return FormsTests.Rows("TB_NewModModDocSub", "AttachCD", doc("ID")).Rows(0)
     End Function
 
+    ''' <summary>
+    ''' A roster change through the hub's button: each named control gets its value (an Integer is the value
+    ''' of a combo box, a String the text of a box); on reopening the last one shows its value again, and
+    ''' the saved entry's AftMod holds aftMod.
+    ''' </summary>
+    Private Shared Function Change(buttonName As String, aftMod As String, ParamArray namesValues() As Object) As String
+        Dim value As Func(Of Form, Integer, Object) =
+            Function(f, i)
+                Dim c As Control = f.Controls.Find(CStr(namesValues(i)), True)(0)
+                Return If(TypeOf c Is ComboBox, DirectCast(c, ComboBox).SelectedValue, c.Text)
+            End Function
+        Dim dr As DataRow = AddThroughHub(New frmNewModDoc, buttonName,
+                                          Sub(f)
+                                              For i As Integer = 0 To namesValues.Length - 1 Step 2
+                                                  Dim c As Control = f.Controls.Find(CStr(namesValues(i)), True)(0)
+                                                  If TypeOf c Is ComboBox Then DirectCast(c, ComboBox).SelectedValue = namesValues(i + 1) Else c.Text = namesValues(i + 1)
+                                              Next
+                                          End Sub,
+                                          Sub(f) Assert.Equal(namesValues(namesValues.Length - 1), value(f, namesValues.Length - 2)), DialogResult.No)
+        Assert.Contains(aftMod, CStr(dr("AftMod")))
+        Return CStr(dr("ModType"))
+    End Function
+
     <Fact>
     Public Sub RosterChangeOfTradeNameIsSavedAndShownAgain()
-        Dim dr As DataRow = AddThroughHub(New frmNewModDoc, "cmdTRN",
-                                          Sub(f)
-                                              Dim frm = DirectCast(f, frmNewModDocSubTRN)
-                                              frm.txtAfterTRN.Text = "テスト商事"
-                                              frm.txtAfterTRNKana.Text = "ﾃｽﾄｼｮｳｼﾞ"
-                                          End Sub,
-                                          Sub(f) Assert.Equal("テスト商事", DirectCast(f, frmNewModDocSubTRN).txtAfterTRN.Text),
-                                          DialogResult.No)
-        Assert.Equal("1", CStr(dr("ModType")))
-        Assert.Contains("テスト商事", CStr(dr("AftMod")))
+        Assert.Equal("1", Change("cmdTRN", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事"))
+    End Sub
+
+    <Fact>
+    Public Sub RosterChangeOfOfficeNameIsSavedAndShownAgain()
+        Assert.Equal("7", Change("cmdOfficeNM", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店"))
+    End Sub
+
+    <Fact>
+    Public Sub RosterChangeOfRepresentativeIsSavedAndShownAgain()
+        Assert.Equal("3", Change("cmdDaihyou", "田中次郎", "cmbAftDaihyouNM", 32))
+    End Sub
+
+    <Fact>
+    Public Sub RosterChangeOfOfficersIsSavedAndShownAgain()
+        Assert.Equal("2", Change("cmdExecutive", "田中次郎", "cmbExecutiveStaffCD", 32))
+    End Sub
+
+    <Fact>
+    Public Sub RosterChangeOfOfficerNameIsSavedAndShownAgain()
+        Assert.Equal("4", Change("cmdNM", "鈴木一朗", "cmbStaffNM", 31, "txtStaffNM", "鈴木一朗"))
+    End Sub
+
+    <Fact>
+    Public Sub RosterChangeOfFullTimeBrokerIsSavedAndShownAgain()
+        Assert.Equal("10", Change("cmdTrading", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
+    End Sub
+
+    <Fact>
+    Public Sub RosterChangeOfCabinetOrderManagerIsSavedAndShownAgain()
+        Assert.Equal("9", Change("cmdEmployee", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
     End Sub
 End Class

@@ -211,7 +211,7 @@ Public Class frmAddEmployeeChangeNoticeEmployee
             ' False after the staff registration dialog, where the caller restores the previous
             ' selection itself. Yobi1 holds the StaffCD written by updateExec.
             If blnBindFlg And mintEventValue = clsCommon.enmBtnEvent._Edit Then
-                cmbStaffNM.SelectedValue = mds.Tables(0).Rows(0)("Yobi1")
+                cmbStaffNM.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi1"))
             End If
 
 

@@ -251,7 +251,7 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
             If blnBindFlg And mintEventValue = enmBtnEvent._Edit Then
                 ' Yobi1 holds the StaffCD written by updateExec. In Edit mode it reselects the
                 ' employee saved earlier, which also fills the detail boxes.
-                cmbStaffNM.SelectedValue = mds.Tables(0).Rows(0)("Yobi1")
+                cmbStaffNM.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi1"))
             End If
         Catch ex As DeleteEmployeeChangeNoticeEmployeeException
             Throw ex

@@ -259,7 +259,7 @@ Public Class frmEditEmployeeChangeNoticeName
             If blnBindFlg And mintEventValue = clsCommon.enmBtnEvent._Edit Then
                 ' Reselects the staff stored in Yobi1 when the notice was saved. This happens
                 ' while mblnLoad is still True, so the loaded name fields are kept.
-                cmbStaffNM.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi1")
+                cmbStaffNM.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi1"))
             End If
 
         Catch ex As Exception

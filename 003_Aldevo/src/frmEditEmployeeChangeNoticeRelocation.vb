@@ -186,7 +186,7 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                 cmbStaffNM.DisplayMember = "NM"
                 If blnBindFlg And mintEventValue = clsCommon.enmBtnEvent._Edit Then
                     ' Yobi1 holds the StaffCD saved with the entry.
-                    cmbStaffNM.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi1")
+                    cmbStaffNM.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi1"))
                 End If
 
 
@@ -222,7 +222,7 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                 cmbOfficeNM.DisplayMember = "OfficeNM"
                 If blnBindFlg And mintEventValue = clsCommon.enmBtnEvent._Edit Then
                     ' Yobi3 holds the new OfficeCD saved with the entry.
-                    cmbOfficeNM.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi3")
+                    cmbOfficeNM.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi3"))
                 End If
 
             Catch ex As Exception

@@ -459,7 +459,7 @@ Public Class frmEditRewriteLicenseShogo
             cmbCorporateType.ValueMember = "ID"
 
             If mintEventValue = clsCommon.enmBtnEvent._Edit Then
-                cmbCorporateType.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi1")
+                cmbCorporateType.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi1"))
                 txtBeforeTRNKana.Text = mds.Tables(0).Rows(0).Item("Yobi6")
                 txtBeforeTRN.Text = mds.Tables(0).Rows(0).Item("BefMod")
 

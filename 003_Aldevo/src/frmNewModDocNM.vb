@@ -205,7 +205,7 @@ Public Class frmNewModDocNM
         If mds.Tables.Count > 0 Then
             ' Yobi2 holds the StaffCD, Yobi4 the new reading, Yobi3 the old reading, Yobi5 the
             ' attribute code, Yobi6 the print order and Yobi7 the job code.
-            cmbStaffNM.SelectedValue = mds.Tables(0).Rows(0)("Yobi2")
+            cmbStaffNM.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi2"))
             txtStaffKana.Text = mds.Tables(0).Rows(0)("Yobi4")
             txtStaffNM.Text = mds.Tables(0).Rows(0)("AftMod")
             txtSubmit.Text = mds.Tables(0).Rows(0)("Submit")

@@ -240,8 +240,8 @@ Public Class frmNewModDocSubDaihyou
             txtDaihyouNM.Text = dsEdit.Tables(0).Rows(0).Item("BefMod")
             ' On a DropDownList, setting Text selects the item whose NM matches the saved name.
             cmbAftDaihyouNM.Text = dsEdit.Tables(0).Rows(0).Item("AftMod")
-            cmbDaihyouExecutive.SelectedValue = dsEdit.Tables(0).Rows(0).Item("Yobi1")
-            cmbAftDaihyouExecutive.SelectedValue = dsEdit.Tables(0).Rows(0).Item("Yobi2")
+            cmbDaihyouExecutive.SelectedValue = CInt(Val(dsEdit.Tables(0).Rows(0).Item("Yobi1") & ""))
+            cmbAftDaihyouExecutive.SelectedValue = CInt(Val(dsEdit.Tables(0).Rows(0).Item("Yobi2") & ""))
 
             'データチェンジ
             If Not IsDBNull(dsEdit.Tables(0).Rows(0).Item("Moddate")) Then

@@ -277,8 +277,8 @@ Public Class frmNewModDocSubEmployee
 
                     ' Yobi2 holds the before staff code and Yobi3 the after staff code, as written
                     ' by updateExec.
-                    cmbExecutiveRetireStaffCD.SelectedValue = mds.Tables(0).Rows(0)("Yobi2")
-                    cmbExecutiveStaffCD.SelectedValue = mds.Tables(0).Rows(0)("Yobi3")
+                    cmbExecutiveRetireStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi2"))
+                    cmbExecutiveStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi3"))
 
                     '選択されている事務所が保存された事務所と同じ場合にデータ取得
                     If mds.Tables(0).Rows(0)("Yobi1") = cmbOfficeNM.SelectedValue Then
@@ -379,7 +379,7 @@ Public Class frmNewModDocSubEmployee
             ' The saved office is selected while mblnLoad is still True, so the office change
             ' handler does not reload staff here. Load calls Set_Combo_StaffMst right after.
             If blnBindFlg And mintEventValue = clsCommon.enmBtnEvent._Edit Then
-                cmbOfficeNM.SelectedValue = mds.Tables(0).Rows(0)("Yobi1")
+                cmbOfficeNM.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi1"))
             End If
 
 

@@ -364,7 +364,7 @@ Public Class frmNewModDocSubExecutive
                         radExecutive1.Checked = True
                         ' mblnLoad is still True, so this selection does not trigger the lookup.
                         ' The boxes are filled from GetStaffData below.
-                        cmbExecutiveStaffCD.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi4")
+                        cmbExecutiveStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi4"))
 
                         dvStaffData = clsAPL.GetStaffData(mds.Tables(0).Rows(0).Item("Yobi4"))
 
@@ -385,7 +385,7 @@ Public Class frmNewModDocSubExecutive
                         radExecutive2.Checked = True
                         ' The retire combo's handler has no load guard, so this assignment may
                         ' also run that handler's own lookup.
-                        cmbExecutiveRetireStaffCD.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi3")
+                        cmbExecutiveRetireStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi3"))
 
                         dvBefExecutiveStaffData = clsAPL.GetStaffData(mds.Tables(0).Rows(0).Item("Yobi3"))
                         If dvBefExecutiveStaffData.Count > 0 Then
@@ -406,9 +406,9 @@ Public Class frmNewModDocSubExecutive
 
                     ElseIf mds.Tables(0).Rows(0).Item("Note") = 3 Then
                         radExecutive3.Checked = True
-                        cmbExecutiveStaffCD.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi4")
+                        cmbExecutiveStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi4"))
 
-                        cmbExecutiveRetireStaffCD.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi3")
+                        cmbExecutiveRetireStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi3"))
 
 
                         dvStaffData = clsAPL.GetStaffData(mds.Tables(0).Rows(0).Item("Yobi4"))
@@ -449,7 +449,7 @@ Public Class frmNewModDocSubExecutive
             End If
 
             If Not mds.Tables(0).Rows(0).Item("Yobi2") = String.Empty Then
-                cmbAfterExecutiveNM.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi2")
+                cmbAfterExecutiveNM.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi2"))
             End If
 
             If Not mds.Tables(0).Rows(0).Item("Yobi5") = String.Empty Then

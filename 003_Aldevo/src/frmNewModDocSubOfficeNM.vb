@@ -366,7 +366,7 @@ Public Class frmNewModDocSubOfficeNM
             ' itself.
             If blnBindFlg And (mintEventValue = clsCommon.enmBtnEvent._Edit) Then
                 '項目の入力にセット
-                cmbOfficeNM.SelectedValue = mds.Tables(0).Rows(0)("Yobi1")
+                cmbOfficeNM.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi1"))
             End If
 
         Catch ex As Exception

@@ -394,7 +394,7 @@ Public Class frmNewModDocSubTRN
             cmbCorporateType.ValueMember = "ID"
             If mintEventValue = clsCommon.enmBtnEvent._Edit Then
                 ' Edit mode reselects the stored type ID. Add mode uses the master's current type.
-                cmbCorporateType.SelectedValue = mds.Tables(0).Rows(0)("Yobi1")
+                cmbCorporateType.SelectedValue = CInt(mds.Tables(0).Rows(0)("Yobi1"))
             ElseIf mintEventValue = clsCommon.enmBtnEvent._Add Then
                 cmbCorporateType.SelectedValue = oldds.Tables(0).Rows(0)("CorporateType")
             End If

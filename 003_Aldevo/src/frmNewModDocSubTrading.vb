@@ -267,8 +267,8 @@ Public Class frmNewModDocSubTrading
                         End If
                         If mintEventValue = clsCommon.enmBtnEvent._Edit Then
                             '補足ドキュメントテーブルより、表示する職員を読み込んで表示する
-                            Me.cmbExecutiveRetireStaffCD.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi2")
-                            Me.cmbExecutiveStaffCD.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi3")
+                            Me.cmbExecutiveRetireStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi2"))
+                            Me.cmbExecutiveStaffCD.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi3"))
                             ' The stored staff details are shown only while the stored office is
                             ' selected. After the user switches office, the placeholder details
                             ' set above remain.
@@ -357,7 +357,7 @@ Public Class frmNewModDocSubTrading
             ' Only Edit mode preselects the saved office. In Add mode the combo keeps whatever the
             ' binding selects first.
             If blnBindFlg And mintEventValue = clsCommon.enmBtnEvent._Edit Then
-                Me.cmbOfficeNM.SelectedValue = mds.Tables(0).Rows(0).Item("Yobi1")
+                Me.cmbOfficeNM.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi1"))
             End If
 
         Catch ex As Exception
