@@ -18,6 +18,8 @@ Public Class NoticeJobTests
              "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@CP", 1, "@CT", 1, "@Pos", 1, "@Del", False)
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
              "@B", 2, "@O", 21, "@N", "本店", "@C", True, "@City", 13103, "@A1", "芝一丁目")
+        FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
+            "@B", 2, "@O", 22, "@N", "横浜支店", "@C", False, "@City", 14104, "@A1", "中区一丁目")
         For Each staff As Object() In {New Object() {31, "鈴木一郎", "ｽｽﾞｷｲﾁﾛｳ", True, New Date(1970, 1, 2)}, New Object() {32, "田中次郎", "ﾀﾅｶｼﾞﾛｳ", False, New Date(1985, 3, 4)}}
             ' As frmAddStaff saves a staff member: every flag set; 31 is the representative and an officer.
             FormsTests.Exec("INSERT INTO TB_StaffMst (BelongCompanyCD,StaffCD,NM,StaffKana,OfficeCD,Birthday,ExecutiveFlg,ApplicantFlag,ExecutiveNM,EmployeeFlag,DecreeNo2ServantFlag,FullTimeTradingChiefFlag,ResidentBuildingTradingChiefFlag) " &
@@ -47,6 +49,10 @@ Public Class NoticeJobTests
                       hub.Close()
                   ElseIf f.Controls.Find("txtNewTitle", True).Length > 0 Then
                       f.Controls.Find("txtNewTitle", True)(0).Text = "変更届"
+                      ' The employee notice is for an office, the chief's for a broker.
+                      For Each c As ComboBox In f.Controls.Find("cmbOfficeNM", True).Concat(f.Controls.Find("cmbStaffNM", True))
+                          c.SelectedValue = If(c.Name = "cmbOfficeNM", 21, 31)
+                      Next
                       DirectCast(f.Controls.Find("cmdSaveClose", True)(0), Button).PerformClick()
                   Else
                       opened += 1
@@ -60,22 +66,21 @@ Public Class NoticeJobTests
                   End If
               End Sub, answer)
         Assert.Equal(2, opened)
-        Dim doc As DataRow = FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title = '変更届'", "ID DESC")(0)
-        Return FormsTests.Rows("TB_NewModModDocSub", "AttachCD", doc("ID")).Rows(0)
+        Return FormsTests.Rows("TB_NewModModDocSub", "CompanyCD", 2).Select("", "ID DESC")(0)
     End Function
 
     ''' <summary>
-    ''' A roster change through the hub's button: each named control gets its value (an Integer is the value
+    ''' A change through the hub's button: each named control gets its value (an Integer is the value
     ''' of a combo box, a String the text of a box); on reopening the last one shows its value again, and
     ''' the saved entry's AftMod holds aftMod.
     ''' </summary>
-    Private Shared Function Change(buttonName As String, aftMod As String, ParamArray namesValues() As Object) As String
+    Private Shared Function Change(hub As frmSelectNoticeBase, buttonName As String, aftMod As String, ParamArray namesValues() As Object) As String
         Dim value As Func(Of Form, Integer, Object) =
             Function(f, i)
                 Dim c As Control = f.Controls.Find(CStr(namesValues(i)), True)(0)
                 Return If(TypeOf c Is ComboBox, DirectCast(c, ComboBox).SelectedValue, c.Text)
             End Function
-        Dim dr As DataRow = AddThroughHub(New frmNewModDoc, buttonName,
+        Dim dr As DataRow = AddThroughHub(hub, buttonName,
                                           Sub(f)
                                               For i As Integer = 0 To namesValues.Length - 1 Step 2
                                                   Dim c As Control = f.Controls.Find(CStr(namesValues(i)), True)(0)
@@ -89,36 +94,61 @@ Public Class NoticeJobTests
 
     <Fact>
     Public Sub RosterChangeOfTradeNameIsSavedAndShownAgain()
-        Assert.Equal("1", Change("cmdTRN", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事"))
+        Assert.Equal("1", Change(New frmNewModDoc, "cmdTRN", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事"))
     End Sub
 
     <Fact>
     Public Sub RosterChangeOfOfficeNameIsSavedAndShownAgain()
-        Assert.Equal("7", Change("cmdOfficeNM", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店"))
+        Assert.Equal("7", Change(New frmNewModDoc, "cmdOfficeNM", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店"))
     End Sub
 
     <Fact>
     Public Sub RosterChangeOfRepresentativeIsSavedAndShownAgain()
-        Assert.Equal("3", Change("cmdDaihyou", "田中次郎", "cmbAftDaihyouNM", 32))
+        Assert.Equal("3", Change(New frmNewModDoc, "cmdDaihyou", "田中次郎", "cmbAftDaihyouNM", 32))
     End Sub
 
     <Fact>
     Public Sub RosterChangeOfOfficersIsSavedAndShownAgain()
-        Assert.Equal("2", Change("cmdExecutive", "田中次郎", "cmbExecutiveStaffCD", 32))
+        Assert.Equal("2", Change(New frmNewModDoc, "cmdExecutive", "田中次郎", "cmbExecutiveStaffCD", 32))
     End Sub
 
     <Fact>
     Public Sub RosterChangeOfOfficerNameIsSavedAndShownAgain()
-        Assert.Equal("4", Change("cmdNM", "鈴木一朗", "cmbStaffNM", 31, "txtStaffNM", "鈴木一朗"))
+        Assert.Equal("4", Change(New frmNewModDoc, "cmdNM", "鈴木一朗", "cmbStaffNM", 31, "txtStaffNM", "鈴木一朗"))
     End Sub
 
     <Fact>
     Public Sub RosterChangeOfFullTimeBrokerIsSavedAndShownAgain()
-        Assert.Equal("10", Change("cmdTrading", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
+        Assert.Equal("10", Change(New frmNewModDoc, "cmdTrading", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
     End Sub
 
     <Fact>
     Public Sub RosterChangeOfCabinetOrderManagerIsSavedAndShownAgain()
-        Assert.Equal("9", Change("cmdEmployee", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
+        Assert.Equal("9", Change(New frmNewModDoc, "cmdEmployee", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeNoticeOfNewlyEngagedIsSavedAndShownAgain()
+        Assert.Equal("21", Change(New frmSelectEmployeeChangeNotice, "cmdAddEmployee", "", "cmbStaffNM", 32))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeNoticeOfOneWhoLeftIsSavedAndShownAgain()
+        Assert.Equal("22", Change(New frmSelectEmployeeChangeNotice, "cmdDeleteEmployee", "", "cmbStaffNM", 32))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeNoticeOfNameChangeIsSavedAndShownAgain()
+        Assert.Equal("23", Change(New frmSelectEmployeeChangeNotice, "cmdName", "田中二郎", "cmbStaffNM", 32, "txtStaffNM", "田中二郎"))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeNoticeOfTransferIsSavedAndShownAgain()
+        Assert.Equal("24", Change(New frmSelectEmployeeChangeNotice, "cmdRelocation", "横浜支店", "cmbStaffNM", 32, "cmbOfficeNM", 22))
+    End Sub
+
+    <Fact>
+    Public Sub ChiefNoticeOfTheEmployingDealerIsSavedAndShownAgain()
+        Assert.Equal("34", Change(New frmSelectChiefChangeNotice, "cmdMatters", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事"))
     End Sub
 End Class

@@ -226,7 +226,7 @@ Public Class frmEditEmployeeChangeNoticeName
                     " FROM TB_StaffMst" + _
                     " LEFT JOIN TB_OfficeMst ON TB_StaffMst.OfficeCD = TB_OfficeMst.OfficeCD" + _
                     " WHERE TB_StaffMst.BelongCompanyCD = ?" + _
-                    " AND TB_StaffMst.OfficeCD = " & mlngOfficeCD + _
+                    " AND TB_StaffMst.OfficeCD = " & mlngOfficeCD & _
                     " ORDER BY TB_StaffMst.BelongCompanyCD"
 
             da.SelectCommand = New OleDb.OleDbCommand(strSql, Com)
