@@ -92,63 +92,22 @@ Public Class NoticeJobTests
         Return CStr(dr("ModType"))
     End Function
 
-    <Fact>
-    Public Sub RosterChangeOfTradeNameIsSavedAndShownAgain()
-        Assert.Equal("1", Change(New frmNewModDoc, "cmdTRN", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事"))
-    End Sub
-
-    <Fact>
-    Public Sub RosterChangeOfOfficeNameIsSavedAndShownAgain()
-        Assert.Equal("7", Change(New frmNewModDoc, "cmdOfficeNM", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店"))
-    End Sub
-
-    <Fact>
-    Public Sub RosterChangeOfRepresentativeIsSavedAndShownAgain()
-        Assert.Equal("3", Change(New frmNewModDoc, "cmdDaihyou", "田中次郎", "cmbAftDaihyouNM", 32))
-    End Sub
-
-    <Fact>
-    Public Sub RosterChangeOfOfficersIsSavedAndShownAgain()
-        Assert.Equal("2", Change(New frmNewModDoc, "cmdExecutive", "田中次郎", "cmbExecutiveStaffCD", 32))
-    End Sub
-
-    <Fact>
-    Public Sub RosterChangeOfOfficerNameIsSavedAndShownAgain()
-        Assert.Equal("4", Change(New frmNewModDoc, "cmdNM", "鈴木一朗", "cmbStaffNM", 31, "txtStaffNM", "鈴木一朗"))
-    End Sub
-
-    <Fact>
-    Public Sub RosterChangeOfFullTimeBrokerIsSavedAndShownAgain()
-        Assert.Equal("10", Change(New frmNewModDoc, "cmdTrading", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
-    End Sub
-
-    <Fact>
-    Public Sub RosterChangeOfCabinetOrderManagerIsSavedAndShownAgain()
-        Assert.Equal("9", Change(New frmNewModDoc, "cmdEmployee", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32))
-    End Sub
-
-    <Fact>
-    Public Sub EmployeeNoticeOfNewlyEngagedIsSavedAndShownAgain()
-        Assert.Equal("21", Change(New frmSelectEmployeeChangeNotice, "cmdAddEmployee", "", "cmbStaffNM", 32))
-    End Sub
-
-    <Fact>
-    Public Sub EmployeeNoticeOfOneWhoLeftIsSavedAndShownAgain()
-        Assert.Equal("22", Change(New frmSelectEmployeeChangeNotice, "cmdDeleteEmployee", "", "cmbStaffNM", 32))
-    End Sub
-
-    <Fact>
-    Public Sub EmployeeNoticeOfNameChangeIsSavedAndShownAgain()
-        Assert.Equal("23", Change(New frmSelectEmployeeChangeNotice, "cmdName", "田中二郎", "cmbStaffNM", 32, "txtStaffNM", "田中二郎"))
-    End Sub
-
-    <Fact>
-    Public Sub EmployeeNoticeOfTransferIsSavedAndShownAgain()
-        Assert.Equal("24", Change(New frmSelectEmployeeChangeNotice, "cmdRelocation", "横浜支店", "cmbStaffNM", 32, "cmbOfficeNM", 22))
-    End Sub
-
-    <Fact>
-    Public Sub ChiefNoticeOfTheEmployingDealerIsSavedAndShownAgain()
-        Assert.Equal("34", Change(New frmSelectChiefChangeNotice, "cmdMatters", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事"))
+    ''' <summary>Survey jobs 31-37 (roster changes), 47-50 (employee changes) and 54 (the chief's employing dealer).</summary>
+    <Theory>
+    <InlineData("frmNewModDoc", "cmdTRN", "1", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事")>
+    <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店")>
+    <InlineData("frmNewModDoc", "cmdDaihyou", "3", "田中次郎", "cmbAftDaihyouNM", 32)>
+    <InlineData("frmNewModDoc", "cmdExecutive", "2", "田中次郎", "cmbExecutiveStaffCD", 32)>
+    <InlineData("frmNewModDoc", "cmdNM", "4", "鈴木一朗", "cmbStaffNM", 31, "txtStaffNM", "鈴木一朗")>
+    <InlineData("frmNewModDoc", "cmdTrading", "10", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32)>
+    <InlineData("frmNewModDoc", "cmdEmployee", "9", "田中次郎", "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32)>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdAddEmployee", "21", "田中次郎", "cmbStaffNM", 32)>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdDeleteEmployee", "22", "──", "cmbStaffNM", 32)>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdName", "23", "田中二郎", "cmbStaffNM", 32, "txtStaffNM", "田中二郎")>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdRelocation", "24", "横浜支店", "cmbStaffNM", 32, "cmbOfficeNM", 22)>
+    <InlineData("frmSelectChiefChangeNotice", "cmdMatters", "34", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事")>
+    Public Sub AChangeEnteredThroughItsHubIsSavedAndShownAgain(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
+        Dim form As frmSelectNoticeBase = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
+        Assert.Equal(modType, Change(form, button, aftMod, namesValues))
     End Sub
 End Class
