@@ -36,16 +36,17 @@ Public Class NoticeJobTests
     ''' Opens hub, makes a new document through its name dialog, presses the content button, lets fill
     ''' enter the change and save it, then opens the entry again and hands it to check.
     ''' </summary>
-    Private Shared Function AddThroughHub(hub As frmSelectNoticeBase, buttonName As String, fill As Action(Of Form), check As Action(Of Form),
+    Private Shared Function AddThroughHub(hub As Form, buttonName As String, fill As Action(Of Form), check As Action(Of Form),
                                           Optional answer As DialogResult = DialogResult.Yes) As DataRow
         Dim opened As Integer = 0
         FormsTests.RunUI(Sub() hub.ShowDialog(),
               Sub(f)
                   If f Is hub Then
-                      hub.cmdNewDoc.PerformClick()
-                      DirectCast(hub.Controls.Find(buttonName, True)(0), Button).PerformClick()
-                      Assert.Equal(1, hub.dgvNewModModDocSub.RowCount)
-                      hub.cmdEdit.PerformClick()
+                      Dim click As Action(Of String) = Sub(name) DirectCast(hub.Controls.Find(name, True)(0), Button).PerformClick()
+                      click("cmdNewDoc")
+                      click(buttonName)
+                      Assert.Equal(1, DirectCast(hub.Controls.Find("dgvNewModModDocSub", True)(0), DataGridView).RowCount)
+                      click("cmdEdit")
                       hub.Close()
                   ElseIf f.Controls.Find("txtNewTitle", True).Length > 0 Then
                       f.Controls.Find("txtNewTitle", True)(0).Text = "変更届"
@@ -74,7 +75,7 @@ Public Class NoticeJobTests
     ''' of a combo box, a String the text of a box); on reopening the last one shows its value again, and
     ''' the saved entry's AftMod holds aftMod.
     ''' </summary>
-    Private Shared Function Change(hub As frmSelectNoticeBase, buttonName As String, aftMod As String, ParamArray namesValues() As Object) As String
+    Private Shared Function Change(hub As Form, buttonName As String, aftMod As String, ParamArray namesValues() As Object) As String
         Dim value As Func(Of Form, Integer, Object) =
             Function(f, i)
                 Dim c As Control = f.Controls.Find(CStr(namesValues(i)), True)(0)
@@ -92,7 +93,7 @@ Public Class NoticeJobTests
         Return CStr(dr("ModType"))
     End Function
 
-    ''' <summary>Survey jobs 31-37 (roster changes), 47-50 (employee changes) and 54 (the chief's employing dealer).</summary>
+    ''' <summary>Survey jobs 31-37 (roster changes), 47-50 (employee changes), 54 (the chief's employing dealer) and 39-42 (licence rewrite).</summary>
     <Theory>
     <InlineData("frmNewModDoc", "cmdTRN", "1", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事")>
     <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店")>
@@ -106,8 +107,11 @@ Public Class NoticeJobTests
     <InlineData("frmSelectEmployeeChangeNotice", "cmdName", "23", "田中二郎", "cmbStaffNM", 32, "txtStaffNM", "田中二郎")>
     <InlineData("frmSelectEmployeeChangeNotice", "cmdRelocation", "24", "横浜支店", "cmbStaffNM", 32, "cmbOfficeNM", 22)>
     <InlineData("frmSelectChiefChangeNotice", "cmdMatters", "34", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事")>
+    <InlineData("frmSelectRewriteLicense", "cmdTRN", "41", "新日本商事", "txtTRNKana", "ｼﾝﾆﾎﾝｼｮｳｼﾞ", "txtTRN", "新日本商事")>
+    <InlineData("frmSelectRewriteLicense", "cmdOfficeAddress", "43", "浜松町二丁目", "txtCityCD", "13103", "txtAddress1", "浜松町二丁目")>
+    <InlineData("frmSelectRewriteLicense", "cmdNMChange", "42", "鈴木一朗", "txtKana", "ｽｽﾞｷｲﾁﾛｳ", "txtNM", "鈴木一朗")>
     Public Sub AChangeEnteredThroughItsHubIsSavedAndShownAgain(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
-        Dim form As frmSelectNoticeBase = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
+        Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
         Assert.Equal(modType, Change(form, button, aftMod, namesValues))
     End Sub
 End Class

@@ -191,7 +191,10 @@ Public Class frmSelectRewriteLicense
             End If
 
             ' If the kept ID is no longer in the list, selection falls back to the first row.
+            ' Mono's grid raises SelectionChanged again for the row already selected: the reselection must not reload.
+            Dim blnLoad As Boolean = mblnLoad : mblnLoad = True
             Call Set_SelectDataGridView(lngAddCD)
+            mblnLoad = blnLoad
 
         Catch ex As Exception
             Call gErrMsg("frmSelectRewriteLicense - Set_SubDataset", ex.StackTrace, enmErrMsg.errStop, "")
