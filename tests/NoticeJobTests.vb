@@ -114,4 +114,59 @@ Public Class NoticeJobTests
         Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
         Assert.Equal(modType, Change(form, button, aftMod, namesValues))
     End Sub
+
+    ''' <summary>
+    ''' Prints the newest document of the hub as a user does: its print button, the forms its entries
+    ''' preselect, the print options, then the preview; returns the text of every filled cell.
+    ''' </summary>
+    Private Shared Function PrintNewest(hub As Form) As String
+        Dim folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gConfigOption.strPathFormFile = folder
+        gstrFromFilePath = folder
+        Dim text As New Text.StringBuilder
+        Dim click As Action(Of Form, String) = Sub(f, name) DirectCast(f.Controls.Find(name, True)(0), Button).PerformClick()
+        Dim cellsOf As Func(Of NPOI.SS.UserModel.IWorkbook, List(Of String)) =
+            Function(book)
+                Dim all As New List(Of String)
+                For i As Integer = 0 To book.NumberOfSheets - 1
+                    For Each r As NPOI.SS.UserModel.IRow In book.GetSheetAt(i)
+                        all.AddRange(r.Cells.Select(Function(c) c.ToString()))
+                    Next
+                Next
+                Return all
+            End Function
+        FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  Dim viewer = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().SingleOrDefault()
+                  If f Is hub Then
+                      click(hub, "cmdPrint")
+                      hub.Close()
+                  ElseIf TypeOf f Is frmPrintOption Then
+                      click(f, "cmdNext")
+                  ElseIf viewer IsNot Nothing Then
+                      ' The labels beside the template's marker cells are left out: only what was filled in remains.
+                      Using template As New NPOI.HSSF.UserModel.HSSFWorkbook(IO.File.OpenRead(folder & viewer.PrintDocumentName))
+                          Dim labels As New HashSet(Of String)(cellsOf(template).Select(Function(c) c.TrimStart("*"c)))
+                          text.Append(String.Concat(cellsOf(viewer.Document.Book).Where(Function(c) Not labels.Contains(c))))
+                      End Using
+                      f.Close()
+                  Else
+                      Assert.NotEmpty(DirectCast(f.Controls.Find("dgvList", True)(0), DataGridView).SelectedRows)
+                      click(f, "cmdPrint")
+                      f.Close()
+                  End If
+              End Sub)
+        Return text.ToString()
+    End Function
+
+    ''' <summary>Survey jobs 43, 55 and the roster change's print: what was entered shows on the printed form.</summary>
+    <Theory>
+    <InlineData("frmNewModDoc", "cmdTRN", "1", "東西商事", "txtAfterTRNKana", "ﾄｳｻﾞｲｼｮｳｼﾞ", "txtAfterTRN", "東西商事")>
+    <InlineData("frmSelectRewriteLicense", "cmdTRN", "41", "大和商事", "txtTRNKana", "ﾔﾏﾄｼｮｳｼﾞ", "txtTRN", "大和商事")>
+    <InlineData("frmSelectChiefChangeNotice", "cmdMatters", "34", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事")>
+    Public Sub AChangeIsPrintedWithWhatWasEntered(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
+        Dim newHub As Func(Of Form) = Function() Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
+        Assert.Equal(modType, Change(newHub(), button, aftMod, namesValues))
+        Assert.Contains(aftMod, PrintNewest(newHub()))
+    End Sub
 End Class

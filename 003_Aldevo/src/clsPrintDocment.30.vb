@@ -780,7 +780,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**事務所_前_名称").Value = ""
                             XlsReport1.Cell("**事務所_前_所在地").Value = ""
 
-                        Case 6
+                        Case 6, 7
                             '営業所（変更）'
                             objOfficeData = objApp2.GetOfficeData(CInt(objDT(i)("Yobi1")))
 
