@@ -1,0 +1,278 @@
+Imports System.IO
+Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
+Imports Aldevo
+
+' Jobs 85-100 and 117-118 (shared/survey/jobs.md): the renewal list, user profiles, environment settings,
+' masters and backup settings, through the forms as frmMainMenu and frmMst open them, on a fresh catalog of the
+' SQL Server stand-in. The registry keys the forms write are saved first and put back afterwards.
+Public Class SettingsJobTests
+    Implements IDisposable
+
+    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "j14" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Saved As New Dictionary(Of String, Dictionary(Of String, Object))
+    Private ReadOnly Shown As New List(Of String)
+
+    Public Sub New()
+        For Each key As String In {"Software\Aldevo", "Software\Aldevo\Config", "Software\Apply10\Config"}
+            Dim values As New Dictionary(Of String, Object)
+            Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(key)
+                If k IsNot Nothing Then
+                    For Each name As String In k.GetValueNames()
+                        values(name) = k.GetValue(name)
+                    Next
+                End If
+            End Using
+            Saved(key) = values
+        Next
+        Directory.CreateDirectory(Dir)
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Dir)
+        gstrCon = DBCON_STR.Replace("サーバー名", ".")
+        Sql("DELETE FROM TB_City WHERE 1 = 0")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each key As String In Saved.Keys
+            Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(key)
+                For Each name As String In k.GetValueNames()
+                    If Not Saved(key).ContainsKey(name) Then k.DeleteValue(name)
+                Next
+                For Each v In Saved(key)
+                    k.SetValue(v.Key, v.Value)
+                Next
+                k.Flush()
+            End Using
+        Next
+    End Sub
+
+    ' Runs act; each form named in steps is handed to its step once it shows; a message box is answered with
+    ' answer (its text kept in Shown); a form left open after its step is closed.
+    Private Sub Drive(act As Action, answer As DialogResult, ParamArray steps() As KeyValuePair(Of String, Action(Of Form)))
+        Dim done As New HashSet(Of Form)
+        Dim handler As EventHandler =
+            Sub(s, e)
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                    If Not f.Visible OrElse done.Contains(f) Then Continue For
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        done.Add(f)
+                        Shown.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & f.Text)
+                        f.DialogResult = answer
+                        Continue For
+                    End If
+                    For Each st In steps.Where(Function(x) x.Key = f.Name)
+                        done.Add(f)
+                        st.Value.Invoke(f)
+                        If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                    Next
+                Next
+            End Sub
+        AddHandler Application.Idle, handler
+        Try
+            act()
+        Finally
+            RemoveHandler Application.Idle, handler
+        End Try
+    End Sub
+
+    Private Shared Function Stp(name As String, act As Action(Of Form)) As KeyValuePair(Of String, Action(Of Form))
+        Return New KeyValuePair(Of String, Action(Of Form))(name, act)
+    End Function
+
+    Private Function Sql(text As String) As DataTable
+        Dim cp As New clsCommonProc
+        If Not text.StartsWith("SELECT") Then
+            Assert.True(cp.Exec_SQL(text))
+            Return Nothing
+        End If
+        Using c As New SqliteConnection("Data Source=" & Path.Combine(Dir, "Apply10.db")), a As New SqliteDataAdapter(text, c)
+            Dim t As New DataTable
+            a.Fill(t)
+            Return t
+        End Using
+    End Function
+
+    Private Shared Sub Click(f As Form, name As String)
+        CType(f.Controls.Find(name, True).Single(), Button).PerformClick()
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
+        Return CType(f.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ' Adds a row of values (column, value, ...) to the table the grid shows.
+    Private Shared Sub AddRow(dgv As DataGridView, ParamArray values() As Object)
+        Dim t As DataTable = CType(dgv.DataSource, DataTable)
+        Dim r As DataRow = t.NewRow()
+        For i As Integer = 0 To values.Length - 1 Step 2
+            r(CStr(values(i))) = values(i + 1)
+        Next
+        t.Rows.Add(r)
+    End Sub
+
+    Private Shared Function Reg(key As String, name As String) As Object
+        Return Registry.GetValue("HKEY_LOCAL_MACHINE\" & key, name, Nothing)
+    End Function
+
+    <Fact>
+    Public Sub RenewalListFindsCompaniesWhoseTermEndsInTheSearchedPeriod()
+        Sql("INSERT INTO TB_City (PrefCode, CityCode, PrefName1, CityName) VALUES (13, 13101, '東京都', '千代田区')")
+        Sql("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, ExpirationDate, DelFlg, ClosedFlg, LicenseNumber1) VALUES (1, '更新不動産', '2021-06-10', 0, 0, 13)")
+        Sql("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, ExpirationDate, DelFlg, ClosedFlg, LicenseNumber1) VALUES (2, '先の不動産', '2024-06-10', 0, 0, 13)")
+        Sql("INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, CentralOfficeFlg, CityCD, Address1) VALUES (1, 1, 1, 13101, '丸の内1-1')")
+        Dim rows As New List(Of String)
+        Using f As New frmUpdateLicenseList
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmUpdateLicenseList", Sub(g)
+                                                  f.txtPeriodFrom.Text = "2026/06/01"
+                                                  f.txtPeriodTo.Text = "2026/06/30"
+                                                  f.btnSearch.PerformClick()
+                                                  For i As Integer = 0 To f.mrowUpdateLicense.Rows.Count - 1
+                                                      rows.Add(f.mrowUpdateLicense.Rows(i).Cells("txtTRN").Value & " " & f.mrowUpdateLicense.Rows(i).Cells("txtExpDate").DisplayText & " " & f.mrowUpdateLicense.Rows(i).Cells("txtAddress").Value)
+                                                  Next
+                                              End Sub))
+        End Using
+        Assert.Equal(1, rows.Count)
+        Assert.StartsWith("更新不動産", rows(0))
+        Assert.Contains("東京都千代田区丸の内1-1", rows(0))
+    End Sub
+
+    <Fact>
+    Public Sub UserProfileIsAddedEditedAndShownAgain()
+        Using f As New frmUserInfo
+            f.btnEvent = clsCommon.enmBtnEvent._Add
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmUserInfo", Sub(g)
+                                         f.txtUserNM.Text = "宅建行政書士事務所"
+                                         f.txtDaihyouNM.Text = "代理 太郎"
+                                         f.cmdSaveClose.PerformClick()
+                                     End Sub))
+        End Using
+        Dim id As Long = CLng(Sql("SELECT ID FROM TB_UserInfo WHERE UserNM = '宅建行政書士事務所'").Rows(0)(0))
+        Using f As New frmUserInfo
+            f.btnEvent = clsCommon.enmBtnEvent._Edit
+            f.IDInfo = id
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmUserInfo", Sub(g)
+                                         Assert.Equal("代理 太郎", f.txtDaihyouNM.Text)
+                                         f.txtDaihyouNM.Text = "代理 花子"
+                                         f.txtDaihyouNM.Focus()
+                                         f.txtUserNM.Focus()
+                                         f.cmdSaveClose.PerformClick()
+                                     End Sub))
+        End Using
+        Assert.Equal("代理 花子", Sql("SELECT DaihyouNM FROM TB_UserInfo WHERE ID = " & id).Rows(0)(0))
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub EnvironmentSettingsAreSavedAndReadBackButAWrongKeyIsNot()
+        Dim lic As Object = Reg("Software\Aldevo\Config", "License1")
+        Using f As New frmEnv(0)
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmEnv", Sub(g)
+                                    f.txtPathFormFileUser.Text = Dir & "\user\"
+                                    f.txtBackUpPath.Text = Dir & "\bk\"
+                                    f.txtUpdateSiteID.Text = "site-id"
+                                    f.txtUpdateSitePW.Text = "site-pw"
+                                    f.pibScreenColor.BackColor = Color.FromArgb(255, 200, 220, 240)
+                                    f.tabEnvInfo.SelectedIndex = f.tabEnvInfo.TabPages.Count - 1
+                                    f.txtLicense1.Text = "abcd"
+                                    f.txtLicense2.Text = "1234"
+                                    f.txtLicense1.Focus()
+                                    f.txtLicense2.Focus()
+                                    f.cmdClose.PerformClick()
+                                End Sub))
+        End Using
+        Assert.Equal(lic, Reg("Software\Aldevo\Config", "License1"))
+        Assert.Contains("ライセンス認証エラー", Shown.Single())
+        gLoadReg()
+        Assert.Equal(Dir & "\user\", gConfigOption.strPathFormFileUser)
+        Using f As New frmEnv(0)
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmEnv", Sub(g)
+                                    Assert.Equal(Dir & "\bk\", f.txtBackUpPath.Text)
+                                    Assert.Equal("site-id", f.txtUpdateSiteID.Text)
+                                    Assert.Equal(Color.FromArgb(255, 200, 220, 240).ToArgb(), f.pibScreenColor.BackColor.ToArgb())
+                                    Assert.Equal("ライセンスキーが未登録です（体験版）", f.lblLicense.Text)
+                                    Assert.True(f.optStandAlone.Checked)
+                                End Sub))
+        End Using
+        Assert.Single(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub BackUpSettingsAreSavedAndShownAgain()
+        Using f As New frmBackUp
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmBackUp", Sub(g)
+                                       f.txtFilePath.Text = Dir
+                                       f.optBakuUpTimingC.Checked = True
+                                       f.optStrageTermB.Checked = True
+                                       f.chkDayOneExe.Checked = False
+                                       f.cmdClose.PerformClick()
+                                   End Sub))
+        End Using
+        Assert.Equal(Dir, Reg("Software\Aldevo\Config", "BackUpPath"))
+        Using f As New frmBackUp
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmBackUp", Sub(g)
+                                       Assert.Equal(Dir, f.txtFilePath.Text)
+                                       Assert.True(f.optBackUpYes.Checked)
+                                       Assert.True(f.optBakuUpTimingC.Checked)
+                                       Assert.True(f.optStrageTermB.Checked)
+                                       Assert.False(f.chkDayOneExe.Checked)
+                                   End Sub))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MastersKeepNewRows()
+        Using f As New frmMst
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmMst", Sub(g) f.cmdGroupCode.PerformClick()),
+                  Stp("frmAddGroupCode", Sub(g)
+                                             CType(Ctl(Of DataGridView)(g, "dgvGroupCode").DataSource, DataTable).Rows.Add(DBNull.Value, 9, "宅建協会")
+                                             Click(g, "cmdSaveClose")
+                                         End Sub))
+        End Using
+        Sql("INSERT INTO TB_City (PrefCode, CityCode, CityName) VALUES (13, 13101, '千代田区')")
+        Sql("INSERT INTO TB_UserStaff (UserStaffCD, UserStaffNM) VALUES (1, '担当 花子')")
+        Using f As New frmAddCityCode
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmAddCityCode", Sub(g)
+                                            AddRow(f.dgvCity, "PrefCode", 13, "CityCode", 13102, "CityName", "中央区")
+                                            f.cmdSaveClose.PerformClick()
+                                        End Sub))
+        End Using
+        Using f As New frmUserStaff
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmUserStaff", Sub(g)
+                                          AddRow(f.dgvUserStaff, "UserStaffNM", "担当 一郎", "Pass", "pw")
+                                          f.cmdSaveClose.PerformClick()
+                                      End Sub))
+        End Using
+        Assert.Empty(Shown)
+        Assert.Equal("宅建協会", Sql("SELECT Name FROM MB_Group WHERE Code = 9").Rows(0)(0))
+        Assert.Equal("中央区", Sql("SELECT CityName FROM TB_City WHERE CityCode = 13102").Rows(0)(0))
+        Assert.Equal("担当 一郎", Sql("SELECT UserStaffNM FROM TB_UserStaff WHERE UserStaffCD = 2").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub ProxyTextIsAddedAndTextTenIsReset()
+        Sql("INSERT INTO TB_ProxyTextMst (ProxyTextCD, Title, ProxyText) VALUES (10, '標準', '古い文章')")
+        Using f As New frmProxyTextMstList
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmProxyTextMstList", Sub(g)
+                                                 f.cmdAdd.PerformClick()
+                                                 f.cmdReadMst.PerformClick()
+                                             End Sub),
+                  Stp("frmProxyTextMst", Sub(g)
+                                             Ctl(Of TextBox)(g, "txtTitle").Text = "追加文章"
+                                             Ctl(Of TextBox)(g, "txtProxyText").Text = "１．登録に関する一切の件。"
+                                             Click(g, "cmdSaveClose")
+                                         End Sub))
+        End Using
+        Assert.Equal("１．登録に関する一切の件。", Sql("SELECT ProxyText FROM TB_ProxyTextMst WHERE Title = '追加文章'").Rows(0)(0))
+        Assert.StartsWith("１．宅地建物取引業者免許申請に係る", CStr(Sql("SELECT ProxyText FROM TB_ProxyTextMst WHERE ProxyTextCD = 10").Rows(0)(0)))
+    End Sub
+End Class
