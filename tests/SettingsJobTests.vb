@@ -66,8 +66,8 @@ Public Class SettingsJobTests
                     Next
                 Next
             End Sub
-        AddHandler Application.Idle, handler
         Try
+            AddHandler Application.Idle, handler
             act()
         Finally
             RemoveHandler Application.Idle, handler
