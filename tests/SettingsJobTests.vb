@@ -45,10 +45,11 @@ Public Class SettingsJobTests
         Next
     End Sub
 
-    ' Runs act; each form named in steps is handed to its step once it shows; a message box is answered with
+    ' Runs act; each form that shows is handed to the first unused step of its name; a message box is answered with
     ' answer (its text kept in Shown); a form left open after its step is closed.
     Private Sub Drive(act As Action, answer As DialogResult, ParamArray steps() As KeyValuePair(Of String, Action(Of Form)))
         Dim done As New HashSet(Of Form)
+        Dim used As New List(Of KeyValuePair(Of String, Action(Of Form)))
         Dim handler As EventHandler =
             Sub(s, e)
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
@@ -59,11 +60,12 @@ Public Class SettingsJobTests
                         f.DialogResult = answer
                         Continue For
                     End If
-                    For Each st In steps.Where(Function(x) x.Key = f.Name)
-                        done.Add(f)
-                        st.Value.Invoke(f)
-                        If Not f.IsDisposed AndAlso f.Visible Then f.Close()
-                    Next
+                    Dim st As Integer = Array.FindIndex(steps, Function(x) x.Key = f.Name AndAlso Not used.Contains(x))
+                    If st < 0 Then Continue For
+                    done.Add(f)
+                    used.Add(steps(st))
+                    steps(st).Value.Invoke(f)
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Close()
                 Next
             End Sub
         Try
@@ -138,30 +140,55 @@ Public Class SettingsJobTests
 
     <Fact>
     Public Sub UserProfileIsAddedEditedAndShownAgain()
-        Using f As New frmUserInfo
-            f.btnEvent = clsCommon.enmBtnEvent._Add
-            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+        Using f As New frmUserInfoList
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmUserInfoList", Sub(g)
+                                             f.cmdAdd.PerformClick()
+                                             f.cmdNext.PerformClick()
+                                         End Sub),
                   Stp("frmUserInfo", Sub(g)
-                                         f.txtUserNM.Text = "宅建行政書士事務所"
-                                         f.txtDaihyouNM.Text = "代理 太郎"
-                                         f.cmdSaveClose.PerformClick()
+                                         Ctl(Of TextBox)(g, "txtUserNM").Text = "宅建行政書士事務所"
+                                         Ctl(Of TextBox)(g, "txtDaihyouNM").Text = "代理 太郎"
+                                         Click(g, "cmdSaveClose")
+                                     End Sub),
+                  Stp("frmUserInfo", Sub(g)
+                                         Assert.Equal("代理 太郎", Ctl(Of TextBox)(g, "txtDaihyouNM").Text)
+                                         Ctl(Of TextBox)(g, "txtDaihyouNM").Text = "代理 花子"
+                                         Ctl(Of TextBox)(g, "txtDaihyouNM").Focus()
+                                         Ctl(Of TextBox)(g, "txtUserNM").Focus()
+                                         Click(g, "cmdSaveClose")
                                      End Sub))
         End Using
-        Dim id As Long = CLng(Sql("SELECT ID FROM TB_UserInfo WHERE UserNM = '宅建行政書士事務所'").Rows(0)(0))
-        Using f As New frmUserInfo
-            f.btnEvent = clsCommon.enmBtnEvent._Edit
-            f.IDInfo = id
-            Drive(Sub() f.ShowDialog(), DialogResult.OK,
-                  Stp("frmUserInfo", Sub(g)
-                                         Assert.Equal("代理 太郎", f.txtDaihyouNM.Text)
-                                         f.txtDaihyouNM.Text = "代理 花子"
-                                         f.txtDaihyouNM.Focus()
-                                         f.txtUserNM.Focus()
-                                         f.cmdSaveClose.PerformClick()
-                                     End Sub))
-        End Using
-        Assert.Equal("代理 花子", Sql("SELECT DaihyouNM FROM TB_UserInfo WHERE ID = " & id).Rows(0)(0))
+        Assert.Equal("代理 花子", Sql("SELECT DaihyouNM FROM TB_UserInfo WHERE UserNM = '宅建行政書士事務所'").Rows(0)(0))
         Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub UserProfilesAreCopiedFromTheSisterProductWhereItIsInstalled()
+        Const Uninstall As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\j14-sister"
+        Sql("INSERT INTO T_UserInfo (UserNM, DaihyouNM, DaihyouExecutiveFlg, CorporateFlg, MemberNo, Email) VALUES ('建設事務所', '建設 次郎', 1, NULL, NULL, 'a@example.com')")
+        Dim visible As New List(Of Boolean)
+        Try
+            For Each name As String In {"他製品", "建設業.NET"}
+                Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(Uninstall)
+                    k.SetValue("DisplayName", name)
+                End Using
+                Using f As New frmUserInfoList
+                    Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                          Stp("frmUserInfoList", Sub(g)
+                                                     visible.Add(f.cmdCnvApply.Visible)
+                                                     If f.cmdCnvApply.Visible Then f.cmdCnvApply.PerformClick()
+                                                 End Sub))
+                End Using
+            Next
+        Finally
+            Registry.LocalMachine.DeleteSubKeyTree(Uninstall, False)
+        End Try
+        Assert.Equal({False, True}, visible)
+        Dim t As DataTable = Sql("SELECT UserNM, DaihyouNM, DaihyouExecutiveFlg, Mail FROM TB_UserInfo")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal({"建設事務所", "建設 次郎", "True", "a@example.com"}, t.Rows(0).ItemArray.Select(Function(v) CStr(v)))
+        Assert.Equal(2, Shown.Count)
     End Sub
 
     <Fact>
