@@ -289,10 +289,7 @@ Public Class SettingsJobTests
         Sql("INSERT INTO TB_ProxyTextMst (ProxyTextCD, Title, ProxyText) VALUES (10, '標準', '古い文章')")
         Using f As New frmProxyTextMstList
             Drive(Sub() f.ShowDialog(), DialogResult.Yes,
-                  Stp("frmProxyTextMstList", Sub(g)
-                                                 f.cmdAdd.PerformClick()
-                                                 f.cmdReadMst.PerformClick()
-                                             End Sub),
+                  Stp("frmProxyTextMstList", Sub(g) Array.ForEach({f.cmdAdd, f.cmdReadMst}, Sub(b) b.PerformClick())),
                   Stp("frmProxyTextMst", Sub(g)
                                              Ctl(Of TextBox)(g, "txtTitle").Text = "追加文章"
                                              Ctl(Of TextBox)(g, "txtProxyText").Text = "１．登録に関する一切の件。"
