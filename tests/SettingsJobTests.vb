@@ -278,7 +278,15 @@ Public Class SettingsJobTests
                                           f.cmdSaveClose.PerformClick()
                                       End Sub))
         End Using
+        Using f As New frmAddDocForm
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmAddDocForm", Sub(g)
+                                           AddRow(f.dgvDoc, "GroupID", 1, "DocName", "白紙様式", "Form", "Z90", "Invisible", False)
+                                           f.cmdSaveClose.PerformClick()
+                                       End Sub))
+        End Using
         Assert.Empty(Shown)
+        Assert.Equal("Z90", Sql("SELECT Form FROM TB_Doc WHERE DocName = '白紙様式'").Rows(0)(0))
         Assert.Equal("宅建協会", Sql("SELECT Name FROM MB_Group WHERE Code = 9").Rows(0)(0))
         Assert.Equal("中央区", Sql("SELECT CityName FROM TB_City WHERE CityCode = 13102").Rows(0)(0))
         Assert.Equal("担当 一郎", Sql("SELECT UserStaffNM FROM TB_UserStaff WHERE UserStaffCD = 2").Rows(0)(0))
