@@ -260,6 +260,30 @@ Public Class SettingsJobTests
     End Sub
 
     <Fact>
+    Public Sub BackUpButtonQuits003AndStartsDBBackUp()
+        ' 003 ends itself (End) after starting DBBackUp.exe beside it, so frmBackUp runs in the test driver's process.
+        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        Dim info As New ProcessStartInfo("mono", """" & bin & "/DBBackUpDriver.exe"" cmdBackUp none 003:frmBackUp") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        info.EnvironmentVariables("ALDEVO_DB_DIR") = Dir
+        Dim started As String = Nothing
+        Using p As Process = Process.Start(info)
+            Assert.StartsWith("msgbox: 【宅建業】.NETを終了し、", p.StandardOutput.ReadLine())
+            Assert.True(p.WaitForExit(60000))
+            For i As Integer = 1 To 100
+                Try
+                    started = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) File.Exists(d & "/cmdline") AndAlso File.ReadAllText(d & "/cmdline").Contains(bin & "\DBBackUp.exe"))
+                    If started IsNot Nothing Then Exit For
+                Catch ex As IOException ' a process that ended meanwhile
+                End Try
+                Threading.Thread.Sleep(100)
+            Next
+        End Using
+        Assert.NotNull(started)
+        Process.GetProcessById(CInt(Path.GetFileName(started))).Kill()
+    End Sub
+
+    <Fact>
     Public Sub MastersKeepNewRows()
         Using f As New frmMst
             Drive(Sub() f.ShowDialog(), DialogResult.Yes,

@@ -5,14 +5,14 @@
 ' its line breaks as |.
 ' Arguments: the button (cmdBackup or cmdImport), the folder or file to pick, and "old" to switch to the old
 ' mode first by Ctrl + double-click on lblHidden (xdotool; near its top, as Mono shows the form's bottom cut off)
-' or "003" to show 003's copy of the screen instead.
+' or "003" to show 003's copy of the screen instead, or "003:<form>" another 003 form (Yes to frmBackUp's question whether to quit 003).
 Imports System.Reflection
 Imports System.Threading
 
 Module DBBackUpDriver
     Sub Main(args As String())
         ' 003's form is made by name, so that the driver builds while 003 leaves that file out.
-        Dim frm As Form = If(args.Length > 2 AndAlso args(2) = "003", CType(Activator.CreateInstance(Assembly.Load("Aldevo").GetType("Aldevo.frmDBBackup", True)), Form), New DBBackUp.frmDBBackup)
+        Dim frm As Form = If(args.Length > 2 AndAlso args(2).StartsWith("003"), CType(Activator.CreateInstance(Assembly.Load("Aldevo").GetType("Aldevo." & If(args(2) = "003", "frmDBBackup", args(2).Substring(4)), True)), Form), New DBBackUp.frmDBBackup)
         AddHandler frm.Shown,
             Sub()
                 Using Answering(frm, args(1))
@@ -50,7 +50,7 @@ Module DBBackUpDriver
                     Else
                         Dim text As String = CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg))
                         Console.WriteLine("msgbox: " & text.Replace(vbCrLf, "|"))
-                        dlg.DialogResult = If(text.Contains("旧形式") OrElse text.Contains("復元を行いますか"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
+                        dlg.DialogResult = If(text.Contains("旧形式") OrElse text.Contains("復元を行いますか") OrElse text.Contains(".NETを終了し、"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
                     End If
                 Next
             End Sub
