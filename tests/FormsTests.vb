@@ -32,7 +32,7 @@ Public Class FormsTests
         End SyncLock
     End Sub
 
-    Private Shared Sub Exec(strSQL As String, ParamArray nameValues() As Object)
+    Friend Shared Sub Exec(strSQL As String, ParamArray nameValues() As Object)
         Dim prms As Object = AldevoTests.NewParameterList()
         For i As Integer = 0 To nameValues.Length - 1 Step 2
             SqlParameterExtension.AddSqlParameter(prms, AldevoTests.New003("SqlParameter", CStr(nameValues(i)), nameValues(i + 1)))
@@ -54,7 +54,7 @@ Public Class FormsTests
     ''' Runs open() on an STA thread. Every 200 ms each open form is handed once to onForm; a
     ''' message box is answered with answer.
     ''' </summary>
-    Private Shared Function RunUI(open As Action, onForm As Action(Of Form), Optional answer As DialogResult = DialogResult.Yes) As List(Of String)
+    Friend Shared Function RunUI(open As Action, onForm As Action(Of Form), Optional answer As DialogResult = DialogResult.Yes) As List(Of String)
         Dim boxes As New List(Of String)
         Dim failure As Exception = Nothing
         Dim ui As New Thread(

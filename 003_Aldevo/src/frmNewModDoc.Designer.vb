@@ -94,6 +94,8 @@ Partial Class frmNewModDoc
         '
         'frmNewModDoc
         '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Name = "frmNewModDoc"
         Me.Text = "書類の選択ー宅地建物取引業者名簿登載事項変更届出書"
         Me.panModContent.ResumeLayout(False)

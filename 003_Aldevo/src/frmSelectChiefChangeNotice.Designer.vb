@@ -22,6 +22,8 @@ Partial Class frmSelectChiefChangeNotice
         '
         'frmSelectChiefChangeNotice
         '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Name = "frmSelectChiefChangeNotice"
         Me.Text = "書類の選択ー宅地建物取引士資格登録簿変更登録申請書"
         Me.panModContent.ResumeLayout(False)

@@ -58,6 +58,8 @@ Partial Class frmSelectEmployeeChangeNotice
         '
         'frmSelectEmployeeChangeNotice
         '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Name = "frmSelectEmployeeChangeNotice"
         Me.Text = "書類の選択ー従業員変更届"
         Me.panModContent.ResumeLayout(False)
