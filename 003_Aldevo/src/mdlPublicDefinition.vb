@@ -1507,6 +1507,7 @@ Module mdlPublicDefinition
                 gstrCon = DBCON_STR.Replace("サーバー名", ".")
             Else
                 gstrCon = Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "DBConStr", String.Empty)
+                gConfigOption.strDBConStr = gstrCon
             End If
 
         Catch ex As Exception
