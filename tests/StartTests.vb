@@ -1,0 +1,131 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+Imports Microsoft.Win32
+Imports Mono.Data.Sqlite
+
+' 003's start (frmMainMenu with the settings loaded, its hint from the update site, the settings written back on
+' exit) and frmMdbConv's import from a Build2_be.mdb. The update site is reached through a proxy on 127.0.0.1.
+Public Class StartTests
+
+    ' A plain HTTP server on 127.0.0.1 that answers every request with body; it keeps the request lines.
+    Private Shared Function Serve(body As String, requests As List(Of String)) As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim t As New Thread(
+            Sub()
+                Using client As TcpClient = listener.AcceptTcpClient(), stream As NetworkStream = client.GetStream()
+                    Dim reader As New StreamReader(stream)
+                    requests.Add(reader.ReadLine())
+                    Do While reader.ReadLine() <> ""
+                    Loop
+                    Dim data As Byte() = Text.Encoding.UTF8.GetBytes(body)
+                    Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & data.Length & vbCrLf & vbCrLf)
+                    stream.Write(head, 0, head.Length)
+                    stream.Write(data, 0, data.Length)
+                End Using
+                listener.Stop()
+            End Sub) With {.IsBackground = True}
+        t.Start()
+        Return CType(listener.LocalEndpoint, IPEndPoint).Port
+    End Function
+
+    ' Answers each message box that opens while it runs: Yes to a question, OK to the others; keeps their texts.
+    Private Shared Function Answering(texts As List(Of String)) As IDisposable
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                For Each dlg As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    Dim field As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If field Is Nothing OrElse dlg.DialogResult <> DialogResult.None Then Continue For
+                    Dim text As String = CStr(field.GetValue(dlg))
+                    texts.Add(text)
+                    dlg.DialogResult = If(text.Contains("よろしいですか"), DialogResult.Yes, DialogResult.OK)
+                Next
+            End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    <Fact>
+    Public Sub MainMenuShowsTheHintFromTheUpdateSite()
+        Dim requests As New List(Of String)
+        Dim saved As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & Serve("【サポート情報】テスト", requests))
+        Try
+            Aldevo.mdlPublicDefinition.gLoadReg()
+            Using frm As New Aldevo.frmMainMenu
+                frm.Show()
+                Assert.Equal("【サポート情報】テスト", frm.rtxtSupport.Text)
+                Assert.Equal("2019.05.28.2", frm.lblVersionInfo.Text)
+            End Using
+            Assert.Equal({"GET http://update.vendor.example/201903aldevo/aldevohint.ini HTTP/1.1"}, requests)
+        Finally
+            WebRequest.DefaultWebProxy = saved
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWritesTheSavedConnectionBack()
+        Dim con As String = Aldevo.mdlPublicDefinition.DBCON_STR.Replace("サーバー名", ".")
+        Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", con)
+        Aldevo.mdlPublicDefinition.gLoadReg()
+        Using frm As New Aldevo.frmMainMenu
+            GetType(Aldevo.frmMainMenu).GetMethod("RegWrite", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+        End Using
+        Assert.Equal(con, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", Nothing))
+        Assert.Equal(Aldevo.mdlPublicDefinition.gstrUpdateSite, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase, "UpdateSite", Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub ImportAllCopiesTheBuild2TablesIntoApply10()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "st" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(work)
+        Dim mdb As String = Path.Combine(work, "Build2_be.mdb")
+        Using c As New SqliteConnection("Data Source=" & mdb)
+            c.Open()
+            Using cmd As SqliteCommand = c.CreateCommand()
+                cmd.CommandText = "CREATE TABLE [T_会社基本情報] ([商号又は名称ID] int, [法人個人の別] bit);" &
+                    "INSERT INTO [T_会社基本情報] VALUES (7, 1); INSERT INTO [T_会社基本情報] VALUES (8, 0);" &
+                    "CREATE TABLE [T_職員マスタ] ([職員ID] int, [商号又は名称ID] int, [名簿順位] int);" &
+                    "INSERT INTO [T_職員マスタ] VALUES (21, 7, 3);"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", work)
+        Dim savedAppPath As String = Aldevo.mdlPublicDefinition.AppPath
+        ' no DBBackUp.exe in work: the backup before the import reports its failure and the import goes on
+        Aldevo.mdlPublicDefinition.AppPath = work
+        Aldevo.mdlPublicDefinition.gstrCon = Aldevo.mdlPublicDefinition.DBCON_STR.Replace("サーバー名", ".")
+        ' the form reads Build2Conv.mdb beside the program; under dotnet test that is the test host's folder
+        Dim conv As String = Path.Combine(Application.StartupPath, "Build2Conv.mdb")
+        Dim copied As Boolean = Not File.Exists(conv)
+        If copied Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Build2Conv.mdb"), conv)
+        Dim texts As New List(Of String)
+        Try
+            Using frm As New Aldevo.frmMdbConv, answers As IDisposable = Answering(texts)
+                frm.Show()
+                frm.txtPathBuild2Data.Text = mdb
+                frm.cmdAllImport.PerformClick()
+                Assert.Equal("T_会社基本情報 → TB_CompanyInfo：2件" & vbCrLf & "T_職員マスタ → TB_StaffMst：1件" & vbCrLf, frm.txtSendMsg.Text)
+                Assert.Equal("", frm.txtErr.Text)
+            End Using
+            Assert.Contains("処理が完了しました。", texts)
+            Using c As New SqliteConnection("Data Source=" & Path.Combine(work, "Apply10.db"))
+                c.Open()
+                Using cmd As SqliteCommand = c.CreateCommand()
+                    cmd.CommandText = "SELECT group_concat(CompanyCD || ':' || CorporatePrivate) FROM (SELECT * FROM TB_CompanyInfo ORDER BY CompanyCD)"
+                    Assert.Equal("7:-1,8:0", cmd.ExecuteScalar())
+                    cmd.CommandText = "SELECT StaffCD || ':' || BelongCompanyCD || ':' || RosterRanking FROM TB_StaffMst"
+                    Assert.Equal("21:7:3", cmd.ExecuteScalar())
+                End Using
+            End Using
+        Finally
+            If copied Then File.Delete(conv)
+            Aldevo.mdlPublicDefinition.AppPath = savedAppPath
+            Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Nothing)
+        End Try
+    End Sub
+End Class
