@@ -2,8 +2,10 @@ Imports System.IO
 Imports Microsoft.Win32
 Imports Mono.Data.Sqlite
 
-' Mono keeps the registry in memory per application domain and writes it out later, so the tests read what the
-' programs wrote, and write what they read, through a domain of their own each time (unloading it writes out).
+' Mono keeps the registry in memory per application domain and writes a key's values out later, as a whole: the
+' tests read what the programs wrote through a domain of their own (unloading it drops it), and write in this
+' domain, flushed at once.
+
 Public Class RegistryAccess
     Inherits MarshalByRefObject
 
@@ -11,17 +13,7 @@ Public Class RegistryAccess
         Return Registry.GetValue(key, name, Nothing)
     End Function
 
-    Public Sub SetValue(key As String, name As String, value As Object)
-        If value IsNot Nothing Then
-            Registry.SetValue(key, name, value)
-        Else
-            Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(key.Substring("HKEY_LOCAL_MACHINE\".Length), True)
-                If k IsNot Nothing Then k.DeleteValue(name, False)
-            End Using
-        End If
-    End Sub
-
-    Public Shared Function Use(Of T)(action As Func(Of RegistryAccess, T)) As T
+    Private Shared Function InDomain(Of T)(action As Func(Of RegistryAccess, T)) As T
         Dim domain As AppDomain = AppDomain.CreateDomain("registry", Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
             Return action(CType(domain.CreateInstanceAndUnwrap(GetType(RegistryAccess).Assembly.FullName, GetType(RegistryAccess).FullName), RegistryAccess))
@@ -29,6 +21,18 @@ Public Class RegistryAccess
             AppDomain.Unload(domain)
         End Try
     End Function
+
+    Public Shared Function Read(key As String, name As String) As Object
+        Return InDomain(Function(r) r.GetValue(key, name))
+    End Function
+
+    ' Nothing deletes the value.
+    Public Shared Sub Write(key As String, name As String, value As Object)
+        Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(key.Substring("HKEY_LOCAL_MACHINE\".Length))
+            If value IsNot Nothing Then k.SetValue(name, value) Else k.DeleteValue(name, False)
+            k.Flush()
+        End Using
+    End Sub
 End Class
 
 ' 004_DBBackUp with the SQL Server stand-in: SMO (stubs/Smo), bcp and sqlcmd (stubs/SqlTools/bin on the PATH of
@@ -96,9 +100,10 @@ Public Class DBBackUpTests
     ' names, without a dialog; a second run of the day takes the next number.
     <Fact>
     Public Sub BackgroundRunBacksUpEveryTableIntoTheNextFolderOfTheDay()
-        SetValue(AldevoKey & "\Config", "BackUpPath", Work)
-        Run("DBBackUp.exe", "/bg")
-        Run("DBBackUp.exe", "/bg")
+        For i As Integer = 1 To 2
+            SetValue(AldevoKey & "\Config", "BackUpPath", Work)
+            Run(Root, "DBBackUp.exe", "/bg")
+        Next
         For Each folder As String In {"bk_1", "bk_2"}
             Dim dir As String = Path.Combine(Work, "宅建業_" & Day & folder)
             Assert.All(Tables, Sub(t) Assert.Equal(0, New FileInfo(Path.Combine(dir, t & "_err.log")).Length))
@@ -114,24 +119,28 @@ Public Class DBBackUpTests
     <Fact>
     Public Sub RestoreFromTheBackUpFolderReturnsChangedRowsToTheirBackedUpValues()
         Dim before As List(Of String) = Snapshot()
-        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work))
+        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work))
         ChangeRows()
         Assert.Equal({"データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
-                     Run("DBBackUpDriver.exe", "cmdImport", Path.Combine(Work, "宅建業_" & Day & "bk_1")))
+                     Run(Root, "DBBackUpDriver.exe", "cmdImport", Path.Combine(Work, "宅建業_" & Day & "bk_1")))
         Assert.Equal(before, Snapshot())
         Assert.Equal(Tables.Last() & " imported", GetValue(AldevoKey, "importResult"))
     End Sub
 
     ' Jobs 135, 136 and 137: Ctrl + double-click on the hidden label switches to the old mode, whose backup is a
-    ' .bak of the whole database; restoring it returns changed rows to their backed-up values.
+    ' .bak of the whole database (tables outside BackUpTable.xml too); restoring it returns changed rows to their
+    ' backed-up values.
     <Fact>
     Public Sub OldModeBackUpAndRestoreOfTheWholeDatabase()
+        Tables.Add("T_PrefMst")
         Dim before As List(Of String) = Snapshot()
-        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データのバックアップが正常に終了しました。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work, "old"))
+        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work, "old"))
         Dim bak As String = Directory.GetFiles(Path.Combine(Work, "宅建業_" & Day & "bk_1"), "*_Aldevo_0_054.bak").Single()
         File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
         ChangeRows()
-        Assert.Equal(3, Run("DBBackUpDriver.exe", "cmdImport", bak, "old").Count)
+        Sql("UPDATE T_PrefMst SET GovernorNM = '変更'")
+        Assert.Equal({"旧形式の全体バックアップ&リストアモードに切り替えますか？", "データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
+                     Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "old"))
         File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
         Assert.Equal(before, Snapshot())
     End Sub
@@ -140,7 +149,7 @@ Public Class DBBackUpTests
     <Fact>
     Public Sub AFailingTableStopsTheBackUpAtThatTable()
         Sql("DROP TABLE [" & Tables(5) & "]")
-        Assert.Equal({Tables(5) & "テーブルのバックアップに失敗しました。|クリックスサポートセンターにお問合せください。"}, Run("DBBackUpDriver.exe", "cmdBackup", Work))
+        Assert.Equal({Tables(5) & "テーブルのバックアップに失敗しました。|クリックスサポートセンターにお問合せください。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work))
         Dim dir As String = Path.Combine(Work, "宅建業_" & Day & "bk_1")
         Assert.True(File.Exists(Path.Combine(dir, Tables(4) & ".csv")))
         Assert.NotEqual(0, New FileInfo(Path.Combine(dir, Tables(5) & "_err.log")).Length)
@@ -155,18 +164,42 @@ Public Class DBBackUpTests
         File.WriteAllText(bak, "not a backup")
         ChangeRows()
         Dim before As List(Of String) = Snapshot()
-        Dim messages As List(Of String) = Run("DBBackUpDriver.exe", "cmdImport", bak, "old")
+        Dim messages As List(Of String) = Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "old")
         File.Delete(Path.Combine(BackupDirectory(), "damaged.bak"))
         Assert.Equal(before, Snapshot())
         Assert.Equal(2, messages.Count)
         Assert.Contains("not a database", messages(1))
     End Sub
 
-    ' Starts a program of the tests' output folder from the checkout root, with the stand-in's tools on the
-    ' PATH and the test's catalog folder; returns the messages DBBackUpDriver reports.
-    Private Function Run(program As String, ParamArray args As String()) As List(Of String)
+    ' Jobs 108 and 109: 003's older copy of the screen (frmDBBackup, opened from frmMenuUtility) backs up the whole
+    ' database to a .bak and restores it.
+    <Fact>
+    Public Sub TheMainProgramsCopyBacksUpAndRestoresTheWholeDatabase()
+        Dim before As List(Of String) = Snapshot()
+        Assert.Equal({"データのバックアップが正常に終了しました。"}, Run(Root, "DBBackUpDriver.exe", "cmdBackup", Work, "003"))
+        Dim bak As String = Directory.GetFiles(Path.Combine(Work, "宅建業_" & Day & "bk_1"), "*_Aldevo_0_053.bak").Single()
+        File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
+        ChangeRows()
+        Assert.Equal({"【建設業】.NETがインストールされている環境では【宅建業】.NETでバックアップを作成した時点のデータに【建設業】.NETのデータも復元されます。|復元を行いますか？",
+                      "localhost\Apply10", "データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
+                     Run(Root, "DBBackUpDriver.exe", "cmdImport", bak, "003"))
+        File.Delete(Path.Combine(BackupDirectory(), Path.GetFileName(bak)))
+        Assert.Equal(before, Snapshot())
+    End Sub
+
+    ' Started elsewhere than where SqlServerSetup made SQL Server's DATA folder, InstallCheck finds SQL Server
+    ' not installed: the buttons stay disabled and a click backs up nothing.
+    <Fact>
+    Public Sub WithoutTheDataFolderTheButtonsStayDisabled()
+        Assert.Empty(Run(Work, "DBBackUpDriver.exe", "cmdBackup", Work))
+        Assert.False(Directory.Exists(Path.Combine(Work, "宅建業_" & Day & "bk_1")))
+    End Sub
+
+    ' Starts a program of the tests' output folder in the folder given, with the stand-in's tools on the PATH
+    ' and the test's catalog folder; returns the messages DBBackUpDriver reports.
+    Private Function Run(from As String, program As String, ParamArray args As String()) As List(Of String)
         Dim info As New ProcessStartInfo("mono", String.Join(" ", {Path.Combine(Bin, program)}.Concat(args).Select(Function(a) """" & a & """"))) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Root}
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = from}
         info.EnvironmentVariables("PATH") = Path.Combine(Root, "stubs", "SqlTools", "bin") & ":" & info.EnvironmentVariables("PATH")
         info.EnvironmentVariables("ALDEVO_DB_DIR") = Path.GetDirectoryName(Catalog)
         info.EnvironmentVariables("MONO_IOMAP") = "all"
@@ -189,7 +222,7 @@ Public Class DBBackUpTests
             "UPDATE TB_FORTUNE SET AccountsPayablePrice = NULL;")
     End Sub
 
-    ' Every row of the tables of BackUpTable.xml, as text.
+    ' Every row of the tables in Tables, as text.
     Private Function Snapshot() As List(Of String)
         Dim rows As New List(Of String)
         Using con As New SqliteConnection("Data Source=" & Catalog)
@@ -217,13 +250,10 @@ Public Class DBBackUpTests
     End Function
 
     Private Shared Function GetValue(key As String, name As String) As Object
-        Return RegistryAccess.Use(Function(r) r.GetValue(key, name))
+        Return RegistryAccess.Read(key, name)
     End Function
 
     Private Shared Sub SetValue(key As String, name As String, value As Object)
-        RegistryAccess.Use(Function(r)
-                               r.SetValue(key, name, value)
-                               Return True
-                           End Function)
+        RegistryAccess.Write(key, name, value)
     End Sub
 End Class
