@@ -51,13 +51,16 @@ CREATE TABLE [TB_502] (
 CREATE TABLE [TB_Apology] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [BelongCompanyCD] int,
+    [Title] nvarchar COLLATE RTRIM,
+    [AddDate] datetime,
     [Date] datetime,
     [Licensee] nvarchar COLLATE RTRIM,
     [Sentence] nvarchar COLLATE RTRIM,
     [Address] nvarchar COLLATE RTRIM,
     [TRN] nvarchar COLLATE RTRIM,
     [DaihyouExecutive] nvarchar COLLATE RTRIM,
-    [Name] nvarchar COLLATE RTRIM
+    [Name] nvarchar COLLATE RTRIM,
+    [AddDate] datetime
 );
 CREATE TABLE [TB_BUG_REPORT] (
     [BUG_ID] int PRIMARY KEY,
@@ -105,6 +108,8 @@ CREATE TABLE [TB_City] (
 CREATE TABLE [TB_Closed] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [CompanyCD] int,
+    [Title] nvarchar COLLATE RTRIM,
+    [AddDate] datetime,
     [NotificationPersonAddress] nvarchar COLLATE RTRIM,
     [NotificationPersonExecutiveNM] nvarchar COLLATE RTRIM,
     [NotificationPersonName] nvarchar COLLATE RTRIM,
@@ -113,7 +118,8 @@ CREATE TABLE [TB_Closed] (
     [Address] nvarchar COLLATE RTRIM,
     [NotificationDate] datetime,
     [NotificationReason] nvarchar COLLATE RTRIM,
-    [Relationship] int
+    [Relationship] int,
+    [AddDate] datetime
 );
 CREATE TABLE [TB_CompanyInfo] (
     [CompanyCD] int PRIMARY KEY,
@@ -554,7 +560,8 @@ CREATE TABLE [TB_StaffMst] (
     [ExecutiveCD] int,
     [CsvOfficeCD] int,
     [CsvStaffCD] int,
-    [OnLoanFlg] bit
+    [OnLoanFlg] bit,
+    [RegistrySeq] int
 );
 CREATE TABLE [TB_STOCKHOLDER] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
