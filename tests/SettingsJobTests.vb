@@ -86,7 +86,7 @@ Public Class SettingsJobTests
             Assert.True(cp.Exec_SQL(text))
             Return Nothing
         End If
-        Using c As New SqliteConnection("Data Source=" & Path.Combine(Dir, "Apply10.db")), a As New SqliteDataAdapter(text, c)
+        Using c As New SqliteConnection("Data Source=" & Path.Combine(Dir, "Apply10.db") & ";Journal Mode=WAL"), a As New SqliteDataAdapter(text, c)
             Dim t As New DataTable
             a.Fill(t)
             Return t
