@@ -46,7 +46,7 @@ Public Class SettingsJobTests
     End Sub
 
     ' Runs act; each form that shows is handed to the first unused step of its name; a message box is answered with
-    ' answer (its text kept in Shown); a form left open after its step is closed.
+    ' answer (its text kept in Shown); a form left open after its step is closed. Every step must have run.
     Private Sub Drive(act As Action, answer As DialogResult, ParamArray steps() As KeyValuePair(Of String, Action(Of Form)))
         Dim done As New HashSet(Of Form)
         Dim used As New List(Of KeyValuePair(Of String, Action(Of Form)))
@@ -74,6 +74,7 @@ Public Class SettingsJobTests
         Finally
             RemoveHandler Application.Idle, handler
         End Try
+        Assert.Equal(steps.Length, used.Count)
     End Sub
 
     Private Shared Function Stp(name As String, act As Action(Of Form)) As KeyValuePair(Of String, Action(Of Form))
