@@ -8,14 +8,14 @@ Imports Aldevo
 Public Class NoticeJobTests
     Implements IDisposable
 
-    ''' <summary>FormsTests' catalog, with customer 2 (its head office, an officer and an employee) as the current one.</summary>
+    ''' <summary>FormsTests' catalog, with customer 2 (a private business: its offices, an officer and an employee) as the current one.</summary>
     Public Sub New()
         Dim catalog As New FormsTests()
         gCompanyInfo.lngCompanyCD = 2
         gCompanyInfo.strTRN = "二号不動産"
         If FormsTests.Rows("TB_CompanyInfo", "CompanyCD", 2).Rows.Count > 0 Then Return
-        FormsTests.Exec("INSERT INTO TB_CompanyInfo (CompanyCD,TRN,TRNKana,DaihyouNM,DaihyouKana,Address1,LicenseHoldersCD,CorporatePrivate,CorporateType,CorporateTypePos,DelFlg) VALUES (@CD,@TRN,@K,@NM,@Kana,@A1,@LH,@CP,@CT,@Pos,@Del)",
-             "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@CP", 1, "@CT", 1, "@Pos", 1, "@Del", False)
+        FormsTests.Exec("INSERT INTO TB_CompanyInfo (CompanyCD,TRN,TRNKana,DaihyouNM,DaihyouKana,Address1,LicenseHoldersCD,LicenseType,CurUnit,CorporatePrivate,CorporateType,CorporateTypePos,DelFlg) VALUES (@CD,@TRN,@K,@NM,@Kana,@A1,@LH,@LT,@CU,@CP,@CT,@Pos,@Del)",
+             "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@LT", 1, "@CU", 0, "@CP", 2, "@CT", 1, "@Pos", 1, "@Del", False)
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
              "@B", 2, "@O", 21, "@N", "本店", "@C", True, "@City", 13103, "@A1", "芝一丁目")
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
@@ -135,7 +135,7 @@ Public Class NoticeJobTests
                 Next
                 Return all
             End Function
-        FormsTests.RunUI(Sub() hub.ShowDialog(),
+        Dim boxes = FormsTests.RunUI(Sub() hub.ShowDialog(),
               Sub(f)
                   Dim viewer = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().SingleOrDefault()
                   If f Is hub Then
@@ -156,6 +156,7 @@ Public Class NoticeJobTests
                       f.Close()
                   End If
               End Sub)
+        If boxes.Count > 0 Then Throw New Exception(String.Join(" / ", boxes))
         Return text.ToString()
     End Function
 
@@ -168,5 +169,14 @@ Public Class NoticeJobTests
         Dim newHub As Func(Of Form) = Function() Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
         Assert.Equal(modType, Change(newHub(), button, aftMod, namesValues))
         Assert.Contains(aftMod, PrintNewest(newHub()))
+    End Sub
+
+    ''' <summary>Survey job 27: the licence application forms (group 1) are listed, and the first one prints the customer.</summary>
+    <Fact>
+    Public Sub LicenceApplicationFormsAreListedAndTheFirstPrintsTheCustomer()
+        Dim frm As New frmPrintLicenseApplicationForm
+        Dim printed As String = PrintNewest(frm)
+        Assert.Equal(17, frm.dgvList.RowCount)
+        Assert.Contains("二号不動産", printed)
     End Sub
 End Class
