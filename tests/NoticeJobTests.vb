@@ -179,4 +179,44 @@ Public Class NoticeJobTests
         Assert.Equal(17, frm.dgvList.RowCount)
         Assert.Contains("二号不動産", printed)
     End Sub
+
+    ''' <summary>
+    ''' Survey jobs 38, 42 and 44: a rewrite application is made, renamed, gets an entry that is deleted again,
+    ''' the customer's screen opens from it, and the document is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub RewriteApplicationIsRenamedItsEntryDeletedAndTheDocumentDeleted()
+        Dim hub As New frmSelectRewriteLicense
+        Dim titles As New List(Of String)
+        Dim customer As String = Nothing
+        Dim click As Action(Of String) = Sub(name) DirectCast(hub.Controls.Find(name, True)(0), Button).PerformClick()
+        FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  If f Is hub Then
+                      click("cmdNewDoc")
+                      click("cmdEditDoc")
+                      titles.Add(CStr(hub.dgvNewModModDocMain.CurrentRow.Cells("Title").Value))
+                      click("cmdNMChange")
+                      Assert.Equal(1, hub.dgvNewModModDocSub.RowCount)
+                      click("cmdDelete")
+                      Assert.Equal(0, hub.dgvNewModModDocSub.RowCount)
+                      click("cmdMenuNo4")
+                      click("cmdDeleteDoc")
+                      hub.Close()
+                  ElseIf TypeOf f Is frmAddRewriteLicense Then
+                      Dim title As Control = f.Controls.Find("txtNewTitle", True)(0)
+                      title.Text = If(title.Text = "書換え", "書換え申請", "書換え")
+                      DirectCast(f.Controls.Find("cmdSaveClose", True)(0), Button).PerformClick()
+                  ElseIf TypeOf f Is frmEditRewriteLicenseName Then
+                      DirectCast(f, frmEditRewriteLicenseName).txtNM.Text = "鈴木一郎"
+                      DirectCast(f, frmEditRewriteLicenseName).cmdSaveClose.PerformClick()
+                  ElseIf TypeOf f Is frmCompanyInfo Then
+                      customer = f.Text
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Equal({"書換え申請"}, titles)
+        Assert.NotNull(customer)
+        Assert.Empty(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title LIKE '書換え%'"))
+    End Sub
 End Class
