@@ -271,7 +271,6 @@ Public Class frm502List
                 ' Set before DataSource so that SELECT * does not add its extra columns to the
                 ' grid.
                 .AutoGenerateColumns = False
-                .DataSource = mds502.Tables(0)
 
                 .Columns("Title").DataPropertyName = "Title"
                 .Columns("AddDate").DataPropertyName = "AddDate"
@@ -279,6 +278,7 @@ Public Class frm502List
                 ' The hidden ID column is the key that edit, delete, print and selection restore
                 ' read.
                 .Columns("ID").DataPropertyName = "ID"
+                .DataSource = mds502.Tables(0)
             End With
         Catch ex As Exception
             Call gErrMsg("frm502List - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")

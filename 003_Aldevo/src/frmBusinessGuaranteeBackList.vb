@@ -237,10 +237,10 @@ Public Class frmBusinessGuaranteeBackList
             ' Only the three designer columns are shown, each mapped by DataPropertyName to a
             ' query field.
             dgvList.AutoGenerateColumns = False
-            dgvList.DataSource = mdsDeath.Tables(0)
             dgvList.Columns("Title").DataPropertyName = "Title"
             dgvList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvList.Columns("ID").DataPropertyName = "ID"
+            dgvList.DataSource = mdsDeath.Tables(0)
 
         Catch ex As Exception
             gErrMsg("frmBusinessGuaranteeBackList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")

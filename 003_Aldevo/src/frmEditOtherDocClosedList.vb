@@ -191,11 +191,11 @@ Public Class frmEditOtherDocClosedList
             ' Only the designer columns are shown; the ID column stays hidden but holds the key
             ' used for edit, delete and print.
             dgvList.AutoGenerateColumns = False
-            dgvList.DataSource = mdsClosed.Tables(0)
 
             dgvList.Columns("Title").DataPropertyName = "Title"
             dgvList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvList.Columns("ID").DataPropertyName = "ID"
+            dgvList.DataSource = mdsClosed.Tables(0)
         Catch ex As Exception
             Call gErrMsg("frmEditOtherDocClosedList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")
             ' Throwing this after the message lets the Load handler close the form without showing

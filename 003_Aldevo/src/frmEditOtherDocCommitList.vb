@@ -344,11 +344,11 @@ Public Class frmEditOtherDocCommitList
 			' Turned off so SELECT * adds no extra columns; only the designer columns Title,
 			' AddDate and ID appear.
 			dgvList.AutoGenerateColumns = False
-			dgvList.DataSource = mdsDeath.Tables(0)
 
 			dgvList.Columns("Title").DataPropertyName = "Title"
 			dgvList.Columns("AddDate").DataPropertyName = "AddDate"
 			dgvList.Columns("ID").DataPropertyName = "ID"
+			dgvList.DataSource = mdsDeath.Tables(0)
 		Catch ex As Exception
 			gErrMsg("frmEditOtherDocCommitList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")
 			Throw New EditOtherDocCommitListException	'エラーの場合は例外を返す

@@ -249,11 +249,11 @@ Public Class frmEditOtherDocDeathList
             ' SELECT * returns every column of TB_Death. This keeps the grid to the three designer
             ' columns, mapped by DataPropertyName.
             dgvList.AutoGenerateColumns = False
-            dgvList.DataSource = mdsDeath.Tables(0)
 
             dgvList.Columns("Title").DataPropertyName = "Title"
             dgvList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvList.Columns("ID").DataPropertyName = "ID"
+            dgvList.DataSource = mdsDeath.Tables(0)
 
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeathList - Set_Binding", ex.StackTrace)

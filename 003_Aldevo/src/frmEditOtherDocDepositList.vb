@@ -328,10 +328,10 @@ Public Class frmEditOtherDocDepositList
             dgvList.AutoGenerateColumns = False
             ' AutoGenerateColumns must be off before DataSource is set. Otherwise every
             ' TB_SecurityInfo column would be added next to the four designer columns.
-            dgvList.DataSource = mdsDeath.Tables(0)
             dgvList.Columns("Title").DataPropertyName = "Title"
             dgvList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvList.Columns("ID").DataPropertyName = "ID"
+            dgvList.DataSource = mdsDeath.Tables(0)
 
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDepositList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")

@@ -258,10 +258,10 @@ Public Class frmEditOtherDocManuscriptList
       ' SELECT * returns.
       dgvList.AutoGenerateColumns = False
 
-      dgvList.DataSource = mdsDeath.Tables(0)
       dgvList.Columns("Title").DataPropertyName = "Title"
       dgvList.Columns("AddDate").DataPropertyName = "AddDate"
       dgvList.Columns("ID").DataPropertyName = "ID"
+      dgvList.DataSource = mdsDeath.Tables(0)
 
     Catch ex As Exception
       gErrMsg("frmEditOtherDocManuscriptList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")

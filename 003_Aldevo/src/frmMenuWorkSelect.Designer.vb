@@ -26,6 +26,7 @@ Partial Class frmMenuWorkSelect
         Me.lblVersion = New System.Windows.Forms.Label()
         Me.lblHistory = New System.Windows.Forms.LinkLabel()
         Me.cmdClose = New System.Windows.Forms.Button()
+        Me.cmdOfficeMap = New System.Windows.Forms.Button()
         Me.panChange = New System.Windows.Forms.Panel()
         Me.cmdNewModModDocList = New System.Windows.Forms.Button()
         Me.cmdModManegeAdminModAdd = New System.Windows.Forms.Button()
@@ -101,6 +102,15 @@ Partial Class frmMenuWorkSelect
         Me.cmdClose.TabIndex = 212
         Me.cmdClose.Text = "顧客選択へ戻る(&B)"
         Me.cmdClose.UseVisualStyleBackColor = True
+        '
+        'cmdOfficeMap
+        '
+        Me.cmdOfficeMap.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdOfficeMap.Location = New System.Drawing.Point(504, 420)
+        Me.cmdOfficeMap.Name = "cmdOfficeMap"
+        Me.cmdOfficeMap.Size = New System.Drawing.Size(220, 30)
+        Me.cmdOfficeMap.Text = "事務所の案内図印刷"
+        Me.cmdOfficeMap.UseVisualStyleBackColor = True
         '
         'panChange
         '
@@ -416,6 +426,7 @@ Partial Class frmMenuWorkSelect
         Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.lblHistory)
         Me.Controls.Add(Me.cmdClose)
+        Me.Controls.Add(Me.cmdOfficeMap)
         Me.Controls.Add(Me.panNew)
         Me.Controls.Add(Me.panEtc)
         Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -436,6 +447,7 @@ Partial Class frmMenuWorkSelect
     Friend WithEvents lblVersion As Label
     Friend WithEvents lblHistory As LinkLabel
     Friend WithEvents cmdClose As Button
+    Friend WithEvents cmdOfficeMap As Button
     Friend WithEvents panChange As Panel
     Friend WithEvents cmdNewModModDocList As Button
     Friend WithEvents cmdModManegeAdminModAdd As Button

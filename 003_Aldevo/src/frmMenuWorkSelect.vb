@@ -237,7 +237,7 @@ Public Class frmMenuWorkSelect
 
     End Sub
 
-    Private Sub cmdOfficeMap_Click(sender As Object, e As EventArgs)
+    Private Sub cmdOfficeMap_Click(sender As Object, e As EventArgs) Handles cmdOfficeMap.Click
         ''事務所案内図印刷
         'すぐに印刷
         Try

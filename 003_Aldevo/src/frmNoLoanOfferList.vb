@@ -208,11 +208,11 @@ Public Class frmNoLoanOfferList
             ' Only the three designer columns are shown; the other columns from SELECT * stay
             ' hidden.
             dgvList.AutoGenerateColumns = False
-            dgvList.DataSource = mdsNoLoanOffer.Tables(0)
 
             dgvList.Columns("Title").DataPropertyName = "Title"
             dgvList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvList.Columns("ID").DataPropertyName = "ID"
+            dgvList.DataSource = mdsNoLoanOffer.Tables(0)
 
         Catch ex As Exception
             Call gErrMsg("frmNoLoansOfferList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")

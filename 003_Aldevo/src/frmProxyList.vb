@@ -243,10 +243,10 @@ Public Class frmProxyList
     Private Sub Set_Bindings()
         Try
             dgvProxyList.AutoGenerateColumns = False
-            dgvProxyList.DataSource = mdsProxy.Tables(0)
             dgvProxyList.Columns("Title").DataPropertyName = "Title"
             dgvProxyList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvProxyList.Columns("ID").DataPropertyName = "ID"
+            dgvProxyList.DataSource = mdsProxy.Tables(0)
         Catch ex As Exception
             Call gErrMsg("frmProxyList - Set_Binding", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New ProxyListException()

@@ -191,10 +191,10 @@ Public Class frmReissueList
 
             ' Tables(0) exists only after the first Fill, so Set_AllData_Reissue must run before
             ' this.
-            dgvList.DataSource = mdsReissue.Tables(0)
             dgvList.Columns("Title").DataPropertyName = "Title"
             dgvList.Columns("AddDate").DataPropertyName = "AddDate"
             dgvList.Columns("ID").DataPropertyName = "ID"
+            dgvList.DataSource = mdsReissue.Tables(0)
 
         Catch ex As Exception
             Call gErrMsg("frmReissueList - Set_Binding", ex.StackTrace, mdlMassage.enmErrMsg.errStop, "")

@@ -1,0 +1,185 @@
+Imports System.IO
+Imports Aldevo
+Imports NPOI.HSSF.UserModel
+
+' The other notices and certificates (jobs 56-78), each tried from the work menu as a user would:
+' add in the editor, see it in the list, print it, delete it.
+Public Class OtherDocJobTests
+
+    ' The "**" markers each print function writes (a template missing one fails the report).
+    Private Shared ReadOnly Markers As New Dictionary(Of String, String) From {
+        {"E01", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,内容,所在地,商号又は名称,役職,代表氏名"},
+        {"E02", "印刷日_年号,印刷日_年,印刷日_月,印刷日_日,地方整備局長,知事,届出者_住所1,届出者_住所2,届出者_住所3,届出者_住所4,届出者_氏名,登録氏名,生年月日_年号,生年月日_年,生年月日_月,生年月日_日,登録年月日_年号,登録年月日_年,登録年月日_月,登録年月日_日,本籍1,本籍2,本籍3,住所1,住所2,住所3,住所,商号又は名称,県名,免許証番号2,免許証番号3,理由_年号,理由_年,理由_月,理由_日,届出時の登録番号1,届出時の登録番号2,届出時の登録番号3,届出時の登録番号4,届出時の登録番号5,届出時の登録番号6,届出時の登録番号7,届出時の登録番号8,届出時の登録番号9"},
+        {"E03", "年号,年,月,日,地方整備局長,知事,氏名"},
+        {"E04", "年号,年,月,日,地方整備局長,知事,届出者_住所1,届出者_住所2,届出者_住所3,届出者_住所4,届出者_役職,届出者_氏名,商号又は名称,氏名,所在地1,所在地2,理由_年号,理由_年,理由_月,理由_日,届出時の免許証番号1,届出時の免許証番号2,届出時の免許証番号3,届出時の免許証番号4,届出時の免許証番号5,届出時の免許証番号6,届出時の免許証番号7,届出時の免許証番号8,届出時の免許証番号9,届出時の免許証番号10"},
+        {"E05", "受任者_所在地,受任者_TEL_Text,受任者_TEL,受任者_FAX_Text,受任者_FAX,受任者_氏名,受任者_番号_Text,受任者_番号,文章,委任期間_年号,委任期間_年,委任期間_月,委任期間_日,提出日_元号,委任者_所在地,委任者_商号又は名称,委任者_氏名"},
+        {"E06", "届出日_年号,届出日_年,届出日_月,届出日_日,地方整備局長,知事,供託の原因,供託番号_年号,供託番号_年1,供託番号_年2,供託番号_,供託年月日_年号,供託年月日_年,供託年月日_月,供託年月日_日,供託所_法務局,供託所_支局,供託所_出張所,金銭,有価証券,充当額,振替国債,前供託番号,前供託年月日,事務所,届出時の免許証番号1,届出時の免許証番号2,届出時の免許証番号3,届出時の免許証番号4,届出時の免許証番号5,届出時の免許証番号6,届出時の免許証番号7,届出時の免許証番号8,届出時の免許証番号9,届出時の免許証番号10,届出者_商号又は名称,届出者_郵便番号,届出者_所在地1,届出者_所在地2,届出者_所在地3,届出者_所在地4,届出者_TEL,届出者_FAX,届出者_役職,届出者_氏名"},
+        {"Z03", "線路名,最寄駅,徒歩"},
+        {"Z04", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,届出者_住所1,届出者_住所2,届出者_氏名,その他,免許証番号,商号又は名称,代表者氏名,所在地,取戻し額,失効年月日_元号,失効年月日_年,失効年月日_月,失効年月日_日,事務所の名称1,事務所所在地1,事務所の名称2,事務所所在地2,事務所の名称3,事務所所在地3,廃止日,申請者_所属,申請者_氏名,TEL"},
+        {"Z05", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,申請者_住所1,申請者_住所2,申請者_氏名,その他,商号又は名称1,代表者氏名1,所在地1"},
+        {"Z07", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,申請者_商号又は名称1,申請者_商号又は名称2,申請者_郵便番号,申請者_所在地1,申請者_所在地2,申請者_所在地3,申請者_所在地4,申請者_氏名,申請者_役職,申請者_TEL,申請者_FAX,申請時の免許証番号,商号又は名称カナ,商号又は名称,代表者氏名カナ,代表者氏名,事務所所在地1,理由1"},
+        {"Z08", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,商号又は名称,免許証番号_知事,免許証番号_1,免許証番号_2,役職,代表者氏名,対象_名称1,対象_名称2,対象_所在地1,対象_所在地2,対象_TEL,売主_商号又は名称,売主_知事,売主_登録番号1,売主_登録番号2,物件_名称,物件_所在地,物件_宅地,物件_敷地面積,物件_戸建住宅,物件_戸建_延べ面積,物件_区分所有建物,物件_区分_延べ面積,業務開始_元号,業務開始_年,業務開始_月,業務開始_日,業務終了_元号,業務終了_年,業務終了_月,業務終了_日,取引士_氏名,取引士_登録番号"}
+    }
+
+    ' A fresh catalog with customer 1 and its chief broker and applicant (staff 7), and the templates of
+    ' the forms named in a folder of their own, one marker a row in column F from row 6 (room for the offsets some markers are written at).
+    Private Shared Sub NewCustomer(ParamArray forms() As String)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "od" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(dir, "frm"))
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dir)
+        Dim cp As New clsCommonProc
+        cp.Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, LicenseNumber1, LicenseNumber2, LicenseNumber3) VALUES (1, '宅建不動産', 13, 5, 12345)")
+        cp.Exec_SQL("INSERT INTO TB_StaffMst (StaffCD, BelongCompanyCD, NM, ResidentBuildingTradingChiefFlag, ApplicantFlag, RegistNumber1) VALUES (7, 1, '宅建 太郎', 'True', 'True', 13)")
+        gCompanyInfo.lngCompanyCD = 1
+        gCompanyInfo.strTRN = "宅建不動産"
+        gConfigOption.strPathFormFile = Path.Combine(dir, "frm") & "\"
+        gConfigOption.strPathFormPrtExcel = dir & "\"
+        For Each form As String In forms
+            Using book As New HSSFWorkbook()
+                Dim sheet = book.CreateSheet("Sheet1")
+                Dim names() As String = Markers(form).Split(","c)
+                For i As Integer = 0 To names.Length - 1
+                    sheet.CreateRow(i + 5).CreateCell(5).SetCellValue("**" & names(i))
+                Next
+                Using fs As New FileStream(Path.Combine(dir, "frm", form & ".xls"), FileMode.Create)
+                    book.Write(fs)
+                End Using
+            End Using
+        Next
+    End Sub
+
+    Private Class [Step]
+        Public Name As String
+        Public Act As Action(Of Form)
+    End Class
+
+    Private Shared Function S(name As String, act As Action(Of Form)) As [Step]
+        Return New [Step] With {.Name = name, .Act = act}
+    End Function
+
+    Private Shared Function Ctl(f As Form, name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    Private Shared Sub Click(f As Form, name As String)
+        CType(Ctl(f, name), Button).PerformClick()
+    End Sub
+
+    ' Opens the work menu and runs each step on the form of its name when that form is the last one
+    ' opened. A message box no step waits for is an error: its text is returned and everything closes.
+    ' "MessageBoxForm" steps answer a message box. The page read by the last print is in mPrinted.
+    Private Shared Function Drive(ParamArray steps() As [Step]) As List(Of String)
+        Dim errors As New List(Of String)
+        Dim todo As New Queue(Of [Step])(steps)
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        Dim busy As Boolean = False
+        Dim timer As New Timer With {.Interval = 100}
+        Dim closeAll As Action = Sub()
+                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToArray()
+                                         If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                     Next
+                                 End Sub
+        AddHandler timer.Tick,
+            Sub()
+                If busy Then Return
+                Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible)
+                If top Is Nothing Then Return
+                Dim name As String = If(top.GetType().Name = "MessageBoxForm", "MessageBoxForm", top.Name)
+                If todo.Count > 0 AndAlso todo.Peek().Name = name Then
+                    Dim s As [Step] = todo.Dequeue()
+                    busy = True
+                    top.BeginInvoke(Sub()
+                                        busy = False
+                                        Try
+                                            s.Act(top)
+                                        Catch ex As Exception
+                                            errors.Add(s.Name & ": " & ex.ToString())
+                                            closeAll()
+                                        End Try
+                                    End Sub)
+                    watch.Restart()
+                ElseIf name = "MessageBoxForm" Then
+                    errors.Add("message: " & String.Join(" ", top.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                   Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(top))))
+                    closeAll()
+                ElseIf watch.Elapsed.TotalSeconds > 30 Then
+                    errors.Add("stuck on " & name & If(todo.Count > 0, " waiting for " & todo.Peek().Name, ""))
+                    watch.Restart()
+                    closeAll()
+                End If
+            End Sub
+        Using menu As New frmMenuWorkSelect
+            timer.Start()
+            menu.ShowDialog()
+            timer.Stop()
+        End Using
+        timer.Dispose()
+        If todo.Count > 0 Then errors.Add("not reached: " & todo.Peek().Name)
+        Return errors
+    End Function
+
+    ' The print option dialog goes on; the viewer's first page is kept.
+    Private Shared mPrinted As NPOI.SS.UserModel.ISheet
+
+    Private Shared Function PrintSteps() As [Step]()
+        Return {S("frmPrintOption", Sub(f) Click(f, "cmdNext")),
+                S("frmPrintViewer", Sub(f)
+                                        mPrinted = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document.Pages(0).Sheet
+                                        f.Close()
+                                    End Sub)}
+    End Function
+
+    ' The text printed in place of a marker of the form.
+    Private Shared Function Printed(form As String, marker As String) As String
+        Dim i As Integer = Array.IndexOf(Markers(form).Split(","c), marker)
+        Return New NPOI.SS.UserModel.DataFormatter().FormatCellValue(mPrinted.GetRow(i + 5).GetCell(5))
+    End Function
+
+    Private Shared Function Yes() As [Step]
+        Return S("MessageBoxForm", Sub(f) f.DialogResult = DialogResult.Yes)
+    End Function
+
+    Private Shared Function Rows(f As Form, Optional grid As String = "dgvList") As Integer
+        Return CType(Ctl(f, grid), DataGridView).RowCount
+    End Function
+
+    ' "rows:title of the current row" of a list.
+    Private Shared Function Listed(f As Form, Optional grid As String = "dgvList") As String
+        Dim dgv As DataGridView = Ctl(f, grid)
+        Return dgv.RowCount & ":" & CStr(dgv.CurrentRow.Cells("Title").Value)
+    End Function
+
+    Private Shared Function Steps(ParamArray parts()() As [Step]) As [Step]()
+        Return parts.SelectMany(Function(p) p).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub DeathNoticeIsAddedListedPrintedAndDeleted()
+        NewCustomer("E02")
+        Dim shown As String = ""
+        Dim errors = Drive(Steps(
+            {S("frmMenuWorkSelect", Sub(f) Click(f, "cmdDeathList")),
+             S("frmEditOtherDocDeathList", Sub(f) Click(f, "cmdAdd")),
+             S("frmEditOtherDocDeath", Sub(f)
+                                           CType(Ctl(f, "cmbStaffNM"), ComboBox).SelectedValue = 7
+                                           Ctl(f, "txtTitle").Text = "死亡届"
+                                           Ctl(f, "txtHeir").Text = "宅建 花子"
+                                           Click(f, "cmdSaveClose")
+                                       End Sub),
+             S("frmEditOtherDocDeathList", Sub(f)
+                                               shown = Listed(f)
+                                               Click(f, "cmdPrint")
+                                           End Sub)},
+            PrintSteps(),
+            {S("frmEditOtherDocDeathList", Sub(f) Click(f, "cmdDel")), Yes(),
+             S("frmEditOtherDocDeathList", Sub(f)
+                                               Assert.Equal(0, Rows(f))
+                                               f.Close()
+                                           End Sub),
+             S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose"))}))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        Assert.Equal("1:死亡届", shown)
+        Assert.Equal("宅建 太郎", Printed("E02", "登録氏名"))
+    End Sub
+
+End Class
