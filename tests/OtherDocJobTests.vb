@@ -13,22 +13,23 @@ Public Class OtherDocJobTests
         {"E03", "年号,年,月,日,地方整備局長,知事,氏名"},
         {"E04", "年号,年,月,日,地方整備局長,知事,届出者_住所1,届出者_住所2,届出者_住所3,届出者_住所4,届出者_役職,届出者_氏名,商号又は名称,氏名,所在地1,所在地2,理由_年号,理由_年,理由_月,理由_日,届出時の免許証番号1,届出時の免許証番号2,届出時の免許証番号3,届出時の免許証番号4,届出時の免許証番号5,届出時の免許証番号6,届出時の免許証番号7,届出時の免許証番号8,届出時の免許証番号9,届出時の免許証番号10"},
         {"E05", "受任者_所在地,受任者_TEL_Text,受任者_TEL,受任者_FAX_Text,受任者_FAX,受任者_氏名,受任者_番号_Text,受任者_番号,文章,委任期間_年号,委任期間_年,委任期間_月,委任期間_日,提出日_元号,委任者_所在地,委任者_商号又は名称,委任者_氏名"},
-        {"E06", "届出日_年号,届出日_年,届出日_月,届出日_日,地方整備局長,知事,供託の原因,供託番号_年号,供託番号_年1,供託番号_年2,供託番号_,供託年月日_年号,供託年月日_年,供託年月日_月,供託年月日_日,供託所_法務局,供託所_支局,供託所_出張所,金銭,有価証券,充当額,振替国債,前供託番号,前供託年月日,事務所,届出時の免許証番号1,届出時の免許証番号2,届出時の免許証番号3,届出時の免許証番号4,届出時の免許証番号5,届出時の免許証番号6,届出時の免許証番号7,届出時の免許証番号8,届出時の免許証番号9,届出時の免許証番号10,届出者_商号又は名称,届出者_郵便番号,届出者_所在地1,届出者_所在地2,届出者_所在地3,届出者_所在地4,届出者_TEL,届出者_FAX,届出者_役職,届出者_氏名"},
+        {"E06", "届出日_年号,届出日_年,届出日_月,届出日_日,地方整備局長,知事,供託の原因,供託番号_年号,供託番号_年1,供託番号_年2,供託番号_,供託年月日_年号,供託年月日_年,供託年月日_月,供託年月日_日,供託所_法務局,供託所_支局,供託所_出張所,金銭,有価証券,充当額,振替国債,前供託番号,前供託年月日,事務所,届出時の免許証番号1,届出時の免許証番号2,届出時の免許証番号3,届出時の免許証番号4,届出時の免許証番号5,届出時の免許証番号6,届出時の免許証番号7,届出時の免許証番号8,届出時の免許証番号9,届出時の免許証番号10,届出者_商号又は名称,届出者_郵便番号,届出者_所在地1,届出者_所在地2,届出者_所在地3,届出者_所在地4,届出者_TEL,届出者_FAX,届出者_役職,届出者_氏名,事務所1_名称2,事務所1_所在地2,供託番号_番号1,供託番号_番号2,供託番号_番号3,供託番号_番号4,供託番号_番号5,供託番号_番号6,供託番号_番号7,供託番号_番号8,充当額1,充当額2,充当額3,充当額4,充当額5,充当額6,充当額7,充当額8,充当額9,充当額10,充当額11,振替国債1,振替国債2,振替国債3,振替国債4,振替国債5,振替国債6,振替国債7,振替国債8,振替国債9,振替国債10,振替国債11,金銭1,金銭2,金銭3,金銭4,金銭5,金銭6,金銭7,金銭8,金銭9,金銭10,金銭11,前供託年月日1_年,前供託年月日1_年号,前供託年月日1_日,前供託年月日1_月,前供託番号1_番号1,前供託番号1_番号2,前供託番号1_番号3,前供託番号1_番号4,前供託番号1_番号5,前供託番号1_番号6,前供託番号1_番号7,前供託番号1_番号8,前供託番号1_年1,前供託番号1_年2,前供託番号1_年号"},
         {"Z03", "線路名,最寄駅,徒歩"},
         {"Z04", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,届出者_住所1,届出者_住所2,届出者_氏名,その他,免許証番号,商号又は名称,代表者氏名,所在地,取戻し額,失効年月日_元号,失効年月日_年,失効年月日_月,失効年月日_日,事務所の名称1,事務所所在地1,事務所の名称2,事務所所在地2,事務所の名称3,事務所所在地3,廃止日,申請者_所属,申請者_氏名,TEL"},
         {"Z05", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,申請者_住所1,申請者_住所2,申請者_氏名,その他,商号又は名称1,代表者氏名1,所在地1"},
-        {"Z07", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,申請者_商号又は名称1,申請者_商号又は名称2,申請者_郵便番号,申請者_所在地1,申請者_所在地2,申請者_所在地3,申請者_所在地4,申請者_氏名,申請者_役職,申請者_TEL,申請者_FAX,申請時の免許証番号,商号又は名称カナ,商号又は名称,代表者氏名カナ,代表者氏名,事務所所在地1,理由1"},
+        {"Z07", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,申請者_商号又は名称1,申請者_商号又は名称2,申請者_郵便番号,申請者_所在地1,申請者_所在地2,申請者_所在地3,申請者_所在地4,申請者_氏名,申請者_役職,申請者_TEL,申請者_FAX,申請時の免許証番号,商号又は名称カナ,商号又は名称,代表者氏名カナ,代表者氏名,事務所所在地1,理由1,申請時の免許証番号1,申請時の免許証番号2,申請時の免許証番号3,申請時の免許証番号4,申請時の免許証番号5,申請時の免許証番号6,申請時の免許証番号7,申請時の免許証番号8,申請時の免許証番号9,申請時の免許証番号10"},
         {"Z08", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,商号又は名称,免許証番号_知事,免許証番号_1,免許証番号_2,役職,代表者氏名,対象_名称1,対象_名称2,対象_所在地1,対象_所在地2,対象_TEL,売主_商号又は名称,売主_知事,売主_登録番号1,売主_登録番号2,物件_名称,物件_所在地,物件_宅地,物件_敷地面積,物件_戸建住宅,物件_戸建_延べ面積,物件_区分所有建物,物件_区分_延べ面積,業務開始_元号,業務開始_年,業務開始_月,業務開始_日,業務終了_元号,業務終了_年,業務終了_月,業務終了_日,取引士_氏名,取引士_登録番号"}
     }
 
-    ' A fresh catalog with customer 1 and its chief broker and applicant (staff 7), and the templates of
+    ' A fresh catalog with customer 1 (Tokyo licence), its head office and its chief broker and applicant (staff 7), and the templates of
     ' the forms named in a folder of their own, one marker a row in column F from row 6 (room for the offsets some markers are written at).
     Private Shared Sub NewCustomer(ParamArray forms() As String)
         Dim dir As String = Path.Combine(Path.GetTempPath(), "od" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(dir, "frm"))
         Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dir)
         Dim cp As New clsCommonProc
-        cp.Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, LicenseNumber1, LicenseNumber2, LicenseNumber3) VALUES (1, '宅建不動産', 13, 5, 12345)")
+        cp.Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, LicenseHoldersCD, RegionalBureauCD, LicenseNumber1, LicenseNumber2, LicenseNumber3) VALUES (1, '宅建不動産', 13, 0, 13, 5, 12345)")
+        cp.Exec_SQL("INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, OfficeNM, CentralOfficeFlg, Address1, Transport, Station, TimeRequired) VALUES (1, 1, '本店', 'True', '新宿区西新宿2-8-1', 'JR中央線', '新宿', 5)")
         cp.Exec_SQL("INSERT INTO TB_StaffMst (StaffCD, BelongCompanyCD, NM, ResidentBuildingTradingChiefFlag, ApplicantFlag, RegistNumber1) VALUES (7, 1, '宅建 太郎', 'True', 'True', 13)")
         gCompanyInfo.lngCompanyCD = 1
         gCompanyInfo.strTRN = "宅建不動産"
@@ -153,33 +154,65 @@ Public Class OtherDocJobTests
         Return parts.SelectMany(Function(p) p).ToArray()
     End Function
 
-    <Fact>
-    Public Sub DeathNoticeIsAddedListedPrintedAndDeleted()
-        NewCustomer("E02")
+    ' A job as a user does it: from the work menu's button to the list, Add, fill and save in the
+    ' editor (then the steps of afterSave), print the new row, delete it. Returns the errors on the
+    ' way and what the list showed after the save ("rows:title").
+    Private Shared Function Manage(menuButton As String, list As String, editor As String, fill As Action(Of Form),
+                                   ParamArray afterSave() As [Step]) As Tuple(Of List(Of String), String)
         Dim shown As String = ""
+        Dim grid As String = If(list = "frmProxyList", "dgvProxyList", "dgvList")
         Dim errors = Drive(Steps(
-            {S("frmMenuWorkSelect", Sub(f) Click(f, "cmdDeathList")),
-             S("frmEditOtherDocDeathList", Sub(f) Click(f, "cmdAdd")),
-             S("frmEditOtherDocDeath", Sub(f)
-                                           CType(Ctl(f, "cmbStaffNM"), ComboBox).SelectedValue = 7
-                                           Ctl(f, "txtTitle").Text = "死亡届"
-                                           Ctl(f, "txtHeir").Text = "宅建 花子"
-                                           Click(f, "cmdSaveClose")
-                                       End Sub),
-             S("frmEditOtherDocDeathList", Sub(f)
-                                               shown = Listed(f)
-                                               Click(f, "cmdPrint")
-                                           End Sub)},
+            {S("frmMenuWorkSelect", Sub(f) Click(f, menuButton)),
+             S(list, Sub(f) Click(f, "cmdAdd")),
+             S(editor, Sub(f)
+                           fill(f)
+                           Click(f, "cmdSaveClose")
+                       End Sub)},
+            afterSave,
+            {S(list, Sub(f)
+                         shown = Listed(f, grid)
+                         Click(f, "cmdPrint")
+                     End Sub)},
             PrintSteps(),
-            {S("frmEditOtherDocDeathList", Sub(f) Click(f, "cmdDel")), Yes(),
-             S("frmEditOtherDocDeathList", Sub(f)
-                                               Assert.Equal(0, Rows(f))
-                                               f.Close()
-                                           End Sub),
+            {S(list, Sub(f) Click(f, "cmdDel")), Yes(),
+             S(list, Sub(f)
+                         Assert.Equal(0, Rows(f, grid))
+                         Click(f, "cmdClose")
+                     End Sub),
              S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose"))}))
-        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
-        Assert.Equal("1:死亡届", shown)
-        Assert.Equal("宅建 太郎", Printed("E02", "登録氏名"))
+        Return Tuple.Create(errors, shown)
+    End Function
+
+    ' One job of a list and its editor, the fields given as "control=value" (a combo box takes the
+    ' value, a radio button is checked); the title and the last field must come out in list and print.
+    <Theory>
+    <InlineData("cmdDeathList", "frmEditOtherDocDeathList", "frmEditOtherDocDeath", "E02", "登録氏名", "txtTitle=死亡届", "cmbStaffNM=7", "=宅建 太郎")>
+    <InlineData("cmdEtcDocCertificate", "frmEditOtherDocClosedList", "frmEditOtherDocClosed", "E04", "届出者_氏名", "txtTitle=廃業届", "txtNotificationPersonName=宅建 次郎")>
+    <InlineData("cmdNotRegistryCert", "frmEditOtherDocCommitList", "frmEditOtherDocCommit", "E03", "氏名", "txtTitle=誓約書", "txtNM=宅建 三郎")>
+    <InlineData("cmdSendCnfirmDocs", "frmEditOtherDocManuscriptList", "frmEditOtherDocManuscript", "E01", "内容", "txtTitle=始末書", "txtSentence=帳簿の備付けを怠りました。")>
+    <InlineData("cmdRegain", "frmBusinessGuaranteeBackList", "frmBusinessGuaranteeBack", "Z04", "申請者_氏名", "txtTitle=取戻公告", "txtName=宅建 四郎")>
+    <InlineData("cmdNoOffer", "frmNoLoanOfferList", "frmNoLoanOffer", "Z05", "その他", "txtTitle=債権証明", "radType6=", "txtRelationOther=保証協会")>
+    <InlineData("cmdReissue", "frmReissueList", "frmReissue", "Z07", "理由1", "txtTitle=再交付", "txtReason=汚損")>
+    Public Sub NoticeIsAddedListedPrintedAndDeleted(menuButton As String, list As String, editor As String, form As String, marker As String,
+                                                    ParamArray fields() As String)
+        NewCustomer(form)
+        Dim r = Manage(menuButton, list, editor,
+                       Sub(f)
+                           For Each field As String In fields.Where(Function(x) Not x.StartsWith("="))
+                               Dim c As Control = Ctl(f, field.Split("="c)(0))
+                               Dim value As String = field.Split("="c)(1)
+                               If TypeOf c Is ComboBox Then
+                                   CType(c, ComboBox).SelectedValue = CInt(value)
+                               ElseIf TypeOf c Is RadioButton Then
+                                   CType(c, RadioButton).Checked = True
+                               Else
+                                   c.Text = value
+                               End If
+                           Next
+                       End Sub)
+        Assert.True(r.Item1.Count = 0, String.Join(vbLf, r.Item1))
+        Assert.Equal("1:" & fields(0).Split("="c)(1), r.Item2)
+        Assert.Equal(fields.Last().Split("="c)(1), Printed(form, marker))
     End Sub
 
 End Class

@@ -522,7 +522,8 @@ Namespace Global.SqlStandIn
         End Function
 
         Friend Function ByName(name As String) As StandInParameter
-            Dim i As Integer = IndexOf(name)
+            ' SqlClient declares each parameter by its name in the statement, so blanks after it don't count.
+            Dim i As Integer = Items.FindIndex(Function(p) String.Equals(p.ParameterName.TrimEnd(), name, StringComparison.OrdinalIgnoreCase))
             Return If(i < 0, Nothing, Items(i))
         End Function
     End Class

@@ -51,6 +51,8 @@ CREATE TABLE [TB_502] (
 CREATE TABLE [TB_Apology] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [BelongCompanyCD] int,
+    [Title] nvarchar COLLATE RTRIM,
+    [AddDate] datetime,
     [Date] datetime,
     [Licensee] nvarchar COLLATE RTRIM,
     [Sentence] nvarchar COLLATE RTRIM,
@@ -105,6 +107,8 @@ CREATE TABLE [TB_City] (
 CREATE TABLE [TB_Closed] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [CompanyCD] int,
+    [Title] nvarchar COLLATE RTRIM,
+    [AddDate] datetime,
     [NotificationPersonAddress] nvarchar COLLATE RTRIM,
     [NotificationPersonExecutiveNM] nvarchar COLLATE RTRIM,
     [NotificationPersonName] nvarchar COLLATE RTRIM,
