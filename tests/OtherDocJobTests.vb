@@ -21,7 +21,7 @@ Public Class OtherDocJobTests
         {"Z08", "提出日_元号,提出日_年,提出日_月,提出日_日,地方整備局長,知事,商号又は名称,免許証番号_知事,免許証番号_1,免許証番号_2,役職,代表者氏名,対象_名称1,対象_名称2,対象_所在地1,対象_所在地2,対象_TEL,売主_商号又は名称,売主_知事,売主_登録番号1,売主_登録番号2,物件_名称,物件_所在地,物件_宅地,物件_敷地面積,物件_戸建住宅,物件_戸建_延べ面積,物件_区分所有建物,物件_区分_延べ面積,業務開始_元号,業務開始_年,業務開始_月,業務開始_日,業務終了_元号,業務終了_年,業務終了_月,業務終了_日,取引士_氏名,取引士_登録番号"}
     }
 
-    ' A fresh catalog with customer 1 (Tokyo licence), its head office and its chief broker and applicant (staff 7), and the templates of
+    ' A fresh catalog with customer 1 (Tokyo licence), its head office and its chief broker and applicant (staff 7), the user's office, and the templates of
     ' the forms named in a folder of their own, one marker a row in column F from row 6 (room for the offsets some markers are written at).
     Private Shared Sub NewCustomer(ParamArray forms() As String)
         Dim dir As String = Path.Combine(Path.GetTempPath(), "od" & Guid.NewGuid().ToString("N"))
@@ -31,6 +31,7 @@ Public Class OtherDocJobTests
         cp.Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, LicenseHoldersCD, RegionalBureauCD, LicenseNumber1, LicenseNumber2, LicenseNumber3) VALUES (1, '宅建不動産', 13, 0, 13, 5, 12345)")
         cp.Exec_SQL("INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, OfficeNM, CentralOfficeFlg, Address1, Transport, Station, TimeRequired) VALUES (1, 1, '本店', 'True', '新宿区西新宿2-8-1', 'JR中央線', '新宿', 5)")
         cp.Exec_SQL("INSERT INTO TB_StaffMst (StaffCD, BelongCompanyCD, NM, ResidentBuildingTradingChiefFlag, ApplicantFlag, RegistNumber1) VALUES (7, 1, '宅建 太郎', 'True', 'True', 13)")
+        cp.Exec_SQL("INSERT INTO TB_UserInfo (UserNM, DaihyouNM, Address1) VALUES ('宅建事務所', '行政 一郎', '千代田区1-1')")
         gCompanyInfo.lngCompanyCD = 1
         gCompanyInfo.strTRN = "宅建不動産"
         gConfigOption.strPathFormFile = Path.Combine(dir, "frm") & "\"
@@ -144,9 +145,10 @@ Public Class OtherDocJobTests
         Return CType(Ctl(f, grid), DataGridView).RowCount
     End Function
 
-    ' "rows:title of the current row" of a list.
+    ' "rows:title of the first row" of a list, the row clicked (made current) as a user does before printing.
     Private Shared Function Listed(f As Form, Optional grid As String = "dgvList") As String
         Dim dgv As DataGridView = Ctl(f, grid)
+        dgv.CurrentCell = dgv.Rows(0).Cells("Title")
         Return dgv.RowCount & ":" & CStr(dgv.CurrentRow.Cells("Title").Value)
     End Function
 
@@ -193,6 +195,9 @@ Public Class OtherDocJobTests
     <InlineData("cmdRegain", "frmBusinessGuaranteeBackList", "frmBusinessGuaranteeBack", "Z04", "申請者_氏名", "txtTitle=取戻公告", "txtName=宅建 四郎")>
     <InlineData("cmdNoOffer", "frmNoLoanOfferList", "frmNoLoanOffer", "Z05", "その他", "txtTitle=債権証明", "radType6=", "txtRelationOther=保証協会")>
     <InlineData("cmdReissue", "frmReissueList", "frmReissue", "Z07", "理由1", "txtTitle=再交付", "txtReason=汚損")>
+    <InlineData("cmdProxyList", "frmProxyList", "frmProxy", "E05", "文章", "txtTitle=委任状", "txtProxyText=申請手続の一切")>
+    <InlineData("cmd502", "frm502List", "frm502", "Z08", "物件_名称", "txtTitle=案内所届", "txtArticleName=宅建ヒルズ")>
+    <InlineData("Button1", "frmEditOtherDocDepositList", "frmEditOtherDocDeposit", "E06", "供託所_法務局", "txtTitle=供託済届", "txtLegalBureau=東京")>
     Public Sub NoticeIsAddedListedPrintedAndDeleted(menuButton As String, list As String, editor As String, form As String, marker As String,
                                                     ParamArray fields() As String)
         NewCustomer(form)
