@@ -220,4 +220,60 @@ Public Class OtherDocJobTests
         Assert.Equal(fields.Last().Split("="c)(1), Printed(form, marker))
     End Sub
 
+    ' A row typed into a MultiRow grid of a sub-form, then the sub-form saved.
+    Private Shared Function GridRow(form As String, ParamArray values() As Object) As [Step]
+        Return S(form, Sub(f)
+                           Dim table As DataTable = CType(Ctl(f, "dgvDepositOffice"), GrapeCity.Win.MultiRow.GcMultiRow).DataSource
+                           Dim row As DataRow = table.NewRow()
+                           For i As Integer = 0 To values.Length - 1 Step 2
+                               row(CStr(values(i))) = values(i + 1)
+                           Next
+                           table.Rows.Add(row)
+                           Click(f, "cmdSaveClose")
+                       End Sub)
+    End Function
+
+    ' Jobs 61-62: the deposit notice's offices and its deposit items before conversion, entered in
+    ' their grids from the editor, come out on the notice.
+    <Fact>
+    Public Sub DepositNoticeCarriesItsOfficesAndEarlierDeposits()
+        NewCustomer("E06")
+        Dim errors = Drive(Steps(
+            {S("frmMenuWorkSelect", Sub(f) Click(f, "Button1")),
+             S("frmEditOtherDocDepositList", Sub(f) Click(f, "cmdAdd")),
+             S("frmEditOtherDocDeposit", Sub(f)
+                                             Ctl(f, "txtTitle").Text = "供託済届"
+                                             Click(f, "btnOffice")
+                                         End Sub),
+             GridRow("frmEditOtherDocDepositOffice", "OfficeCD", 1, "OfficeNM", "本店"),
+             S("frmEditOtherDocDeposit", Sub(f) Click(f, "btnDeposit")),
+             GridRow("frmEditOtherDocDepositConv", "DepositType", 1, "DepositNumber", "1234"),
+             S("frmEditOtherDocDeposit", Sub(f) Click(f, "cmdSaveClose")),
+             S("frmEditOtherDocDepositList", Sub(f)
+                                                 Listed(f)
+                                                 Click(f, "cmdPrint")
+                                             End Sub)},
+            PrintSteps(),
+            {S("frmEditOtherDocDepositList", Sub(f) Click(f, "cmdClose")),
+             S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose"))}))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        Assert.Equal("本店", Printed("E06", "事務所1_名称2"))
+        Assert.Equal("1234", String.Concat(From i In Enumerable.Range(4, 4) Select Printed("E06", "前供託番号1_番号" & i)))
+    End Sub
+
+    ' Job 78: the office guide map of the office ticked, from its button on the work menu.
+    <Fact>
+    Public Sub OfficeGuideMapPrintsTheHeadOfficesWay()
+        NewCustomer("Z03")
+        Dim print() As [Step] = PrintSteps()
+        Dim errors = Drive(Steps({S("frmMenuWorkSelect", Sub(f) Click(f, "cmdOfficeMap")), print(0),
+                                  S("frmPrintOfficeTitle", Sub(f)
+                                                               CType(Ctl(f, "dgvOffice"), DataGridView).Rows(0).Cells("chkPrint").Value = True
+                                                               Click(f, "cmdPrint")
+                                                           End Sub), print(1)},
+                                 {S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose"))}))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        Assert.Equal({"JR中央線", "新宿"}, {Printed("Z03", "線路名"), Printed("Z03", "最寄駅")})
+    End Sub
+
 End Class

@@ -488,6 +488,14 @@ Public Class clsCommonProc
                         objArgs(i) = drFromFileList
                     Case "dt", "dtOfficeTitle"
                         objArgs(i) = dtData
+                        ' 事務所を選ぶ帳票（案内図、写真）は、表が渡されなければ印刷する事務所を選ばせる
+                        If dtData Is Nothing AndAlso objParams(i).Name = "dtOfficeTitle" Then
+                            Using frm As New frmPrintOfficeTitle With {.FormTitle = CStr(drFromFileList("DocName"))}
+                                frm.ShowDialog()
+                                If frm.PrintList Is Nothing Then Return False
+                                objArgs(i) = frm.PrintList
+                            End Using
+                        End If
                     Case "blnTemp", "blnCurrent", "blnDairi"
                         objArgs(i) = blnFlag
                     Case "strSort"
