@@ -61,7 +61,7 @@ Partial Class frmMenuWorkSelect
         '
         Me.lblVerupFile.AutoSize = True
         Me.lblVerupFile.BackColor = System.Drawing.Color.Transparent
-        Me.lblVerupFile.Location = New System.Drawing.Point(171, 436)
+        Me.lblVerupFile.Location = New System.Drawing.Point(171, 498)
         Me.lblVerupFile.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblVerupFile.Name = "lblVerupFile"
         Me.lblVerupFile.Size = New System.Drawing.Size(154, 15)
@@ -73,7 +73,7 @@ Partial Class frmMenuWorkSelect
         '
         Me.lblVersion.AutoSize = True
         Me.lblVersion.BackColor = System.Drawing.Color.Transparent
-        Me.lblVersion.Location = New System.Drawing.Point(11, 411)
+        Me.lblVersion.Location = New System.Drawing.Point(11, 473)
         Me.lblVersion.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblVersion.Name = "lblVersion"
         Me.lblVersion.Size = New System.Drawing.Size(29, 15)
@@ -84,7 +84,7 @@ Partial Class frmMenuWorkSelect
         '
         Me.lblHistory.AutoSize = True
         Me.lblHistory.BackColor = System.Drawing.Color.Transparent
-        Me.lblHistory.Location = New System.Drawing.Point(11, 436)
+        Me.lblHistory.Location = New System.Drawing.Point(11, 498)
         Me.lblHistory.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblHistory.Name = "lblHistory"
         Me.lblHistory.Size = New System.Drawing.Size(124, 15)
@@ -95,7 +95,7 @@ Partial Class frmMenuWorkSelect
         'cmdClose
         '
         Me.cmdClose.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.cmdClose.Location = New System.Drawing.Point(821, 420)
+        Me.cmdClose.Location = New System.Drawing.Point(821, 482)
         Me.cmdClose.Margin = New System.Windows.Forms.Padding(4)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(150, 30)
@@ -106,9 +106,9 @@ Partial Class frmMenuWorkSelect
         'cmdOfficeMap
         '
         Me.cmdOfficeMap.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.cmdOfficeMap.Location = New System.Drawing.Point(504, 420)
+        Me.cmdOfficeMap.Location = New System.Drawing.Point(8, 324)
         Me.cmdOfficeMap.Name = "cmdOfficeMap"
-        Me.cmdOfficeMap.Size = New System.Drawing.Size(220, 30)
+        Me.cmdOfficeMap.Size = New System.Drawing.Size(220, 52)
         Me.cmdOfficeMap.Text = "事務所の案内図印刷"
         Me.cmdOfficeMap.UseVisualStyleBackColor = True
         '
@@ -174,6 +174,7 @@ Partial Class frmMenuWorkSelect
         '
         Me.panEtc.BackColor = System.Drawing.SystemColors.Menu
         Me.panEtc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.panEtc.Controls.Add(Me.cmdOfficeMap)
         Me.panEtc.Controls.Add(Me.cmd502)
         Me.panEtc.Controls.Add(Me.cmdReissue)
         Me.panEtc.Controls.Add(Me.cmdNoOffer)
@@ -187,7 +188,7 @@ Partial Class frmMenuWorkSelect
         Me.panEtc.Location = New System.Drawing.Point(504, 75)
         Me.panEtc.Margin = New System.Windows.Forms.Padding(4)
         Me.panEtc.Name = "panEtc"
-        Me.panEtc.Size = New System.Drawing.Size(467, 327)
+        Me.panEtc.Size = New System.Drawing.Size(467, 389)
         Me.panEtc.TabIndex = 258
         '
         'cmd502
@@ -402,7 +403,7 @@ Partial Class frmMenuWorkSelect
         Me.Label3.BackColor = System.Drawing.Color.Transparent
         Me.Label3.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label3.ForeColor = System.Drawing.Color.Red
-        Me.Label3.Location = New System.Drawing.Point(372, 411)
+        Me.Label3.Location = New System.Drawing.Point(372, 473)
         Me.Label3.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(425, 40)
@@ -415,7 +416,7 @@ Partial Class frmMenuWorkSelect
         Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
-        Me.ClientSize = New System.Drawing.Size(984, 465)
+        Me.ClientSize = New System.Drawing.Size(984, 527)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label2)
@@ -426,7 +427,6 @@ Partial Class frmMenuWorkSelect
         Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.lblHistory)
         Me.Controls.Add(Me.cmdClose)
-        Me.Controls.Add(Me.cmdOfficeMap)
         Me.Controls.Add(Me.panNew)
         Me.Controls.Add(Me.panEtc)
         Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
