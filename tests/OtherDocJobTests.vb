@@ -67,6 +67,12 @@ Public Class OtherDocJobTests
         CType(Ctl(f, name), Button).PerformClick()
     End Sub
 
+    ' The text a message box shows (Mono keeps it in a field of its form).
+    Private Shared Function MessageText(box As Form) As String
+        Return String.Join(" ", box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(box)))
+    End Function
+
     ' Opens the work menu and runs each step on the form of its name when that form is the last one
     ' opened. A message box no step waits for is an error: its text is returned and everything closes.
     ' "MessageBoxForm" steps answer a message box. The page read by the last print is in mPrinted.
@@ -101,8 +107,7 @@ Public Class OtherDocJobTests
                                     End Sub)
                     watch.Restart()
                 ElseIf name = "MessageBoxForm" Then
-                    errors.Add("message: " & String.Join(" ", top.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                                   Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(top))))
+                    errors.Add("message: " & MessageText(top))
                     closeAll()
                 ElseIf watch.Elapsed.TotalSeconds > 30 Then
                     errors.Add("stuck on " & name & If(todo.Count > 0, " waiting for " & todo.Peek().Name, ""))
@@ -234,7 +239,7 @@ Public Class OtherDocJobTests
     End Function
 
     ' Jobs 61-62: the deposit notice's offices and its deposit items before conversion, entered in
-    ' their grids from the editor, come out on the notice.
+    ' their grids from the editor, come out on the notice and go with it.
     <Fact>
     Public Sub DepositNoticeCarriesItsOfficesAndEarlierDeposits()
         NewCustomer("E06")
@@ -254,9 +259,15 @@ Public Class OtherDocJobTests
                                                  Click(f, "cmdPrint")
                                              End Sub)},
             PrintSteps(),
-            {S("frmEditOtherDocDepositList", Sub(f) Click(f, "cmdClose")),
+            {S("frmEditOtherDocDepositList", Sub(f) Click(f, "cmdDel")), Yes(),
+             S("frmEditOtherDocDepositList", Sub(f) Click(f, "cmdClose")),
              S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose"))}))
         Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        ' Deleting the notice takes its offices and earlier deposits along.
+        Dim cp As New clsCommonProc
+        Assert.Equal({"", "", ""}, {cp.Get_MstData("TB_SecurityInfo", "Title", "供託済届", "ID", "", False),
+                                    cp.Get_MstData("TB_SecurityOffice", "OfficeNM", "本店", "ID", "", False),
+                                    cp.Get_MstData("TB_SecurityDeposit", "DepositNumber", "1234", "ID", "", False)})
         Assert.Equal("本店", Printed("E06", "事務所1_名称2"))
         Assert.Equal("1234", String.Concat(From i In Enumerable.Range(4, 4) Select Printed("E06", "前供託番号1_番号" & i)))
     End Sub
@@ -274,6 +285,31 @@ Public Class OtherDocJobTests
                                  {S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose"))}))
         Assert.True(errors.Count = 0, String.Join(vbLf, errors))
         Assert.Equal({"JR中央線", "新宿"}, {Printed("Z03", "線路名"), Printed("Z03", "最寄駅")})
+    End Sub
+
+    ' The death notice checks that a broker is chosen: saving without one says so and stores nothing.
+    <Fact>
+    Public Sub DeathNoticeWithoutABrokerIsNotSaved()
+        NewCustomer()
+        Dim message As String = ""
+        Dim errors = Drive(S("frmMenuWorkSelect", Sub(f) Click(f, "cmdDeathList")),
+                           S("frmEditOtherDocDeathList", Sub(f) Click(f, "cmdAdd")),
+                           S("frmEditOtherDocDeath", Sub(f)
+                                                         Ctl(f, "txtTitle").Text = "死亡届"
+                                                         Click(f, "cmdSaveClose")
+                                                     End Sub),
+                           S("MessageBoxForm", Sub(f)
+                                                   message = MessageText(f)
+                                                   f.DialogResult = DialogResult.OK
+                                               End Sub),
+                           S("frmEditOtherDocDeath", Sub(f) Click(f, "cmdClose")), Yes(),
+                           S("frmEditOtherDocDeathList", Sub(f)
+                                                             Assert.Equal(0, Rows(f))
+                                                             Click(f, "cmdClose")
+                                                         End Sub),
+                           S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose")))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        Assert.Contains("職員が選択されていません", message)
     End Sub
 
 End Class
