@@ -59,8 +59,7 @@ CREATE TABLE [TB_Apology] (
     [Address] nvarchar COLLATE RTRIM,
     [TRN] nvarchar COLLATE RTRIM,
     [DaihyouExecutive] nvarchar COLLATE RTRIM,
-    [Name] nvarchar COLLATE RTRIM,
-    [AddDate] datetime
+    [Name] nvarchar COLLATE RTRIM
 );
 CREATE TABLE [TB_BUG_REPORT] (
     [BUG_ID] int PRIMARY KEY,
@@ -118,8 +117,7 @@ CREATE TABLE [TB_Closed] (
     [Address] nvarchar COLLATE RTRIM,
     [NotificationDate] datetime,
     [NotificationReason] nvarchar COLLATE RTRIM,
-    [Relationship] int,
-    [AddDate] datetime
+    [Relationship] int
 );
 CREATE TABLE [TB_CompanyInfo] (
     [CompanyCD] int PRIMARY KEY,
