@@ -79,8 +79,9 @@ Public Class StartTests
         Assert.Equal(Aldevo.mdlPublicDefinition.gstrUpdateSite, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase, "UpdateSite", Nothing))
     End Sub
 
-    <Fact>
-    Public Sub ImportAllCopiesTheBuild2TablesIntoApply10()
+    ' Runs frmMdbConv on a Build2_be.mdb of two companies and one staff member, into a new Apply10; click presses
+    ' its buttons. Returns the progress text, the error text, TB_CompanyInfo and TB_StaffMst as text.
+    Private Shared Function Import(click As Action(Of Aldevo.frmMdbConv), texts As List(Of String)) As String()
         Dim work As String = Path.Combine(Path.GetTempPath(), "st" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
         Dim mdb As String = Path.Combine(work, "Build2_be.mdb")
@@ -103,29 +104,50 @@ Public Class StartTests
         Dim conv As String = Path.Combine(Application.StartupPath, "Build2Conv.mdb")
         Dim copied As Boolean = Not File.Exists(conv)
         If copied Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Build2Conv.mdb"), conv)
-        Dim texts As New List(Of String)
         Try
+            Dim result As New List(Of String)
             Using frm As New Aldevo.frmMdbConv, answers As IDisposable = Answering(texts)
                 frm.Show()
                 frm.txtPathBuild2Data.Text = mdb
-                frm.cmdAllImport.PerformClick()
-                Assert.Equal("T_会社基本情報 → TB_CompanyInfo：2件" & vbCrLf & "T_職員マスタ → TB_StaffMst：1件" & vbCrLf, frm.txtSendMsg.Text)
-                Assert.Equal("", frm.txtErr.Text)
+                click(frm)
+                result.Add(frm.txtSendMsg.Text)
+                result.Add(frm.txtErr.Text)
             End Using
-            Assert.Contains("処理が完了しました。", texts)
             Using c As New SqliteConnection("Data Source=" & Path.Combine(work, "Apply10.db"))
                 c.Open()
                 Using cmd As SqliteCommand = c.CreateCommand()
-                    cmd.CommandText = "SELECT group_concat(CompanyCD || ':' || CorporatePrivate) FROM (SELECT * FROM TB_CompanyInfo ORDER BY CompanyCD)"
-                    Assert.Equal("7:-1,8:0", cmd.ExecuteScalar())
-                    cmd.CommandText = "SELECT StaffCD || ':' || BelongCompanyCD || ':' || RosterRanking FROM TB_StaffMst"
-                    Assert.Equal("21:7:3", cmd.ExecuteScalar())
+                    cmd.CommandText = "SELECT ifnull(group_concat(CompanyCD || ':' || CorporatePrivate), '') FROM (SELECT * FROM TB_CompanyInfo ORDER BY CompanyCD)"
+                    result.Add(CStr(cmd.ExecuteScalar()))
+                    cmd.CommandText = "SELECT ifnull(group_concat(StaffCD || ':' || BelongCompanyCD || ':' || RosterRanking), '') FROM TB_StaffMst"
+                    result.Add(CStr(cmd.ExecuteScalar()))
                 End Using
             End Using
+            Return result.ToArray()
         Finally
             If copied Then File.Delete(conv)
             Aldevo.mdlPublicDefinition.AppPath = savedAppPath
             Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Nothing)
         End Try
+    End Function
+
+    <Fact>
+    Public Sub ImportAllCopiesTheBuild2TablesIntoApply10()
+        Dim texts As New List(Of String)
+        Assert.Equal({"T_会社基本情報 → TB_CompanyInfo：2件" & vbCrLf & "T_職員マスタ → TB_StaffMst：1件" & vbCrLf, "", "7:-1,8:0", "21:7:3"},
+                     Import(Sub(frm) frm.cmdAllImport.PerformClick(), texts))
+        Assert.Contains("処理が完了しました。", texts)
+    End Sub
+
+    ' The selective layout imports only the ticked table.
+    <Fact>
+    Public Sub SelectiveImportTakesOnlyTheTickedTable()
+        Dim texts As New List(Of String)
+        Assert.Equal({"T_職員マスタ → TB_StaffMst：1件" & vbCrLf, "", "", "21:7:3"},
+                     Import(Sub(frm)
+                                GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.chkSPConv, {EventArgs.Empty})
+                                frm.dgvTable.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("OriginalTable").Value) = "T_職員マスタ").Cells(1).Value = True
+                                frm.cmdSelectImport.PerformClick()
+                            End Sub, texts))
+        Assert.Contains("処理が完了しました。", texts)
     End Sub
 End Class
