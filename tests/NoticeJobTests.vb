@@ -20,6 +20,7 @@ Public Class NoticeJobTests
              "@B", 2, "@O", 21, "@N", "本店", "@C", True, "@City", 13103, "@A1", "芝一丁目")
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
             "@B", 2, "@O", 22, "@N", "横浜支店", "@C", False, "@City", 14104, "@A1", "中区一丁目")
+        FormsTests.Exec("INSERT INTO TB_City (CityCode,PrefName1,CityName,PrefCode) VALUES (@CD,@P,@C,@PC)", "@CD", 13103, "@P", "東京都", "@C", "港区", "@PC", 13)
         For Each staff As Object() In {New Object() {31, "鈴木一郎", "ｽｽﾞｷｲﾁﾛｳ", True, New Date(1970, 1, 2)}, New Object() {32, "田中次郎", "ﾀﾅｶｼﾞﾛｳ", False, New Date(1985, 3, 4)}}
             ' As frmAddStaff saves a staff member: every flag set; 31 is the representative and an officer.
             FormsTests.Exec("INSERT INTO TB_StaffMst (BelongCompanyCD,StaffCD,NM,StaffKana,OfficeCD,Birthday,ExecutiveFlg,ApplicantFlag,ExecutiveNM,EmployeeFlag,DecreeNo2ServantFlag,FullTimeTradingChiefFlag,ResidentBuildingTradingChiefFlag) " &
@@ -75,7 +76,7 @@ Public Class NoticeJobTests
     ''' of a combo box, a String the text of a box); on reopening the last one shows its value again, and
     ''' the saved entry's AftMod holds aftMod.
     ''' </summary>
-    Private Shared Function Change(hub As Form, buttonName As String, aftMod As String, ParamArray namesValues() As Object) As String
+    Private Shared Function Change(hub As Form, buttonName As String, aftMod As String, answer As DialogResult, ParamArray namesValues() As Object) As String
         Dim value As Func(Of Form, Integer, Object) =
             Function(f, i)
                 Dim c As Control = f.Controls.Find(CStr(namesValues(i)), True)(0)
@@ -88,7 +89,7 @@ Public Class NoticeJobTests
                                                   If TypeOf c Is ComboBox Then DirectCast(c, ComboBox).SelectedValue = namesValues(i + 1) Else c.Text = namesValues(i + 1)
                                               Next
                                           End Sub,
-                                          Sub(f) Assert.Equal(namesValues(namesValues.Length - 1), value(f, namesValues.Length - 2)), DialogResult.No)
+                                          Sub(f) Assert.Equal(namesValues(namesValues.Length - 1), value(f, namesValues.Length - 2)), answer)
         Assert.Contains(aftMod, CStr(dr("AftMod")))
         Return CStr(dr("ModType"))
     End Function
@@ -112,7 +113,7 @@ Public Class NoticeJobTests
     <InlineData("frmSelectRewriteLicense", "cmdNMChange", "42", "鈴木一朗", "txtKana", "ｽｽﾞｷｲﾁﾛｳ", "txtNM", "鈴木一朗")>
     Public Sub AChangeEnteredThroughItsHubIsSavedAndShownAgain(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
         Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
-        Assert.Equal(modType, Change(form, button, aftMod, namesValues))
+        Assert.Equal(modType, Change(form, button, aftMod, DialogResult.No, namesValues))
     End Sub
 
     ''' <summary>
@@ -160,14 +161,15 @@ Public Class NoticeJobTests
         Return text.ToString()
     End Function
 
-    ''' <summary>Survey jobs 43, 55 and the roster change's print: what was entered shows on the printed form.</summary>
+    ''' <summary>Survey jobs 43, 55 and the roster change's print: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
     <Theory>
     <InlineData("frmNewModDoc", "cmdTRN", "1", "東西商事", "txtAfterTRNKana", "ﾄｳｻﾞｲｼｮｳｼﾞ", "txtAfterTRN", "東西商事")>
+    <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "芝営業所", "cmbOfficeNM", 21, "txtOfficeNMAft", "芝営業所")>
     <InlineData("frmSelectRewriteLicense", "cmdTRN", "41", "大和商事", "txtTRNKana", "ﾔﾏﾄｼｮｳｼﾞ", "txtTRN", "大和商事")>
     <InlineData("frmSelectChiefChangeNotice", "cmdMatters", "34", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事")>
     Public Sub AChangeIsPrintedWithWhatWasEntered(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
         Dim newHub As Func(Of Form) = Function() Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
-        Assert.Equal(modType, Change(newHub(), button, aftMod, namesValues))
+        Assert.Equal(modType, Change(newHub(), button, aftMod, If(modType = "7", DialogResult.Yes, DialogResult.No), namesValues))
         Assert.Contains(aftMod, PrintNewest(newHub()))
     End Sub
 
@@ -218,5 +220,24 @@ Public Class NoticeJobTests
         Assert.Equal({"書換え申請"}, titles)
         Assert.NotNull(customer)
         Assert.Empty(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title LIKE '書換え%'"))
+    End Sub
+
+    ''' <summary>A full-time broker change that names no staff member is refused with its message, and nothing is stored.</summary>
+    <Fact>
+    Public Sub ABrokerChangeWithoutAStaffMemberIsRefused()
+        Dim frm As New frmNewModDocSubTrading
+        Dim boxes = FormsTests.RunUI(Sub()
+                                         frm.btnEvent = clsCommon.enmBtnEvent._Add
+                                         frm.pAttachCD = 999
+                                         frm.ShowDialog()
+                                     End Sub,
+                                     Sub(f)
+                                         frm.cmbOfficeNM.SelectedValue = 21
+                                         frm.cmdSaveClose.PerformClick()
+                                         Assert.True(frm.Visible)
+                                         frm.Close()
+                                     End Sub)
+        Assert.Equal("変更前あるいは変更後の職員を選択してください", boxes(0))
+        Assert.Empty(FormsTests.Rows("TB_NewModModDocSub", "AttachCD", 999).Rows)
     End Sub
 End Class
