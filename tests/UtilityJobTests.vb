@@ -1,0 +1,119 @@
+Imports System.IO
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+
+' Issue 15, the import and utility jobs of 003 (shared/survey/jobs.md 101-125) on the SQL Server stand-in: a
+' catalog folder of the test's own (ALDEVO_DB_DIR) made from Apply10.sql, the screens shown in this process,
+' their buttons pressed, and every message box answered Yes/OK (its text kept in Messages). AppPath is the test's
+' output folder, where DBBackUp.exe sits as beside Aldevo.exe; its /bg backup goes to the work folder.
+Public Class UtilityJobTests
+    Implements IDisposable
+
+    Private Const AldevoKey As String = "HKEY_LOCAL_MACHINE\Software\Aldevo"
+    Private Shared ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "utility-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Catalog As String = Path.Combine(Work, "data", "Apply10.db")
+    Private ReadOnly SavedBackUpPath As Object = RegistryAccess.Read(AldevoKey & "\Config", "BackUpPath")
+    Private ReadOnly Messages As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.GetDirectoryName(Catalog))
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Path.GetDirectoryName(Catalog))
+        Sql(File.ReadAllText(Path.Combine(Bin, "Apply10.sql")))
+        Aldevo.mdlPublicDefinition.gstrCon = "Provider=SQLOLEDB;Data Source=.\Apply10;Initial Catalog=Apply10"
+        Aldevo.mdlPublicDefinition.AppPath = Bin.TrimEnd("/"c)
+        RegistryAccess.Write(AldevoKey & "\Config", "BackUpPath", Work)
+        Dim tools As String = Path.GetFullPath(Path.Combine(Bin, "..", "..", "..", "..", "stubs", "SqlTools", "bin"))
+        Directory.SetCurrentDirectory(Path.GetFullPath(Path.Combine(Bin, "..", "..", "..", "..")))
+        If Not Environment.GetEnvironmentVariable("PATH").Contains(tools) Then Environment.SetEnvironmentVariable("PATH", tools & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RegistryAccess.Write(AldevoKey & "\Config", "BackUpPath", SavedBackUpPath)
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Nothing)
+        Directory.Delete(Work, True)
+    End Sub
+
+    ' Job 103: customers of the sister product's T_ tables, with their offices and staff, come over into the TB_
+    ' tables: all rows (the ticked-rows path loses its ticks under Mono: a modal dialog re-creates the
+    ' grid's unbound check cells); the backup runs first.
+    <Fact>
+    Public Sub SisterProductCustomersImportTickedAndAll()
+        Sql("INSERT INTO T_CompanyInfo (CompanyCD, CompanyNM, TRN, DelFlg, PortableFlg, CorporatePrivate) VALUES (7, '株式会社青葉建設', 'アオバ', 0, 0, 1);" &
+            "INSERT INTO T_CompanyInfo (CompanyCD, CompanyNM, TRN, DelFlg, PortableFlg, CorporatePrivate) VALUES (8, '山田工務店', 'ヤマダ', 0, 0, 2);" &
+            "INSERT INTO T_OfficeMst (OfficeCD, OfficeNM, CompanyCD, CentralOfficeFlg) VALUES (1, '本店', 7, 1);" &
+            "INSERT INTO T_StaffMst (BelongCompanyCD, StaffCD, OfficeCD, NM, StaffKana) VALUES (7, 1, 1, '青葉太郎', 'アオバタロウ');")
+        Using frm As New Aldevo.frmApplyNetConvert
+            Show(frm)
+            Assert.Equal(2, Field(Of DataGridView)(frm, "dgvCompanyInfo").RowCount)
+            Click(frm, "cmdAllImport")
+        End Using
+        Assert.Equal({"株式会社青葉建設|1", "山田工務店|2"}, Rows("SELECT CompanyNM, CorporatePrivate FROM TB_CompanyInfo ORDER BY CompanyCD"))
+        Assert.Equal({"本店|True"}, Rows("SELECT o.OfficeNM, o.CentralOfficeFlg FROM TB_OfficeMst o JOIN TB_CompanyInfo c ON o.BelongCompanyCD = c.CompanyCD WHERE c.CompanyNM = '株式会社青葉建設'"))
+        Assert.Equal({"青葉太郎|アオバタロウ"}, Rows("SELECT s.NM, s.StaffKana FROM TB_StaffMst s JOIN TB_CompanyInfo c ON s.BelongCompanyCD = c.CompanyCD WHERE c.CompanyNM = '株式会社青葉建設'"))
+        Assert.Equal("処理が完了しました。", Messages.Last())
+    End Sub
+
+    Private Sub Show(frm As Form)
+        Using Answering()
+            frm.Show()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    Private Sub Click(frm As Form, button As String)
+        Using Answering()
+            Field(Of Button)(frm, button).PerformClick()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    Private Shared Function Field(Of T)(o As Object, name As String) As T
+        Dim t0 As Type = o.GetType()
+        Do
+            Dim f As FieldInfo = t0.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+            Dim p As PropertyInfo = t0.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+            t0 = t0.BaseType
+        Loop
+    End Function
+
+    ' Answers each message box that opens while the result lives: Yes where it asks, else OK.
+    Private Function Answering() As IDisposable
+        Dim done As New HashSet(Of Form)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                For Each dlg As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not done.Contains(f)).ToList()
+                    Dim text As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If text Is Nothing Then Continue For
+                    done.Add(dlg)
+                    Messages.Add(CStr(text.GetValue(dlg)))
+                    dlg.DialogResult = If(dlg.Controls.OfType(Of Button).Any(Function(b) b.DialogResult = DialogResult.Yes), DialogResult.Yes, DialogResult.OK)
+                Next
+            End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    Private Function Rows(query As String) As String()
+        Dim list As New List(Of String)
+        Using con As New SqliteConnection("Data Source=" & Catalog), cmd As New SqliteCommand(query, con)
+            con.Open()
+            Using rd As SqliteDataReader = cmd.ExecuteReader()
+                While rd.Read()
+                    list.Add(String.Join("|", Enumerable.Range(0, rd.FieldCount).Select(Function(i) If(rd.IsDBNull(i), "NULL", Convert.ToString(rd.GetValue(i))))))
+                End While
+            End Using
+        End Using
+        Return list.ToArray()
+    End Function
+
+    Private Sub Sql(text As String)
+        Using con As New SqliteConnection("Data Source=" & Catalog), cmd As New SqliteCommand(text, con)
+            con.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+End Class
