@@ -54,6 +54,30 @@ Public Class UtilityJobTests
         Assert.Equal("処理が完了しました。", Messages.Last())
     End Sub
 
+    ' Jobs 110-111: the DB browser lists the tables with their descriptions; its row editor saves a changed cell, a
+    ' new row and a deleted row of the table chosen, as the list's Go_Form opens it.
+    <Fact>
+    Public Sub DBBrowserListsTablesAndSavesEditedRows()
+        Using list As New Aldevo.frmDBBrowserList
+            Show(list)
+            Dim grid As DataGridView = Field(Of DataGridView)(list, "dgvList")
+            Assert.Contains("TB_CorporateType|法人種別マスタ", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TABLE_NAME").Value) & "|" & CStr(r.Cells("COMMENT").Value)))
+        End Using
+        Using frm As New Aldevo.frmDBBrowser With {.SelectCommandText = "SELECT * FROM [TB_CorporateType]", .TableName = "TB_CorporateType"}
+            Show(frm)
+            Dim table As DataTable = CType(Field(Of DataGridView)(frm, "dgvList").DataSource, DataTable)
+            table.Rows(0)("ShortNM") = "(株)"
+            table.Rows(1).Delete()
+            table.Rows.Add(Nothing, 99, "一般社団法人", "(一社)", "イッパンシャダンホウジン")
+            Click(frm, "cmdSaveClose")
+        End Using
+        Dim saved As String() = Rows("SELECT CorporateCD, CorporateType, ShortNM FROM TB_CorporateType ORDER BY ID")
+        Assert.Equal("1|株式会社|(株)", saved(0))
+        Assert.DoesNotContain(saved, Function(r) r.StartsWith("2|"))
+        Assert.Equal("99|一般社団法人|(一社)", saved.Last())
+        Assert.Empty(Messages)
+    End Sub
+
     Private Sub Show(frm As Form)
         Using Answering()
             frm.Show()
@@ -99,21 +123,23 @@ Public Class UtilityJobTests
 
     Private Function Rows(query As String) As String()
         Dim list As New List(Of String)
-        Using con As New SqliteConnection("Data Source=" & Catalog), cmd As New SqliteCommand(query, con)
-            con.Open()
-            Using rd As SqliteDataReader = cmd.ExecuteReader()
-                While rd.Read()
-                    list.Add(String.Join("|", Enumerable.Range(0, rd.FieldCount).Select(Function(i) If(rd.IsDBNull(i), "NULL", Convert.ToString(rd.GetValue(i))))))
-                End While
-            End Using
+        Using con As SqliteConnection = Open(), rd As SqliteDataReader = New SqliteCommand(query, con).ExecuteReader()
+            While rd.Read()
+                list.Add(String.Join("|", Enumerable.Range(0, rd.FieldCount).Select(Function(i) If(rd.IsDBNull(i), "NULL", Convert.ToString(rd.GetValue(i))))))
+            End While
         End Using
         Return list.ToArray()
     End Function
 
     Private Sub Sql(text As String)
-        Using con As New SqliteConnection("Data Source=" & Catalog), cmd As New SqliteCommand(text, con)
-            con.Open()
-            cmd.ExecuteNonQuery()
+        Using con As SqliteConnection = Open()
+            Call New SqliteCommand(text, con).ExecuteNonQuery()
         End Using
     End Sub
+
+    Private Function Open() As SqliteConnection
+        Dim con As New SqliteConnection("Data Source=" & Catalog)
+        con.Open()
+        Return con
+    End Function
 End Class
