@@ -78,6 +78,50 @@ Public Class UtilityJobTests
         Assert.Empty(Messages)
     End Sub
 
+    ' Jobs 113 and 115: an inquiry added and edited through the list's own form, sent to the support page (here a
+    ' plain HTTP server on 127.0.0.1, through the process's proxy setting), marked sent, and deleted.
+    <Fact>
+    Public Sub InquiryIsAddedEditedSentAndDeleted()
+        Sql("INSERT INTO TB_UserInfo (UserNM, DaihyouNM, DaihyouKana, ZipCD, Address1, Address2, Tel, Fax, Mail) VALUES " &
+            "('佐藤', '佐藤行政書士事務所', 'サトウ', '100-0001', '東京都千代田区', '1-1', '03-1111-2222', '03-1111-2223', 'sato@example.jp')")
+        Dim posted As String = Nothing
+        Dim port As Integer = New Random().Next(20000, 30000)
+        Using server As New Net.HttpListener
+            server.Prefixes.Add("http://+:" & port & "/")
+            server.Start()
+            server.BeginGetContext(Sub(ar)
+                                       Dim ctx As Net.HttpListenerContext = server.EndGetContext(ar)
+                                       posted = ctx.Request.Url.AbsolutePath & "?" & New StreamReader(ctx.Request.InputStream).ReadToEnd()
+                                       ctx.Response.Close()
+                                   End Sub, Nothing)
+            Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & port)
+            Using list As New Aldevo.frmPrintRequestList
+                Show(list)
+                Click(list, "cmdAdd", Sub(frm)
+                                          Field(Of TextBox)(frm, "txtContent").Text = "印刷が途中で止まる"
+                                          Field(Of CheckBox)(frm, "chkPrint").Checked = True
+                                          Field(Of Button)(frm, "cmdClose").PerformClick()
+                                      End Sub)
+                Assert.Equal({"1|印刷が途中で止まる|True|False"}, Rows("SELECT BUG_ID, Symptom, Printer, flgSend FROM TB_BUG_REPORT"))
+                Click(list, "cmdEdit", Sub(frm)
+                                           Type(frm, "txtContent", "印刷が２枚目で止まる")
+                                           Field(Of Button)(frm, "cmdMail").PerformClick()
+                                           Field(Of Button)(frm, "cmdClose").PerformClick()
+                                       End Sub)
+                Net.WebRequest.DefaultWebProxy = proxy
+                Assert.Equal({"1|印刷が２枚目で止まる|True|True"}, Rows("SELECT BUG_ID, Symptom, Printer, flgSend FROM TB_BUG_REPORT"))
+                Assert.StartsWith("/aldevo/sendmailaldevos.php?", posted)
+                Assert.Contains(Uri.EscapeDataString("【症状】印刷が２枚目で止まる"), posted)
+                Assert.Contains("from=sato@example.jp", posted)
+                Click(list, "cmdDelete")
+            End Using
+        End Using
+        Assert.Empty(Rows("SELECT * FROM TB_BUG_REPORT"))
+        Assert.Equal(3, Messages.Count)
+        Assert.StartsWith("(株)jalmeto　サポートセンター宛にメールを送信しました。", Messages(1))
+    End Sub
+
     Private Sub Show(frm As Form)
         Using Answering()
             frm.Show()
@@ -85,11 +129,19 @@ Public Class UtilityJobTests
         End Using
     End Sub
 
-    Private Sub Click(frm As Form, button As String)
-        Using Answering()
+    ' onForm acts on the first other form the click opens (once it shows), as a user would.
+    Private Sub Click(frm As Form, button As String, Optional onForm As Action(Of Form) = Nothing)
+        Using Answering(onForm)
             Field(Of Button)(frm, button).PerformClick()
             Application.DoEvents()
         End Using
+    End Sub
+
+    ' Types into a box and leaves it, so that its data binding takes the text.
+    Private Shared Sub Type(frm As Form, box As String, text As String)
+        Field(Of TextBox)(frm, box).Focus()
+        Field(Of TextBox)(frm, box).Text = text
+        frm.SelectNextControl(Field(Of TextBox)(frm, box), True, True, True, True)
     End Sub
 
     Private Shared Function Field(Of T)(o As Object, name As String) As T
@@ -104,15 +156,19 @@ Public Class UtilityJobTests
     End Function
 
     ' Answers each message box that opens while the result lives: Yes where it asks, else OK.
-    Private Function Answering() As IDisposable
+    Private Function Answering(Optional onForm As Action(Of Form) = Nothing) As IDisposable
         Dim done As New HashSet(Of Form)
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
                 For Each dlg As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not done.Contains(f)).ToList()
                     Dim text As FieldInfo = dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text Is Nothing Then Continue For
                     done.Add(dlg)
+                    If text Is Nothing Then
+                        If onForm IsNot Nothing Then dlg.BeginInvoke(onForm, dlg)
+                        onForm = Nothing
+                        Continue For
+                    End If
                     Messages.Add(CStr(text.GetValue(dlg)))
                     dlg.DialogResult = If(dlg.Controls.OfType(Of Button).Any(Function(b) b.DialogResult = DialogResult.Yes), DialogResult.Yes, DialogResult.OK)
                 Next
