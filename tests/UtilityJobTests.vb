@@ -122,6 +122,36 @@ Public Class UtilityJobTests
         Assert.StartsWith("(株)jalmeto　サポートセンター宛にメールを送信しました。", Messages(1))
     End Sub
 
+    ' Job 104: a Shift-JIS CSV file imported into TB_UserStaff, its columns mapped by the table's column
+    ' descriptions, inside a TransactionScope; importing before a file is chosen is refused.
+    <Fact>
+    Public Sub CsvFileIsImportedThroughTheColumnDescriptions()
+        Dim csv As String = Path.Combine(Work, "職員.csv")
+        File.WriteAllText(csv, "担当職員コード,担当職員名,電話番号" & vbCrLf & "11,鈴木一郎,03-1234-5678" & vbCrLf & "12,高橋花子," & vbCrLf, Text.Encoding.GetEncoding(932))
+        Dim before As Integer = Rows("SELECT * FROM TB_UserStaff").Length
+        Using frm As New Aldevo.frmCSVImport2
+            Show(frm)
+            Click(frm, "cmdImport")
+            Using Answering()
+                Field(Of ComboBox)(frm, "cmbTable").SelectedValue = "TB_UserStaff"
+            End Using
+            Click(frm, "cmdOpenPath", Sub(dlg) Pick(dlg, csv))
+            Assert.Equal({"担当職員コード", "担当職員名", "電話番号"}, Field(Of DataGridView)(frm, "dgvCSV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+            Click(frm, "cmdAutoSelect")
+            Click(frm, "cmdImport")
+        End Using
+        Assert.Equal({"読み込み元となるCSVファイルを指定してください。", "自動確定が終了しました。", "インポートが終了しました。"}, Messages)
+        Assert.Equal({"11|鈴木一郎|03-1234-5678", "12|高橋花子|"}, Rows("SELECT UserStaffCD, UserStaffNM, ifnull(Tel, '') FROM TB_UserStaff WHERE UserStaffCD > 10 ORDER BY UserStaffCD"))
+        Assert.Equal(before + 2, Rows("SELECT * FROM TB_UserStaff").Length)
+    End Sub
+
+    ' Picks a file in the file dialog that dlg shows, as a user types its name and presses Open or Save.
+    Private Shared Sub Pick(dlg As Form, file As String)
+        Dim owner As Object = Field(Of Object)(dlg, "owner")
+        Field(Of ComboBox)(owner, "fileNameComboBox").Text = file
+        Field(Of Button)(owner, "openSaveButton").PerformClick()
+    End Sub
+
     Private Sub Show(frm As Form)
         Using Answering()
             frm.Show()

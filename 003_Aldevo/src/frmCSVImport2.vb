@@ -1782,8 +1782,9 @@ Public Class frmCSVImport2
     End Sub
 
     Private Sub dgvDB_SelectionChanged(sender As Object, e As EventArgs) Handles dgvDB.SelectionChanged
-        ' Column 6 holds the explanation split off in cmbImport_SelectedIndexChanged.
-        Me.txtItemExplanation.Text = dgvDB.Item(6, dgvDB.CurrentRow.Index).Value.ToString
+        ' Column 6 holds the explanation split off in cmbImport_SelectedIndexChanged. Mono raises this
+        ' while Rows.Add selects a new row, before its values are set.
+        Me.txtItemExplanation.Text = CStr(dgvDB.Item(6, dgvDB.CurrentRow.Index).Value)
     End Sub
 
 End Class
