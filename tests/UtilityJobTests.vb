@@ -145,6 +145,50 @@ Public Class UtilityJobTests
         Assert.Equal(before + 2, Rows("SELECT * FROM TB_UserStaff").Length)
     End Sub
 
+    ' Job 106: the template of the chosen table is a Shift-JIS CSV header of its column descriptions.
+    <Fact>
+    Public Sub CsvTemplateOfATableIsExported()
+        Dim template As String = Path.Combine(Work, "template.csv")
+        Using frm As New Aldevo.frmCSVImport2
+            Show(frm)
+            Using Answering()
+                Field(Of ComboBox)(frm, "cmbTable").SelectedValue = "TB_UserStaff"
+            End Using
+            Click(frm, "cmdTmpWrite", Sub(dlg) Pick(dlg, template))
+        End Using
+        Assert.Equal("担当職員コード,担当職員名,住所,FAX番号,パスワード,電話番号,郵便番号", File.ReadAllText(template, Text.Encoding.GetEncoding(932)))
+        Assert.Equal({"テンプレートを出力しました。"}, Messages)
+    End Sub
+
+    ' Job 105: a mapping saved as a pattern file comes back, with its CSV file and table, in a new screen; saving
+    ' before a CSV file is chosen is refused.
+    <Fact>
+    Public Sub CsvMappingPatternIsSavedAndLoaded()
+        Dim csv As String = Path.Combine(Work, "staff.csv")
+        Dim pattern As String = Path.Combine(Work, "pattern.xml")
+        File.WriteAllText(csv, "担当職員名,電話番号" & vbCrLf, Text.Encoding.GetEncoding(932))
+        Using frm As New Aldevo.frmCSVImport2
+            Show(frm)
+            Click(frm, "cmdParSave")
+            Using Answering()
+                Field(Of ComboBox)(frm, "cmbTable").SelectedValue = "TB_UserStaff"
+            End Using
+            Click(frm, "cmdOpenPath", Sub(dlg) Pick(dlg, csv))
+            Click(frm, "cmdAutoSelect")
+            Click(frm, "cmdParSave", Sub(dlg) Pick(dlg, pattern))
+        End Using
+        Using frm As New Aldevo.frmCSVImport2
+            Show(frm)
+            Click(frm, "cmdParRead", Sub(dlg) Pick(dlg, pattern))
+            Assert.Equal(csv, Field(Of Label)(frm, "lblCSVPath").Text)
+            Assert.Equal("TB_UserStaff", Field(Of ComboBox)(frm, "cmbTable").SelectedValue)
+            Assert.Equal({"1|担当職員名", "2|電話番号"}, Field(Of DataGridView)(frm, "dgvCSV").Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & "|" & r.Cells(1).Value))
+            Assert.Equal({"|担当職員コード||", "*|担当職員名|1|担当職員名", "|住所||", "|FAX番号||", "|パスワード||", "*|電話番号|2|電話番号", "|郵便番号||"},
+                         Field(Of DataGridView)(frm, "dgvDB").Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(i) CStr(r.Cells(i).Value)))))
+        End Using
+        Assert.Equal({"CSVファイルを選択してください。", "自動確定が終了しました。", "パラメータファイルを保存しました。"}, Messages)
+    End Sub
+
     ' Picks a file in the file dialog that dlg shows, as a user types its name and presses Open or Save.
     Private Shared Sub Pick(dlg As Form, file As String)
         Dim owner As Object = Field(Of Object)(dlg, "owner")
