@@ -132,9 +132,7 @@ Public Class UtilityJobTests
         Using frm As New Aldevo.frmCSVImport2
             Show(frm)
             Click(frm, "cmdImport")
-            Using Answering()
-                Field(Of ComboBox)(frm, "cmbTable").SelectedValue = "TB_UserStaff"
-            End Using
+            ChooseTable(frm, "TB_UserStaff")
             Click(frm, "cmdOpenPath", Sub(dlg) Pick(dlg, csv))
             Assert.Equal({"担当職員コード", "担当職員名", "電話番号"}, Field(Of DataGridView)(frm, "dgvCSV").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
             Click(frm, "cmdAutoSelect")
@@ -151,9 +149,7 @@ Public Class UtilityJobTests
         Dim template As String = Path.Combine(Work, "template.csv")
         Using frm As New Aldevo.frmCSVImport2
             Show(frm)
-            Using Answering()
-                Field(Of ComboBox)(frm, "cmbTable").SelectedValue = "TB_UserStaff"
-            End Using
+            ChooseTable(frm, "TB_UserStaff")
             Click(frm, "cmdTmpWrite", Sub(dlg) Pick(dlg, template))
         End Using
         Assert.Equal("担当職員コード,担当職員名,住所,FAX番号,パスワード,電話番号,郵便番号", File.ReadAllText(template, Text.Encoding.GetEncoding(932)))
@@ -170,9 +166,7 @@ Public Class UtilityJobTests
         Using frm As New Aldevo.frmCSVImport2
             Show(frm)
             Click(frm, "cmdParSave")
-            Using Answering()
-                Field(Of ComboBox)(frm, "cmbTable").SelectedValue = "TB_UserStaff"
-            End Using
+            ChooseTable(frm, "TB_UserStaff")
             Click(frm, "cmdOpenPath", Sub(dlg) Pick(dlg, csv))
             Click(frm, "cmdAutoSelect")
             Click(frm, "cmdParSave", Sub(dlg) Pick(dlg, pattern))
@@ -187,6 +181,12 @@ Public Class UtilityJobTests
                          Field(Of DataGridView)(frm, "dgvDB").Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(i) CStr(r.Cells(i).Value)))))
         End Using
         Assert.Equal({"CSVファイルを選択してください。", "自動確定が終了しました。", "パラメータファイルを保存しました。"}, Messages)
+    End Sub
+
+    Private Sub ChooseTable(frm As Form, table As String)
+        Using Answering()
+            Field(Of ComboBox)(frm, "cmbTable").SelectedValue = table
+        End Using
     End Sub
 
     ' Picks a file in the file dialog that dlg shows, as a user types its name and presses Open or Save.
