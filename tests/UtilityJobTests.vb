@@ -35,8 +35,8 @@ Public Class UtilityJobTests
     End Sub
 
     ' Job 103: customers of the sister product's T_ tables, with their offices and staff, come over into the TB_
-    ' tables: all rows (the ticked-rows path loses its ticks under Mono: a modal dialog re-creates the
-    ' grid's unbound check cells); the backup runs first.
+    ' tables: all rows (the ticked-rows path loses its ticks under Mono here: a tick set before the confirmation
+    ' reads back empty after it); the backup runs first.
     <Fact>
     Public Sub SisterProductCustomersImportTickedAndAll()
         Sql("INSERT INTO T_CompanyInfo (CompanyCD, CompanyNM, TRN, DelFlg, PortableFlg, CorporatePrivate) VALUES (7, '株式会社青葉建設', 'アオバ', 0, 0, 1);" &
@@ -181,6 +181,87 @@ Public Class UtilityJobTests
                          Field(Of DataGridView)(frm, "dgvDB").Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", Enumerable.Range(0, 4).Select(Function(i) CStr(r.Cells(i).Value)))))
         End Using
         Assert.Equal({"CSVファイルを選択してください。", "自動確定が終了しました。", "パラメータファイルを保存しました。"}, Messages)
+    End Sub
+
+    ' Job 101: the older product's Build2_be.mdb (a folder picked) imported into Apply10 by the pairs of
+    ' Build2Conv.mdb: all tables, then the ticked one only.
+    <Fact>
+    Public Sub OlderProductDatabaseIsImportedWholeAndByTable()
+        Dim folder As String = MakeBuild2()
+        Using conv As IDisposable = BesideTestHost("Build2Conv.mdb"), frm As New Aldevo.frmMdbConv
+            Show(frm)
+            Click(frm, "cmdPathBuild2Data", Sub(dlg) PickFolder(dlg, folder))
+            Click(frm, "cmdAllImport")
+            Assert.Equal({"1|-1", "2|0"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))
+            Assert.Equal({"5|1|3"}, Rows("SELECT StaffCD, BelongCompanyCD, RosterRanking FROM TB_StaffMst"))
+            Build2Sql(folder, "UPDATE T_会社基本情報 SET 法人個人の別 = 1; UPDATE T_職員マスタ SET 名簿順位 = 4")
+            Dim grid As DataGridView = Field(Of DataGridView)(frm, "dgvTable")
+            Assert.Equal({"T_会社基本情報", "T_職員マスタ"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("OriginalTable").Value)))
+            ' The user switches to the selective layout (a click on chkSPConv) and ticks the staff table.
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Field(Of CheckBox)(frm, "chkSPConv"), {EventArgs.Empty})
+            grid.Rows(1).Cells(1).Value = True
+            Click(frm, "cmdSelectImport")
+            Assert.Contains("T_職員マスタ → TB_StaffMst：1件", Field(Of TextBox)(frm, "txtSendMsg").Text)
+        End Using
+        Assert.Equal({"1|-1", "2|0"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))
+        Assert.Equal({"5|1|4"}, Rows("SELECT StaffCD, BelongCompanyCD, RosterRanking FROM TB_StaffMst"))
+    End Sub
+
+    ' Job 107: the repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
+    ' the roster rank of the customers and staff imported earlier.
+    <Fact>
+    Public Sub RepairSetsCorporateFlagAndRosterRankFromTheOlderDatabase()
+        Dim folder As String = MakeBuild2()
+        Sql("INSERT INTO TB_CompanyInfo (CompanyCD, CorporatePrivate) VALUES (1, -1), (2, 0); INSERT INTO TB_StaffMst (StaffCD, BelongCompanyCD, RosterRanking) VALUES (5, 1, 0)")
+        Using conv As IDisposable = BesideTestHost("Build2Conv.mdb"), frm As New Aldevo.frmMenuImport
+            Show(frm)
+            Click(frm, "cmdRepair", Sub(dlg) PickFolder(dlg, folder))
+        End Using
+        Assert.Equal({"1|1", "2|2"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))
+        Assert.Equal({"5|3"}, Rows("SELECT StaffCD, RosterRanking FROM TB_StaffMst"))
+        Assert.Equal("処理が完了しました。", Messages.Last())
+    End Sub
+
+    ' Build2_be.mdb of the older product, as the stand-in opens it: two customers and one staff member.
+    Private Function MakeBuild2() As String
+        Dim folder As String = Path.Combine(Work, "Build2")
+        Directory.CreateDirectory(folder)
+        Build2Sql(folder, "CREATE TABLE T_会社基本情報 (商号又は名称ID int, 法人個人の別 bit); CREATE TABLE T_職員マスタ (職員ID int, 商号又は名称ID int, 名簿順位 int);" &
+                          "INSERT INTO T_会社基本情報 VALUES (1, 1), (2, 0); INSERT INTO T_職員マスタ VALUES (5, 1, 3);")
+        Return folder
+    End Function
+
+    Private Shared Sub Build2Sql(folder As String, text As String)
+        Using con As New SqliteConnection("Data Source=" & Path.Combine(folder, "Build2_be.mdb"))
+            con.Open()
+            Call New SqliteCommand(text, con).ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' The code reads this file from Application.StartupPath, which under the test host is the host's folder: it is
+    ' put there for the test and taken away after.
+    Private Shared Function BesideTestHost(name As String) As IDisposable
+        Dim target As String = Path.Combine(Application.StartupPath, name)
+        If File.Exists(target) Then Return New IO.MemoryStream()
+        File.Copy(Path.Combine(Bin, name), target)
+        Return New Disposer(Sub() File.Delete(target))
+    End Function
+
+    Private Class Disposer
+        Implements IDisposable
+        Private ReadOnly Action As Action
+        Public Sub New(action As Action)
+            Me.Action = action
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Action()
+        End Sub
+    End Class
+
+    ' Picks a folder in the folder dialog that dlg shows and presses OK.
+    Private Shared Sub PickFolder(dlg As Form, folder As String)
+        CType(Field(Of Object)(dlg, "owner"), FolderBrowserDialog).SelectedPath = folder
+        dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
     End Sub
 
     Private Sub ChooseTable(frm As Form, table As String)
