@@ -207,6 +207,26 @@ Public Class UtilityJobTests
         Assert.Equal({"5|1|4"}, Rows("SELECT StaffCD, BelongCompanyCD, RosterRanking FROM TB_StaffMst"))
     End Sub
 
+    ' Job 102: importing from both products, closing the older product's import leads on to the sister product's
+    ' import screen, whose customers then come over too.
+    <Fact>
+    Public Sub BothProductsImportLeadsOnToTheSisterProductsScreen()
+        Dim folder As String = MakeBuild2()
+        Sql("INSERT INTO T_CompanyInfo (CompanyCD, CompanyNM, DelFlg, PortableFlg) VALUES (7, '株式会社青葉建設', 0, 0)")
+        Using conv As IDisposable = BesideTestHost("Build2Conv.mdb"), frm As New Aldevo.frmMdbConv With {.Both = True}
+            Show(frm)
+            Click(frm, "cmdPathBuild2Data", Sub(dlg) PickFolder(dlg, folder))
+            Click(frm, "cmdAllImport")
+            Click(frm, "cmdClose", Sub(dlg)
+                                       Assert.IsType(Of Aldevo.frmApplyNetConvert)(dlg)
+                                       Field(Of Button)(dlg, "cmdAllImport").PerformClick()
+                                       dlg.Close()
+                                   End Sub)
+        End Using
+        Assert.Equal({"1|", "2|", "3|株式会社青葉建設"}, Rows("SELECT CompanyCD, ifnull(CompanyNM, '') FROM TB_CompanyInfo ORDER BY 1"))
+        Assert.Equal("引き続き、【建設業】.NETのデータ取り込み画面に移動します。", Messages(2))
+    End Sub
+
     ' Job 107: the repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
     ' the roster rank of the customers and staff imported earlier.
     <Fact>
