@@ -227,6 +227,26 @@ Public Class UtilityJobTests
         Assert.Equal("引き続き、【建設業】.NETのデータ取り込み画面に移動します。", Messages(2))
     End Sub
 
+    ' Job 112: the blank-form browser lists the documents that have a form, narrows them to the one chosen, and
+    ' shows all again.
+    <Fact>
+    Public Sub BlankFormBrowserSearchesAndShowsAll()
+        Dim docs As String() = Rows("SELECT ID FROM TB_Doc WHERE Form != ''")
+        Using frm As New Aldevo.frmFormFileList
+            Show(frm)
+            Dim grid As DataGridView = Field(Of DataGridView)(frm, "dgvList")
+            Assert.Equal(docs.Length, grid.RowCount)
+            Field(Of RadioButton)(frm, "radDocList").Checked = True
+            Dim combo As ComboBox = Field(Of ComboBox)(frm, "cmbDocList")
+            combo.SelectedValue = CInt(docs.Last())
+            Click(frm, "cmdSearch")
+            Assert.Equal({docs.Last()}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ID").Value)))
+            Click(frm, "cmdAllDisp")
+            Assert.Equal(docs.Length, grid.RowCount)
+        End Using
+        Assert.Empty(Messages)
+    End Sub
+
     ' Job 107: the repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
     ' the roster rank of the customers and staff imported earlier.
     <Fact>
