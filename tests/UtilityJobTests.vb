@@ -35,8 +35,7 @@ Public Class UtilityJobTests
     End Sub
 
     ' Job 103: customers of the sister product's T_ tables, with their offices and staff, come over into the TB_
-    ' tables: all rows (the ticked-rows path loses its ticks under Mono here: a tick set before the confirmation
-    ' reads back empty after it); the backup runs first.
+    ' tables: the ticked row, then all rows; the backup runs first.
     <Fact>
     Public Sub SisterProductCustomersImportTickedAndAll()
         Sql("INSERT INTO T_CompanyInfo (CompanyCD, CompanyNM, TRN, DelFlg, PortableFlg, CorporatePrivate) VALUES (7, '株式会社青葉建設', 'アオバ', 0, 0, 1);" &
@@ -45,12 +44,19 @@ Public Class UtilityJobTests
             "INSERT INTO T_StaffMst (BelongCompanyCD, StaffCD, OfficeCD, NM, StaffKana) VALUES (7, 1, 1, '青葉太郎', 'アオバタロウ');")
         Using frm As New Aldevo.frmApplyNetConvert
             Show(frm)
-            Assert.Equal(2, Field(Of DataGridView)(frm, "dgvCompanyInfo").RowCount)
+            Dim grid As DataGridView = Field(Of DataGridView)(frm, "dgvCompanyInfo")
+            Assert.Equal(2, grid.RowCount)
+            ' The user clicks into the grid (the search box loses focus, which searches) and ticks the first row.
+            grid.Focus()
+            Application.DoEvents()
+            grid.Rows(0).Cells(0).Value = True
+            Click(frm, "cmdSelectImport")
+            Assert.Equal({"株式会社青葉建設|1"}, Rows("SELECT CompanyNM, CorporatePrivate FROM TB_CompanyInfo"))
             Click(frm, "cmdAllImport")
         End Using
-        Assert.Equal({"株式会社青葉建設|1", "山田工務店|2"}, Rows("SELECT CompanyNM, CorporatePrivate FROM TB_CompanyInfo ORDER BY CompanyCD"))
-        Assert.Equal({"本店|True"}, Rows("SELECT o.OfficeNM, o.CentralOfficeFlg FROM TB_OfficeMst o JOIN TB_CompanyInfo c ON o.BelongCompanyCD = c.CompanyCD WHERE c.CompanyNM = '株式会社青葉建設'"))
-        Assert.Equal({"青葉太郎|アオバタロウ"}, Rows("SELECT s.NM, s.StaffKana FROM TB_StaffMst s JOIN TB_CompanyInfo c ON s.BelongCompanyCD = c.CompanyCD WHERE c.CompanyNM = '株式会社青葉建設'"))
+        Assert.Equal({"株式会社青葉建設|1", "株式会社青葉建設|1", "山田工務店|2"}, Rows("SELECT CompanyNM, CorporatePrivate FROM TB_CompanyInfo ORDER BY CompanyCD"))
+        Assert.Equal({"本店|True", "本店|True"}, Rows("SELECT o.OfficeNM, o.CentralOfficeFlg FROM TB_OfficeMst o JOIN TB_CompanyInfo c ON o.BelongCompanyCD = c.CompanyCD WHERE c.CompanyNM = '株式会社青葉建設'"))
+        Assert.Equal({"青葉太郎|アオバタロウ", "青葉太郎|アオバタロウ"}, Rows("SELECT s.NM, s.StaffKana FROM TB_StaffMst s JOIN TB_CompanyInfo c ON s.BelongCompanyCD = c.CompanyCD WHERE c.CompanyNM = '株式会社青葉建設'"))
         Assert.Equal("処理が完了しました。", Messages.Last())
     End Sub
 
