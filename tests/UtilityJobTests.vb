@@ -190,12 +190,14 @@ Public Class UtilityJobTests
     End Sub
 
     ' Job 101: the older product's Build2_be.mdb (a folder picked) imported into Apply10 by the pairs of
-    ' Build2Conv.mdb: all tables, then the ticked one only.
+    ' Build2Conv.mdb: all tables, then the ticked one only; the default path, where no such file is, stops with an error.
     <Fact>
     Public Sub OlderProductDatabaseIsImportedWholeAndByTable()
         Dim folder As String = MakeBuild2()
         Using conv As IDisposable = BesideTestHost("Build2Conv.mdb"), frm As New Aldevo.frmMdbConv
             Show(frm)
+            Click(frm, "cmdAllImport")
+            Assert.StartsWith("取り込みでエラーが発生しました。", Field(Of TextBox)(frm, "txtErr").Text)
             Click(frm, "cmdPathBuild2Data", Sub(dlg) PickFolder(dlg, folder))
             Click(frm, "cmdAllImport")
             Assert.Equal({"1|-1", "2|0"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))
@@ -254,13 +256,15 @@ Public Class UtilityJobTests
     End Sub
 
     ' Job 107: the repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
-    ' the roster rank of the customers and staff imported earlier.
+    ' the roster rank of the customers and staff imported earlier; a cancelled folder choice stops it.
     <Fact>
     Public Sub RepairSetsCorporateFlagAndRosterRankFromTheOlderDatabase()
         Dim folder As String = MakeBuild2()
         Sql("INSERT INTO TB_CompanyInfo (CompanyCD, CorporatePrivate) VALUES (1, -1), (2, 0); INSERT INTO TB_StaffMst (StaffCD, BelongCompanyCD, RosterRanking) VALUES (5, 1, 0)")
         Using conv As IDisposable = BesideTestHost("Build2Conv.mdb"), frm As New Aldevo.frmMenuImport
             Show(frm)
+            Click(frm, "cmdRepair", Sub(dlg) dlg.Controls.OfType(Of Button).First(Function(b) b.Text = "Cancel").PerformClick())
+            Assert.Equal("取り込み元データベースを指定してください。", Messages.Last())
             Click(frm, "cmdRepair", Sub(dlg) PickFolder(dlg, folder))
         End Using
         Assert.Equal({"1|1", "2|2"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))

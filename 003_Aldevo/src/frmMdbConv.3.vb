@@ -310,8 +310,8 @@ Partial Public Class frmMdbConv
             backUp()
             txtSendMsg.Text = String.Empty
             txtErr.Text = String.Empty
-            Connect("", -1, txtPathBuild2Data.Text)
             dbConv.Connect("", -1, Application.StartupPath & "\Build2Conv.mdb")
+            Connect("", -1, txtPathBuild2Data.Text)
             Dim dtConv As DataTable = dbConv.ExecuteSql("SELECT * FROM T_Build2ConvField ORDER BY ID", -1)
             cn.Open()
 
