@@ -189,30 +189,18 @@ Public Class UtilityJobTests
         Assert.Equal({"CSVファイルを選択してください。", "自動確定が終了しました。", "パラメータファイルを保存しました。"}, Messages)
     End Sub
 
-    ' Job 101: the older product's Build2_be.mdb (a folder picked) imported into Apply10 by the pairs of
-    ' Build2Conv.mdb: all tables, then the ticked one only; the default path, where no such file is, stops with an error.
+    ' Job 101 (whole and selective imports: StartTests): where the path shown holds no Build2_be.mdb, the import
+    ' ends in its error message and leaves Apply10 as it was.
     <Fact>
-    Public Sub OlderProductDatabaseIsImportedWholeAndByTable()
-        Dim folder As String = MakeBuild2()
+    Public Sub OlderProductImportFromAMissingFileEndsInItsErrorMessage()
+        Sql("INSERT INTO TB_CompanyInfo (CompanyCD, CompanyNM) VALUES (1, '株式会社東京建物')")
         Using conv As IDisposable = BesideTestHost("Build2Conv.mdb"), frm As New Aldevo.frmMdbConv
             Show(frm)
             Click(frm, "cmdAllImport")
             Assert.StartsWith("取り込みでエラーが発生しました。", Field(Of TextBox)(frm, "txtErr").Text)
-            Click(frm, "cmdPathBuild2Data", Sub(dlg) PickFolder(dlg, folder))
-            Click(frm, "cmdAllImport")
-            Assert.Equal({"1|-1", "2|0"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))
-            Assert.Equal({"5|1|3"}, Rows("SELECT StaffCD, BelongCompanyCD, RosterRanking FROM TB_StaffMst"))
-            Build2Sql(folder, "UPDATE T_会社基本情報 SET 法人個人の別 = 1; UPDATE T_職員マスタ SET 名簿順位 = 4")
-            Dim grid As DataGridView = Field(Of DataGridView)(frm, "dgvTable")
-            Assert.Equal({"T_会社基本情報", "T_職員マスタ"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("OriginalTable").Value)))
-            ' The user switches to the selective layout (a click on chkSPConv) and ticks the staff table.
-            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Field(Of CheckBox)(frm, "chkSPConv"), {EventArgs.Empty})
-            grid.Rows(1).Cells(1).Value = True
-            Click(frm, "cmdSelectImport")
-            Assert.Contains("T_職員マスタ → TB_StaffMst：1件", Field(Of TextBox)(frm, "txtSendMsg").Text)
         End Using
-        Assert.Equal({"1|-1", "2|0"}, Rows("SELECT CompanyCD, CorporatePrivate FROM TB_CompanyInfo ORDER BY 1"))
-        Assert.Equal({"5|1|4"}, Rows("SELECT StaffCD, BelongCompanyCD, RosterRanking FROM TB_StaffMst"))
+        Assert.Equal({"1|株式会社東京建物"}, Rows("SELECT CompanyCD, CompanyNM FROM TB_CompanyInfo"))
+        Assert.Equal(2, Messages.Count)
     End Sub
 
     ' Job 102: importing from both products, closing the older product's import leads on to the sister product's
