@@ -1,0 +1,130 @@
+Imports System.IO
+Imports Aldevo
+Imports Mono.Data.Sqlite
+Imports NPOI.SS.UserModel
+
+' Print jobs from the screens' print buttons: frmPrintOption, ExecPrint, the PrintXls function over the
+' template shipped in frm\ (a label in column A beside each marker in column B), frmPrintViewer.
+Public Class PrintJobTests
+
+    Private mDb As String
+    Private mSeen As List(Of String)
+
+    ' A fresh catalog with company 1, its central office and its applicant; the shipped templates.
+    Private Sub NewCompany()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "pj" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dir)
+        mDb = Path.Combine(dir, "Apply10.db")
+        Using app As New clsApplication
+            app.GetTBDocData("Z04")
+        End Using
+        ' The standard templates' folder, as gLoadReg reads it at start (frmPrintOption chooses it).
+        gConfigOption.strPathFormFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gPrtOption.strUserLayoutName = String.Empty
+        gCompanyInfo.lngCompanyCD = 1
+        Insert("TB_CompanyInfo", "CompanyCD", 1, "TRN", "株式会社宅建不動産", "DaihyouNM", "宅建 太郎", "DaihyouExecutive", "代表取締役", "CorporatePrivate", 2,
+               "Address1", "東京都千代田区", "LicenseHoldersCD", 13, "LicenseNumber1", 13, "LicenseNumber2", 5, "LicenseNumber3", 12345)
+        Insert("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeCD", 1, "OfficeNM", "本店", "CentralOfficeFlg", 1, "Address1", "丸の内1-1")
+        Insert("TB_StaffMst", "BelongCompanyCD", 1, "StaffCD", 1, "OfficeCD", 1, "NM", "宅建 太郎", "StaffKana", "タッケン タロウ",
+               "ApplicantFlag", 1, "ExecutiveFlg", 1, "Birthday", New DateTime(1970, 4, 1))
+    End Sub
+
+    Private Sub Insert(table As String, ParamArray pairs() As Object)
+        Using con As New SqliteConnection("Data Source=" & mDb)
+            con.Open()
+            Using cmd As New SqliteCommand("", con)
+                Dim names As New List(Of String)
+                For i As Integer = 0 To pairs.Length - 1 Step 2
+                    names.Add(CStr(pairs(i)))
+                    cmd.Parameters.AddWithValue("@" & CStr(pairs(i)), pairs(i + 1))
+                Next
+                cmd.CommandText = "INSERT INTO " & table & " (" & String.Join(", ", names) & ") VALUES (@" & String.Join(", @", names) & ")"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ' Opens the screen, lets pick choose the record, clicks its print button, answers frmPrintOption with 決定 (decide) or キャンセル,
+    ' and hands back what frmPrintViewer showed (Nothing when no preview came up).
+    Private Shared Function PrintFrom(screen As Form, pick As Action(Of Form), button As String, decide As Boolean, ByRef seen As List(Of String)) As AdvanceSoftware.VBReport8.Document
+        Dim shown As AdvanceSoftware.VBReport8.Document = Nothing
+        Dim forms As New List(Of String)
+        Dim handler As EventHandler = Sub(s, e)
+                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                              If Not f.Visible OrElse f Is screen Then Continue For
+                                              forms.Add(f.Name)
+                                              Select Case f.Name
+                                                  Case "frmPrintOption"
+                                                      DirectCast(f.Controls.Find(If(decide, "cmdNext", "cmdClose"), True)(0), Button).PerformClick()
+                                                  Case "frmPrintViewer"
+                                                      shown = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document
+                                                      f.Close()
+                                                  Case Else
+                                                      f.Close()
+                                              End Select
+                                          Next
+                                      End Sub
+        AddHandler Application.Idle, handler
+        Try
+            screen.Show()
+            Application.DoEvents()
+            pick(screen)
+            DirectCast(screen.Controls.Find(button, True)(0), Button).PerformClick()
+        Finally
+            RemoveHandler Application.Idle, handler
+            screen.Close()
+        End Try
+        seen = forms
+        Return shown
+    End Function
+
+    ' The value filled beside the label (the marker's name without "**") on any page.
+    Private Shared Function Field(doc As AdvanceSoftware.VBReport8.Document, label As String) As String
+        For Each page In doc.Pages
+            For Each row As IRow In page.Sheet
+                If row.GetCell(0)?.ToString() = label Then Return New DataFormatter().FormatCellValue(row.GetCell(1))
+            Next
+        Next
+        Return Nothing
+    End Function
+
+    ' The licence application's documents (A01-A18) share this path: the company and its officers
+    ' land in the chosen document's fields.
+    Private Function LicenceApplication(decide As Boolean) As AdvanceSoftware.VBReport8.Document
+        Return PrintFrom(New frmPrintLicenseApplicationForm,
+                        Sub(f)
+                            Dim g = DirectCast(f.Controls.Find("dgvList", True)(0), DataGridView)
+                            g.ClearSelection()
+                            g.Rows(CType(g.DataSource, DataTable).Rows.IndexOf(CType(g.DataSource, DataTable).Select("Form = 'A17'")(0))).Selected = True
+                        End Sub, "cmdPrint", decide, mSeen)
+    End Function
+
+    <Fact>
+    Public Sub LicenceApplicationDocumentPrintsTheCompanyAndItsOfficers()
+        NewCompany()
+        Dim doc = LicenceApplication(True)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal("A17.xls", Path.GetFileName(doc.FileName))
+        Assert.Equal("株式会社宅建不動産", Field(doc, "商号又は名称"))
+        Assert.Equal("宅建 太郎", Field(doc, "役員1_氏名"))
+        Assert.Equal({"05", "012345"}, {Field(doc, "申請時の免許証番号2"), Field(doc, "申請時の免許証番号3")})
+    End Sub
+
+    ' キャンセル on the print options prints nothing.
+    <Fact>
+    Public Sub CancelledOptionsPrintNothing()
+        NewCompany()
+        Assert.Null(LicenceApplication(False))
+        Assert.Equal({"frmPrintOption"}, mSeen.Distinct())
+    End Sub
+
+    ' Without its template the job tells the user and shows no preview.
+    <Fact>
+    Public Sub MissingTemplateShowsNoPreview()
+        NewCompany()
+        gConfigOption.strPathFormFile = Path.GetDirectoryName(mDb) & "\"
+        Assert.Null(LicenceApplication(True))
+        Assert.Contains("frmPrintOption", mSeen)
+        Assert.DoesNotContain("frmPrintViewer", mSeen)
+    End Sub
+End Class
