@@ -20,6 +20,7 @@ Public Class PrintJobTests
         End Using
         ' The standard templates' folder, as gLoadReg reads it at start (frmPrintOption chooses it).
         gConfigOption.strPathFormFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gstrFromFilePath = gConfigOption.strPathFormFile
         gPrtOption.strUserLayoutName = String.Empty
         gCompanyInfo.lngCompanyCD = 1
         Insert("TB_CompanyInfo", "CompanyCD", 1, "TRN", "株式会社宅建不動産", "DaihyouNM", "宅建 太郎", "DaihyouExecutive", "代表取締役", "CorporatePrivate", 2,
