@@ -27,7 +27,7 @@ Public Class PrintJobTests
                "Address1", "東京都千代田区", "LicenseHoldersCD", 13, "LicenseNumber1", 13, "LicenseNumber2", 5, "LicenseNumber3", 12345)
         Insert("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeCD", 1, "OfficeNM", "本店", "CentralOfficeFlg", 1, "Address1", "丸の内1-1")
         Insert("TB_StaffMst", "BelongCompanyCD", 1, "StaffCD", 1, "OfficeCD", 1, "NM", "宅建 太郎", "StaffKana", "タッケン タロウ",
-               "ApplicantFlag", 1, "ExecutiveFlg", 1, "Birthday", New DateTime(1970, 4, 1))
+               "ApplicantFlag", 1, "ExecutiveFlg", 1, "CityCD", 131032, "Address1", "芝公園1-1", "Birthday", New DateTime(1970, 4, 1))
     End Sub
 
     Private Sub Insert(table As String, ParamArray pairs() As Object)
@@ -57,6 +57,8 @@ Public Class PrintJobTests
                                               Select Case f.Name
                                                   Case "frmPrintOption"
                                                       DirectCast(f.Controls.Find(If(decide, "cmdNext", "cmdClose"), True)(0), Button).PerformClick()
+                                                  Case "frmPrintResume"
+                                                      DirectCast(f.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
                                                   Case "frmPrintViewer"
                                                       shown = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document
                                                       f.Close()
@@ -91,12 +93,12 @@ Public Class PrintJobTests
 
     ' The licence application's documents (A01-A18) share this path: the company and its officers
     ' land in the chosen document's fields.
-    Private Function LicenceApplication(decide As Boolean) As AdvanceSoftware.VBReport8.Document
+    Private Function LicenceApplication(decide As Boolean, Optional form As String = "A17") As AdvanceSoftware.VBReport8.Document
         Return PrintFrom(New frmPrintLicenseApplicationForm,
                         Sub(f)
                             Dim g = DirectCast(f.Controls.Find("dgvList", True)(0), DataGridView)
                             g.ClearSelection()
-                            g.Rows(CType(g.DataSource, DataTable).Rows.IndexOf(CType(g.DataSource, DataTable).Select("Form = 'A17'")(0))).Selected = True
+                            g.Rows(CType(g.DataSource, DataTable).Rows.IndexOf(CType(g.DataSource, DataTable).Select("Form = '" & form & "'")(0))).Selected = True
                         End Sub, "cmdPrint", decide, mSeen)
     End Function
 
@@ -109,6 +111,19 @@ Public Class PrintJobTests
         Assert.Equal("株式会社宅建不動産", Field(doc, "商号又は名称"))
         Assert.Equal("宅建 太郎", Field(doc, "役員1_氏名"))
         Assert.Equal({"05", "012345"}, {Field(doc, "申請時の免許証番号2"), Field(doc, "申請時の免許証番号3")})
+    End Sub
+
+    ' The resume (略歴書, A14) asks for its staff in frmPrintResume; their history lands in it.
+    <Fact>
+    Public Sub ResumePrintsTheStaffChosenInItsDialog()
+        NewCompany()
+        Insert("TB_City", "CityCode", 131032, "PrefName1", "東京都", "PrefName2", "港区")
+        Insert("TB_HISTORY", "StaffCD", 1, "PeriodFrom", New DateTime(1995, 4, 1), "JobDescription", "宅建株式会社 入社")
+        Dim doc = LicenceApplication(True, "A14")
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Contains("frmPrintResume", mSeen)
+        Assert.Equal({"宅建 太郎", "タッケン タロウ", "昭和", "45", "東京都港区芝公園1-1"},
+                     {Field(doc, "氏名"), Field(doc, "フリガナ"), Field(doc, "生年月日_元号"), Field(doc, "生年月日_年"), Field(doc, "住所1")})
     End Sub
 
     ' キャンセル on the print options prints nothing.

@@ -481,6 +481,15 @@ Public Class clsCommonProc
                     Case "lngID"
                         If objParams(i).ParameterType Is GetType(DataTable) Then
                             objArgs(i) = dtData
+                            ' 略歴書は、表が渡されなければ印刷する職員を選ばせる（現職のみは blnCurrent へ）
+                            If dtData Is Nothing Then
+                                Using frm As New frmPrintResume With {.PrintStaffID = lngStaffID}
+                                    frm.ShowDialog()
+                                    If frm.IsCancel OrElse frm.PrintList Is Nothing Then Return False
+                                    objArgs(i) = frm.PrintList
+                                    blnFlag = frm.Current
+                                End Using
+                            End If
                         Else
                             objArgs(i) = IIf(lngStaffID <> 0, lngStaffID, lngID)
                         End If
