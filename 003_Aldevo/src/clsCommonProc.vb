@@ -428,10 +428,13 @@ Public Class clsCommonProc
                                     Optional ByVal blnPreview As Boolean = False) As Boolean
         mlngPrintDocCD = lngDocCD
         gPrtOption.blnPrtPreview = blnPreview
+        ' ユーザー帳票の名前は書類の帳票名から（frmPrintOption がテンプレート名に直す）
+        If drFromFileList IsNot Nothing Then gPrtOption.strUserLayoutName = CStr(gvarNullToEmpty(drFromFileList("Form"))) & ".xls"
         Using frm As New frmPrintOption
             frm.DocCD = lngDocCD
             frm.ShowDialog()
             If frm.FromFileList IsNot Nothing Then drFromFileList = frm.FromFileList
+            If frm.IsCancel Then gPrtOption.strUserLayoutName = String.Empty
             Return Not frm.IsCancel
         End Using
     End Function

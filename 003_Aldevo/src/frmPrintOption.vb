@@ -480,6 +480,10 @@ Public Class frmPrintOption
 
     Private Sub Get_SaveUserExcelFileName(lngDocCD As Long, lngPrefCD As Long, e As EventArgs,
             Optional blnLoad As Boolean = False)
+        ' ユーザー帳票名は、書類の帳票名（OpenPrintOption が入れる）を書類番号・都道府県で選んだテンプレート名 & ".xls"
+        Dim strName As String = IO.Path.GetFileNameWithoutExtension(gPrtOption.strUserLayoutName)
+        gstrFormFileName(strName, lngDocCD, lngPrefCD, chkFormalityAgent.Checked, gPrtOption.blnH27, False, blnLoad)
+        gPrtOption.strUserLayoutName = strName & ".xls"
     End Sub
 
     ''' <summary>
