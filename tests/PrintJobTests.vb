@@ -126,6 +126,25 @@ Public Class PrintJobTests
                      {Field(doc, "氏名"), Field(doc, "フリガナ"), Field(doc, "生年月日_元号"), Field(doc, "生年月日_年"), Field(doc, "住所1")})
     End Sub
 
+    ' The margin adjustment stores the document's margins in TB_Doc and previews it with them.
+    <Fact>
+    Public Sub MarginAdjustmentIsStoredAndPreviewed()
+        NewCompany()
+        gPrtOption.blnMarginLocal = False
+        Dim screen As New frmPrintOptionAdjustment With {.FromInfo = clsCommon.enmForm._PrintOption}
+        Dim doc = PrintFrom(screen, Sub(f)
+                                        Dim g = DirectCast(f.Controls.Find("dgvFormFileList", True)(0), DataGridView)
+                                        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Form").Value) = "A17").Cells("DocName")
+                                        f.Controls.Find("txtLeft", True)(0).Text = "5"
+                                        f.Controls.Find("txtTop", True)(0).Text = "10"
+                                        DirectCast(f.Controls.Find("chkPreview", True)(0), CheckBox).Checked = True
+                                    End Sub, "cmdExec", True, mSeen)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Dim row As DataRow = New clsApplication().GetTBDocData("A17")
+        Assert.Equal({5, 10}, {CInt(row("XlsMarginLeft")), CInt(row("XlsMarginTop"))})
+        Assert.Equal(10 / 25.4, doc.Pages(0).Sheet.GetMargin(MarginType.TopMargin), 3)
+    End Sub
+
     ' キャンセル on the print options prints nothing.
     <Fact>
     Public Sub CancelledOptionsPrintNothing()
