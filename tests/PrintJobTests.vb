@@ -57,7 +57,7 @@ Public Class PrintJobTests
                                               Select Case f.Name
                                                   Case "frmPrintOption"
                                                       DirectCast(f.Controls.Find(If(decide, "cmdNext", "cmdClose"), True)(0), Button).PerformClick()
-                                                  Case "frmPrintResume"
+                                                  Case "frmPrintResume", "frmPrintSort"
                                                       DirectCast(f.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
                                                   Case "frmPrintViewer"
                                                       shown = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document
@@ -124,6 +124,18 @@ Public Class PrintJobTests
         Assert.Contains("frmPrintResume", mSeen)
         Assert.Equal({"宅建 太郎", "タッケン タロウ", "昭和", "45", "東京都港区芝公園1-1"},
                      {Field(doc, "氏名"), Field(doc, "フリガナ"), Field(doc, "生年月日_元号"), Field(doc, "生年月日_年"), Field(doc, "住所1")})
+    End Sub
+
+    ' The roster of employees (A16) asks for its order in frmPrintSort; the office's employees land in it.
+    <Fact>
+    Public Sub EmployeeRosterPrintsInTheOrderChosenInItsDialog()
+        NewCompany()
+        Insert("TB_StaffMst", "BelongCompanyCD", 1, "StaffCD", 2, "OfficeCD", 1, "NM", "乙野 花子", "EmployeeFlag", 1, "FullTimeTradingChiefFlag", 0, "Birthday", New DateTime(1980, 1, 2))
+        Dim doc = LicenceApplication(True, "A16")
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Contains("frmPrintSort", mSeen)
+        Assert.Equal("本店", Field(doc, "事務所の名称"))
+        Assert.Equal({"乙", "野"}, {Field(doc, "従事者1_氏名1"), Field(doc, "従事者1_氏名2")})
     End Sub
 
     ' The margin adjustment stores the document's margins in TB_Doc and previews it with them.

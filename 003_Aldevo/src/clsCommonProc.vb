@@ -461,6 +461,7 @@ Public Class clsCommonProc
                 Return False
             End If
 
+            Dim strASC As String = String.Empty
             Dim dtData As DataTable = Nothing
             If TypeOf objData Is DataSet Then
                 dtData = DirectCast(objData, DataSet).Tables(0)
@@ -503,9 +504,17 @@ Public Class clsCommonProc
                     Case "blnTemp", "blnCurrent", "blnDairi"
                         objArgs(i) = blnFlag
                     Case "strSort"
+                        ' 並び順が渡されなければ frmPrintSort で選ばせる（変更届 B02 は変更事項の一覧 1、従業者名簿 A16 は職員の一覧 3）
+                        If strSort = String.Empty Then
+                            Using frm As New frmPrintSort With {.intSort = IIf(strForm = "B02", 1, 3)}
+                                frm.ShowDialog()
+                                If frm.IsCancel Then Return False
+                                strSort = frm.strSort & "" : strASC = frm.IsASC
+                            End Using
+                        End If
                         objArgs(i) = strSort
                     Case "strASC"
-                        objArgs(i) = IIf(strSort = String.Empty, String.Empty, " ASC")
+                        objArgs(i) = IIf(strSort = String.Empty, String.Empty, IIf(strASC = String.Empty, " ASC", strASC))
                     Case Else
                         objArgs(i) = IIf(objParams(i).ParameterType Is GetType(String), String.Empty, 0)
                 End Select
