@@ -428,10 +428,13 @@ Public Class clsCommonProc
                                     Optional ByVal blnPreview As Boolean = False) As Boolean
         mlngPrintDocCD = lngDocCD
         gPrtOption.blnPrtPreview = blnPreview
+        ' ユーザー帳票の名前は書類の帳票名から（frmPrintOption がテンプレート名に直す）
+        If drFromFileList IsNot Nothing Then gPrtOption.strUserLayoutName = CStr(gvarNullToEmpty(drFromFileList("Form"))) & ".xls"
         Using frm As New frmPrintOption
             frm.DocCD = lngDocCD
             frm.ShowDialog()
             If frm.FromFileList IsNot Nothing Then drFromFileList = frm.FromFileList
+            If frm.IsCancel Then gPrtOption.strUserLayoutName = String.Empty
             Return Not frm.IsCancel
         End Using
     End Function
@@ -458,6 +461,7 @@ Public Class clsCommonProc
                 Return False
             End If
 
+            Dim strASC As String = String.Empty
             Dim dtData As DataTable = Nothing
             If TypeOf objData Is DataSet Then
                 dtData = DirectCast(objData, DataSet).Tables(0)
@@ -481,6 +485,15 @@ Public Class clsCommonProc
                     Case "lngID"
                         If objParams(i).ParameterType Is GetType(DataTable) Then
                             objArgs(i) = dtData
+                            ' 略歴書は、表が渡されなければ印刷する職員を選ばせる（現職のみは blnCurrent へ）
+                            If dtData Is Nothing Then
+                                Using frm As New frmPrintResume With {.PrintStaffID = lngStaffID}
+                                    frm.ShowDialog()
+                                    If frm.IsCancel OrElse frm.PrintList Is Nothing Then Return False
+                                    objArgs(i) = frm.PrintList
+                                    blnFlag = frm.Current
+                                End Using
+                            End If
                         Else
                             objArgs(i) = IIf(lngStaffID <> 0, lngStaffID, lngID)
                         End If
@@ -499,9 +512,17 @@ Public Class clsCommonProc
                     Case "blnTemp", "blnCurrent", "blnDairi"
                         objArgs(i) = blnFlag
                     Case "strSort"
+                        ' 並び順が渡されなければ frmPrintSort で選ばせる（変更届 B02 は変更事項の一覧 1、従業者名簿 A16 は職員の一覧 3）
+                        If strSort = String.Empty Then
+                            Using frm As New frmPrintSort With {.intSort = IIf(strForm = "B02", 1, 3)}
+                                frm.ShowDialog()
+                                If frm.IsCancel Then Return False
+                                strSort = frm.strSort & "" : strASC = frm.IsASC
+                            End Using
+                        End If
                         objArgs(i) = strSort
                     Case "strASC"
-                        objArgs(i) = IIf(strSort = String.Empty, String.Empty, " ASC")
+                        objArgs(i) = IIf(strSort = String.Empty, String.Empty, IIf(strASC = String.Empty, " ASC", strASC))
                     Case Else
                         objArgs(i) = IIf(objParams(i).ParameterType Is GetType(String), String.Empty, 0)
                 End Select
