@@ -306,7 +306,7 @@ Public Class clsCommonProc
 
     ''' <summary>
     ''' パネル内で選ばれている五十音ボタンの Tag（頭文字）で、strField の前方一致条件を足す。
-    ''' Tag の無いボタン（すべて）は条件なし。
+    ''' Tag の無いボタン（すべて）は条件なし。フリガナは半角で入る（clsGetKana）ので、頭文字も半角にして比べる。
     ''' </summary>
     Public Sub Set_SearchWhereTextParameterJapaneseAlphabet_UseTag(ByVal objPanel As Control, ByVal objAdapter As OleDbDataAdapter, ByVal strField As String)
         For Each ctl As Control In objPanel.Controls
@@ -314,7 +314,7 @@ Public Class clsCommonProc
                 Dim strHead As String = CStr(gvarNullToEmpty(ctl.Tag))
                 If strHead <> String.Empty Then
                     objAdapter.SelectCommand.CommandText &= " AND " & strField & " LIKE ?"
-                    objAdapter.SelectCommand.Parameters.AddWithValue("@" & strField, strHead & "%")
+                    objAdapter.SelectCommand.Parameters.AddWithValue("@" & strField, StrConv(strHead, VbStrConv.Narrow, 1041) & "%")
                 End If
                 Exit For
             End If

@@ -303,7 +303,8 @@ Partial Public Class frmCompanyInfoList
     '****************************************************************************
     Private Sub Set_OriginalDisp()
         Try
-            If dgvCompanyInfo.RowCount > 0 Then
+            ' Mono's grid raises SelectionChanged while a refill has rows but no current row yet.
+            If dgvCompanyInfo.CurrentRow IsNot Nothing Then
                 ''初期再表示の場合の処理
                 Dim drs As DataRow() = mds.Tables(0).Select("CompanyCD = " & dgvCompanyInfo.CurrentRow.Cells("CompanyCD").Value)
                 Dim dv As New DataView

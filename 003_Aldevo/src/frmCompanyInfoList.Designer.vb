@@ -388,7 +388,6 @@ Partial Class frmCompanyInfoList
         Me.radS_Kana00.Size = New System.Drawing.Size(30, 26)
         Me.radS_Kana00.TabIndex = 19
         Me.radS_Kana00.Text = "全"
-        Me.radS_Kana00.Tag = "全"
         Me.radS_Kana00.Appearance = System.Windows.Forms.Appearance.Button
         Me.radS_Kana00.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.radS_Kana00.UseVisualStyleBackColor = True

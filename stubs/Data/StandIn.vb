@@ -139,9 +139,11 @@ Namespace Global.SqlStandIn
             End Try
         End Sub
 
-        ''' <summary>Enlist=N: TransactionScope is handled by ScopeEnlistment, not by Mono.Data.Sqlite.</summary>
+        ''' <summary>Enlist=N: TransactionScope is handled by ScopeEnlistment, not by Mono.Data.Sqlite. Journal Mode=WAL: Mono.Data.Sqlite
+        ''' sets the journal mode on each open (Delete by default), and only WAL lets one connection write while another's
+        ''' transaction has read, as SQL Server does.</summary>
         Friend Shared Function OpenFile(file As String) As SqliteConnection
-            Dim con As New SqliteConnection("Data Source=" & file & ";FailIfMissing=True;Enlist=N")
+            Dim con As New SqliteConnection("Data Source=" & file & ";FailIfMissing=True;Enlist=N;Journal Mode=WAL")
             con.Open()
             Return con
         End Function

@@ -122,10 +122,10 @@ CREATE TABLE [TB_CompanyInfo] (
     [DaihyouExecutive] nvarchar COLLATE RTRIM,
     [DaihyouKana] nvarchar COLLATE RTRIM,
     [DaihyouNM] nvarchar COLLATE RTRIM,
-    [UserStaffCD] int,
+    [UserStaffCD] int DEFAULT 0,
     [CorporateType] int,
-    [DelFlg] bit,
-    [PortableFlg] bit,
+    [DelFlg] bit DEFAULT 0,
+    [PortableFlg] bit DEFAULT 0,
     [Address1] nvarchar COLLATE RTRIM,
     [Address1Kana] nvarchar COLLATE RTRIM,
     [Address2] nvarchar COLLATE RTRIM,
@@ -1446,6 +1446,8 @@ INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [Regiona
     (9, '四国地方整備局', ''),
     (10, '沖縄総合事務局長', ''),
     (11, '九州地方整備局', '');
+-- The staff in charge (UserStaffCD 0) that a customer gets before anyone signs in; the lists join on it.
+INSERT INTO [TB_UserStaff] ([UserStaffCD], [UserStaffNM]) VALUES (0, '未設定');
 INSERT INTO [TB_CorporateType] ([CorporateCD], [CorporateType], [ShortNM], [CorporateTypeKana]) VALUES
     (1, '株式会社', '（株）', 'カブシキガイシャ'),
     (2, '有限会社', '（有）', 'ユウゲンガイシャ'),
