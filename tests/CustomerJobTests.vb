@@ -18,6 +18,7 @@ Public Class CustomerJobTests
     Private Shared Sub Drive(act As Action, ParamArray steps() As Object)
         Dim queue As New Queue(Of Object)(steps)
         Dim last As Date = Now
+        Dim failure As Exception = Nothing
         Dim handler As EventHandler =
             Sub(s, e)
                 Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Enabled)
@@ -38,7 +39,12 @@ Public Class CustomerJobTests
                 ElseIf top.Name = name Then
                     queue.Dequeue()
                     last = Now
-                    CType(queue.Dequeue(), [Delegate]).DynamicInvoke(top)
+                    Try
+                        CType(queue.Dequeue(), [Delegate]).DynamicInvoke(top)
+                    Catch ex As Exception
+                        failure = If(failure, ex.InnerException)
+                        top.Close()
+                    End Try
                 End If
             End Sub
         AddHandler Application.Idle, handler
@@ -47,6 +53,7 @@ Public Class CustomerJobTests
         Finally
             RemoveHandler Application.Idle, handler
         End Try
+        If failure IsNot Nothing Then Throw New Exception("step failed", failure)
         Assert.Empty(queue)
     End Sub
 
@@ -62,6 +69,13 @@ Public Class CustomerJobTests
         Return New clsCommonProc().Get_MstData(table, keyField, key, field, "", False)
     End Function
 
+    ''' <summary>The three choices the save writes only when one is made (法人・個人, 法人の種類の位置, 申請区分).</summary>
+    Private Shared Sub ChooseRequired(f As Form)
+        For Each rad As String In {"radCorporate", "radBefore", "radNew"}
+            Ctl(Of RadioButton)(f, rad).Checked = True
+        Next
+    End Sub
+
     Private Shared Sub ShowList()
         Using f As New frmCompanyInfoList
             f.ShowDialog()
@@ -76,9 +90,7 @@ Public Class CustomerJobTests
               "frmCompanyInfoList", Sub(f) Click(f, "cmdAdd"),
               "Yes",
               "frmCompanyInfo", Sub(f)
-                                    For Each rad As String In {"radCorporate", "radBefore", "radNew"}
-                                        Ctl(Of RadioButton)(f, rad).Checked = True
-                                    Next
+                                    ChooseRequired(f)
                                     ' typed as the IME gives it: the reading first, then the converted name
                                     Ctl(Of TextBox)(f, "txtTRN").Text = "みどり"
                                     Ctl(Of TextBox)(f, "txtTRN").Text = "緑"
@@ -125,6 +137,56 @@ Public Class CustomerJobTests
         Assert.Equal("ﾐﾄﾞﾘ", Value("TB_CompanyInfo", "CompanyCD", 1, "TRNKana"))
         Assert.Equal("主たる事務所", Value("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeNM"))
         Assert.Equal("True", Value("TB_StaffMst", "BelongCompanyCD", 1, "ApplicantFlag"))
+    End Sub
+
+    Private Shared ReadOnly Records As String(,) = {
+        {"mrowAddTradePerformance", "SaleLandNumber", "3", "TB_Trade_Info"},
+        {"mrowAddAgentPerformance", "BuildNumberTrade", "2", "TB_MediationInfo"},
+        {"MrowBusinessHistory", "History1", "設立", "TB_WORK"},
+        {"mrowAddAssetRecord", "BuildingSummary", "本社ビル", "TB_FORTUNE"},
+        {"mrowBusiness", "BusinessCode", "1", "TB_Business"},
+        {"mrowGroup", "GroupCD", "1", "TB_Group"}}
+
+    ''' <summary>Opens the customer's screen as the list does (Add for a new one, Edit on a page) and hands it to onOpen.</summary>
+    Private Shared Sub OpenCustomer(mode As clsCommon.enmBtnEvent, onOpen As Action(Of Form), ParamArray more() As Object)
+        ' the list sets the chosen customer before it opens the screen for editing
+        If mode = clsCommon.enmBtnEvent._Edit Then gCompanyInfo.lngCompanyCD = 1
+        Dim steps As New List(Of Object) From {"frmCompanyInfo", onOpen}
+        steps.AddRange(more)
+        Drive(Sub()
+                  Using f As New frmCompanyInfo With {.btnEvent = mode, .PageNo = 1, .CompanyCDInfo = If(mode = clsCommon.enmBtnEvent._Add, 0, 1)}
+                      f.ShowDialog()
+                  End Using
+              End Sub, steps.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub RecordGridsOfTheCustomerAreSavedToTheirTables()
+        NewCatalog()
+        OpenCustomer(clsCommon.enmBtnEvent._Add,
+                     Sub(f)
+                         ChooseRequired(f)
+                         For i As Integer = 0 To Records.GetLength(0) - 1
+                             Dim t As DataTable = CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, Records(i, 0)).DataSource, DataTable)
+                             ' business history and assets are one record that the screen makes; the others add rows
+                             If t.Rows.Count = 0 Then t.Rows.Add(t.NewRow())
+                             t.Rows(0)(Records(i, 1)) = Records(i, 2)
+                         Next
+                         Click(f, "cmdSave")
+                     End Sub)
+        Dim shown As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f)
+                         For i As Integer = 0 To Records.GetLength(0) - 1
+                             Dim t As DataTable = CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, Records(i, 0)).DataSource, DataTable)
+                             shown.Add(t.Rows.Count & ":" & CStr(t.Rows(0)(Records(i, 1))))
+                         Next
+                         f.Close()
+                     End Sub)
+        For i As Integer = 0 To Records.GetLength(0) - 1
+            Assert.Equal(Records(i, 2), Value(Records(i, 3), "BelongCompanyCD", 1, Records(i, 1)))
+            Assert.Equal("1:" & Records(i, 2), shown(i))
+        Next
     End Sub
 
 End Class
