@@ -61,8 +61,12 @@ Public Class CustomerJobTests
         Return CType(f.Controls.Find(name, True).Single(), T)
     End Function
 
+    ''' <summary>Clicks the button as a user does: on its tab page, brought to the front first.</summary>
     Private Shared Sub Click(f As Form, name As String)
-        Ctl(Of Button)(f, name).PerformClick()
+        Dim b As Button = Ctl(Of Button)(f, name)
+        Dim page As TabPage = TryCast(b.Parent, TabPage)
+        If page IsNot Nothing Then CType(page.Parent, TabControl).SelectedTab = page
+        b.PerformClick()
     End Sub
 
     Private Shared Function Value(table As String, keyField As String, key As Object, field As String) As String
@@ -187,6 +191,48 @@ Public Class CustomerJobTests
             Assert.Equal(Records(i, 2), Value(Records(i, 3), "BelongCompanyCD", 1, Records(i, 1)))
             Assert.Equal("1:" & Records(i, 2), shown(i))
         Next
+    End Sub
+
+    Private Shared Function Grid(f As Form, name As String) As DataGridView
+        Return Ctl(Of DataGridView)(f, name)
+    End Function
+
+    Private Shared Sub SelectRow(g As DataGridView, column As String, value As Object)
+        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(column).Value.Equals(value)).Cells(column)
+    End Sub
+
+    <Fact>
+    Public Sub OfficesAreAddedAndDeletedButTheHeadOfficeStays()
+        NewCatalog()
+        Dim counts As New List(Of Integer)
+        OpenCustomer(clsCommon.enmBtnEvent._Add,
+                     Sub(f) Click(f, "cmdAddOfficeMst"),
+                     "frmAddOffice", Sub(f)
+                                         Ctl(Of TextBox)(f, "txtOfficeNM").Text = "大阪支店"
+                                         Ctl(Of TextBox)(f, "txtAddress1").Text = "大阪市北区梅田1-1"
+                                         Click(f, "cmdSaveClose")
+                                     End Sub,
+                     "frmCompanyInfo", Sub(f)
+                                           Dim g = Grid(f, "dgvOfficeMst")
+                                           counts.Add(g.RowCount)
+                                           SelectRow(g, "CentralOfficeFlg", True)
+                                           Click(f, "cmdDeleteOfficeMst")
+                                       End Sub,
+                     "Yes",
+                     "frmCompanyInfo", Sub(f)
+                                           Dim g = Grid(f, "dgvOfficeMst")
+                                           counts.Add(g.RowCount)
+                                           SelectRow(g, "CentralOfficeFlg", False)
+                                           Click(f, "cmdDeleteOfficeMst")
+                                       End Sub,
+                     "Yes",
+                     "frmCompanyInfo", Sub(f)
+                                           counts.Add(Grid(f, "dgvOfficeMst").RowCount)
+                                           f.Close()
+                                       End Sub)
+        Assert.Equal(New Integer() {2, 2, 1}, counts.ToArray())
+        Assert.Equal("主たる事務所", Value("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeNM"))
+        Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "大阪支店", "ID"))
     End Sub
 
 End Class
