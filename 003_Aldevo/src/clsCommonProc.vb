@@ -306,7 +306,7 @@ Public Class clsCommonProc
 
     ''' <summary>
     ''' パネル内で選ばれている五十音ボタンの Tag（頭文字）で、strField の前方一致条件を足す。
-    ''' Tag の無いボタン（すべて）は条件なし。
+    ''' Tag の無いボタン（すべて）は条件なし。フリガナは半角で入る（clsGetKana）ので、頭文字も半角にして比べる。
     ''' </summary>
     Public Sub Set_SearchWhereTextParameterJapaneseAlphabet_UseTag(ByVal objPanel As Control, ByVal objAdapter As OleDbDataAdapter, ByVal strField As String)
         For Each ctl As Control In objPanel.Controls
@@ -314,7 +314,7 @@ Public Class clsCommonProc
                 Dim strHead As String = CStr(gvarNullToEmpty(ctl.Tag))
                 If strHead <> String.Empty Then
                     objAdapter.SelectCommand.CommandText &= " AND " & strField & " LIKE ?"
-                    objAdapter.SelectCommand.Parameters.AddWithValue("@" & strField, strHead & "%")
+                    objAdapter.SelectCommand.Parameters.AddWithValue("@" & strField, StrConv(strHead, VbStrConv.Narrow, 1041) & "%")
                 End If
                 Exit For
             End If
@@ -428,10 +428,13 @@ Public Class clsCommonProc
                                     Optional ByVal blnPreview As Boolean = False) As Boolean
         mlngPrintDocCD = lngDocCD
         gPrtOption.blnPrtPreview = blnPreview
+        ' ユーザー帳票の名前は書類の帳票名から（frmPrintOption がテンプレート名に直す）
+        If drFromFileList IsNot Nothing Then gPrtOption.strUserLayoutName = CStr(gvarNullToEmpty(drFromFileList("Form"))) & ".xls"
         Using frm As New frmPrintOption
             frm.DocCD = lngDocCD
             frm.ShowDialog()
             If frm.FromFileList IsNot Nothing Then drFromFileList = frm.FromFileList
+            If frm.IsCancel Then gPrtOption.strUserLayoutName = String.Empty
             Return Not frm.IsCancel
         End Using
     End Function
@@ -458,6 +461,7 @@ Public Class clsCommonProc
                 Return False
             End If
 
+            Dim strASC As String = String.Empty
             Dim dtData As DataTable = Nothing
             If TypeOf objData Is DataSet Then
                 dtData = DirectCast(objData, DataSet).Tables(0)
@@ -481,6 +485,15 @@ Public Class clsCommonProc
                     Case "lngID"
                         If objParams(i).ParameterType Is GetType(DataTable) Then
                             objArgs(i) = dtData
+                            ' 略歴書は、表が渡されなければ印刷する職員を選ばせる（現職のみは blnCurrent へ）
+                            If dtData Is Nothing Then
+                                Using frm As New frmPrintResume With {.PrintStaffID = lngStaffID}
+                                    frm.ShowDialog()
+                                    If frm.IsCancel OrElse frm.PrintList Is Nothing Then Return False
+                                    objArgs(i) = frm.PrintList
+                                    blnFlag = frm.Current
+                                End Using
+                            End If
                         Else
                             objArgs(i) = IIf(lngStaffID <> 0, lngStaffID, lngID)
                         End If
@@ -499,9 +512,17 @@ Public Class clsCommonProc
                     Case "blnTemp", "blnCurrent", "blnDairi"
                         objArgs(i) = blnFlag
                     Case "strSort"
+                        ' 並び順が渡されなければ frmPrintSort で選ばせる（変更届 B02 は変更事項の一覧 1、従業者名簿 A16 は職員の一覧 3）
+                        If strSort = String.Empty Then
+                            Using frm As New frmPrintSort With {.intSort = IIf(strForm = "B02", 1, 3)}
+                                frm.ShowDialog()
+                                If frm.IsCancel Then Return False
+                                strSort = frm.strSort & "" : strASC = frm.IsASC
+                            End Using
+                        End If
                         objArgs(i) = strSort
                     Case "strASC"
-                        objArgs(i) = IIf(strSort = String.Empty, String.Empty, " ASC")
+                        objArgs(i) = IIf(strSort = String.Empty, String.Empty, IIf(strASC = String.Empty, " ASC", strASC))
                     Case Else
                         objArgs(i) = IIf(objParams(i).ParameterType Is GetType(String), String.Empty, 0)
                 End Select

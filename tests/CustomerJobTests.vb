@@ -1,0 +1,238 @@
+Imports System.IO
+Imports Aldevo
+
+''' <summary>The customer jobs (survey jobs 4-26) from the customer list on, as the program opens its screens.</summary>
+Public Class CustomerJobTests
+
+    Private Shared Sub NewCatalog()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "cj" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dir)
+    End Sub
+
+    ''' <summary>
+    ''' Runs act; each time the top visible form is the one the next step names (its Name, or its type's name for
+    ''' a message box, answered by the step "Yes" or "No"), hands it to that step. Forms left open at the end of
+    ''' the steps, or after 30 s without a step, are closed so the test ends.
+    ''' </summary>
+    Private Shared Sub Drive(act As Action, ParamArray steps() As Object)
+        Dim queue As New Queue(Of Object)(steps)
+        Dim last As Date = Now
+        Dim failure As Exception = Nothing
+        Dim handler As EventHandler =
+            Sub(s, e)
+                Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Enabled)
+                If top Is Nothing Then Return
+                If queue.Count = 0 OrElse (Now - last).TotalSeconds > 30 Then
+                    top.Close()
+                    Return
+                End If
+                Dim name As String = CStr(queue.Peek())
+                If top.GetType().Name = "MessageBoxForm" Then
+                    If name <> "Yes" AndAlso name <> "No" Then Return
+                    queue.Dequeue()
+                    last = Now
+                    Dim answer As DialogResult = If(name = "Yes", DialogResult.Yes, DialogResult.No)
+                    Dim buttons = top.Controls.OfType(Of Button)()
+                    Dim b As Button = If(buttons.FirstOrDefault(Function(x) x.DialogResult = answer), buttons.First())
+                    b.PerformClick()
+                ElseIf top.Name = name Then
+                    queue.Dequeue()
+                    last = Now
+                    Try
+                        CType(queue.Dequeue(), [Delegate]).DynamicInvoke(top)
+                    Catch ex As Exception
+                        failure = If(failure, ex.InnerException)
+                        top.Close()
+                    End Try
+                End If
+            End Sub
+        AddHandler Application.Idle, handler
+        Try
+            act()
+        Finally
+            RemoveHandler Application.Idle, handler
+        End Try
+        If failure IsNot Nothing Then Throw New Exception("step failed", failure)
+        Assert.Empty(queue)
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, name As String) As T
+        Return CType(f.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Clicks the button as a user does: on its tab page, brought to the front first.</summary>
+    Private Shared Sub Click(f As Form, name As String)
+        Dim b As Button = Ctl(Of Button)(f, name)
+        Dim page As TabPage = TryCast(b.Parent, TabPage)
+        If page IsNot Nothing Then CType(page.Parent, TabControl).SelectedTab = page
+        b.PerformClick()
+    End Sub
+
+    Private Shared Function Value(table As String, keyField As String, key As Object, field As String) As String
+        Return New clsCommonProc().Get_MstData(table, keyField, key, field, "", False)
+    End Function
+
+    ''' <summary>The three choices the save writes only when one is made (法人・個人, 法人の種類の位置, 申請区分).</summary>
+    Private Shared Sub ChooseRequired(f As Form)
+        For Each rad As String In {"radCorporate", "radBefore", "radNew"}
+            Ctl(Of RadioButton)(f, rad).Checked = True
+        Next
+    End Sub
+
+    Private Shared Sub ShowList()
+        Using f As New frmCompanyInfoList
+            f.ShowDialog()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomerIsRegisteredEditedFoundAndSoftDeleted()
+        NewCatalog()
+        Dim listed As New List(Of String)
+        Drive(AddressOf ShowList,
+              "frmCompanyInfoList", Sub(f) Click(f, "cmdAdd"),
+              "Yes",
+              "frmCompanyInfo", Sub(f)
+                                    ChooseRequired(f)
+                                    ' typed as the IME gives it: the reading first, then the converted name
+                                    Ctl(Of TextBox)(f, "txtTRN").Text = "みどり"
+                                    Ctl(Of TextBox)(f, "txtTRN").Text = "緑"
+                                    Ctl(Of TextBox)(f, "txtDaihyouNM").Text = "宅建 太郎"
+                                    Ctl(Of TextBox)(f, "txtLicenseNumber1").Text = "1"
+                                    Ctl(Of TextBox)(f, "txtLicenseNumber2").Text = "15"
+                                    Ctl(Of TextBox)(f, "txtLicenseNumber3").Text = "1234"
+                                    Ctl(Of TextBox)(f, "txtShihonkin").Text = "10000"
+                                    Ctl(Of ComboBox)(f, "mcmbCorporateType").SelectedIndex = 1
+                                    Click(f, "cmdSave")
+                                End Sub,
+              "frmCompanyInfoList", Sub(f)
+                                        Dim grid = Ctl(Of DataGridView)(f, "dgvCompanyInfo")
+                                        listed.Add(CStr(grid.Rows(0).Cells("TRN").Value))
+                                        Click(f, "cmdEdit")
+                                    End Sub,
+              "frmCompanyInfo", Sub(f)
+                                    listed.Add(Ctl(Of TextBox)(f, "txtTRN").Text)
+                                    listed.Add(Ctl(Of TextBox)(f, "txtShihonkin").Text)
+                                    listed.Add(Ctl(Of TextBox)(f, "txtLicenseNumber2").Text)
+                                    f.Close()
+                                End Sub,
+              "frmCompanyInfoList", Sub(f)
+                                        Dim grid = Ctl(Of DataGridView)(f, "dgvCompanyInfo")
+                                        ' a search on leaving the box, the kana index, clearing
+                                        Ctl(Of TextBox)(f, "txtS_TRN").Text = "青"
+                                        f.GetType().GetMethod("txtS_LostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+                                        listed.Add(grid.RowCount.ToString())
+                                        Click(f, "cmdSearchClear")
+                                        Ctl(Of RadioButton)(f, "radS_Kana62").PerformClick()
+                                        listed.Add(grid.RowCount.ToString())
+                                        Ctl(Of RadioButton)(f, "radS_Kana13").PerformClick()
+                                        listed.Add(grid.RowCount.ToString())
+                                        Ctl(Of RadioButton)(f, "radS_Kana00").PerformClick()
+                                        Click(f, "cmdDelete")
+                                    End Sub,
+              "Yes",
+              "frmCompanyInfoList", Sub(f)
+                                        listed.Add(Ctl(Of DataGridView)(f, "dgvCompanyInfo").RowCount.ToString())
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal(New String() {"緑", "緑", "10,000", "15", "0", "1", "0", "0"}, listed.ToArray())
+        Assert.Equal("True", Value("TB_CompanyInfo", "CompanyCD", 1, "DelFlg"))
+        Assert.Equal("ﾐﾄﾞﾘ", Value("TB_CompanyInfo", "CompanyCD", 1, "TRNKana"))
+        Assert.Equal("主たる事務所", Value("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeNM"))
+        Assert.Equal("True", Value("TB_StaffMst", "BelongCompanyCD", 1, "ApplicantFlag"))
+    End Sub
+
+    Private Shared ReadOnly Records As String(,) = {
+        {"mrowAddTradePerformance", "SaleLandNumber", "3", "TB_Trade_Info"},
+        {"mrowAddAgentPerformance", "BuildNumberTrade", "2", "TB_MediationInfo"},
+        {"MrowBusinessHistory", "History1", "設立", "TB_WORK"},
+        {"mrowAddAssetRecord", "BuildingSummary", "本社ビル", "TB_FORTUNE"},
+        {"mrowBusiness", "BusinessCode", "1", "TB_Business"},
+        {"mrowGroup", "GroupCD", "1", "TB_Group"}}
+
+    ''' <summary>Opens the customer's screen as the list does (Add for a new one, Edit on a page) and hands it to onOpen.</summary>
+    Private Shared Sub OpenCustomer(mode As clsCommon.enmBtnEvent, onOpen As Action(Of Form), ParamArray more() As Object)
+        ' the list sets the chosen customer before it opens the screen for editing
+        If mode = clsCommon.enmBtnEvent._Edit Then gCompanyInfo.lngCompanyCD = 1
+        Dim steps As New List(Of Object) From {"frmCompanyInfo", onOpen}
+        steps.AddRange(more)
+        Drive(Sub()
+                  Using f As New frmCompanyInfo With {.btnEvent = mode, .PageNo = 1, .CompanyCDInfo = If(mode = clsCommon.enmBtnEvent._Add, 0, 1)}
+                      f.ShowDialog()
+                  End Using
+              End Sub, steps.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub RecordGridsOfTheCustomerAreSavedToTheirTables()
+        NewCatalog()
+        OpenCustomer(clsCommon.enmBtnEvent._Add,
+                     Sub(f)
+                         ChooseRequired(f)
+                         For i As Integer = 0 To Records.GetLength(0) - 1
+                             Dim t As DataTable = CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, Records(i, 0)).DataSource, DataTable)
+                             ' business history and assets are one record that the screen makes; the others add rows
+                             If t.Rows.Count = 0 Then t.Rows.Add(t.NewRow())
+                             t.Rows(0)(Records(i, 1)) = Records(i, 2)
+                         Next
+                         Click(f, "cmdSave")
+                     End Sub)
+        Dim shown As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f)
+                         For i As Integer = 0 To Records.GetLength(0) - 1
+                             Dim t As DataTable = CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, Records(i, 0)).DataSource, DataTable)
+                             shown.Add(t.Rows.Count & ":" & CStr(t.Rows(0)(Records(i, 1))))
+                         Next
+                         f.Close()
+                     End Sub)
+        For i As Integer = 0 To Records.GetLength(0) - 1
+            Assert.Equal(Records(i, 2), Value(Records(i, 3), "BelongCompanyCD", 1, Records(i, 1)))
+            Assert.Equal("1:" & Records(i, 2), shown(i))
+        Next
+    End Sub
+
+    Private Shared Function Grid(f As Form, name As String) As DataGridView
+        Return Ctl(Of DataGridView)(f, name)
+    End Function
+
+    Private Shared Sub SelectRow(g As DataGridView, column As String, value As Object)
+        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(column).Value.Equals(value)).Cells(column)
+    End Sub
+
+    <Fact>
+    Public Sub OfficesAreAddedAndDeletedButTheHeadOfficeStays()
+        NewCatalog()
+        Dim counts As New List(Of Integer)
+        OpenCustomer(clsCommon.enmBtnEvent._Add,
+                     Sub(f) Click(f, "cmdAddOfficeMst"),
+                     "frmAddOffice", Sub(f)
+                                         Ctl(Of TextBox)(f, "txtOfficeNM").Text = "大阪支店"
+                                         Ctl(Of TextBox)(f, "txtAddress1").Text = "大阪市北区梅田1-1"
+                                         Click(f, "cmdSaveClose")
+                                     End Sub,
+                     "frmCompanyInfo", Sub(f)
+                                           Dim g = Grid(f, "dgvOfficeMst")
+                                           counts.Add(g.RowCount)
+                                           SelectRow(g, "CentralOfficeFlg", True)
+                                           Click(f, "cmdDeleteOfficeMst")
+                                       End Sub,
+                     "Yes",
+                     "frmCompanyInfo", Sub(f)
+                                           Dim g = Grid(f, "dgvOfficeMst")
+                                           counts.Add(g.RowCount)
+                                           SelectRow(g, "CentralOfficeFlg", False)
+                                           Click(f, "cmdDeleteOfficeMst")
+                                       End Sub,
+                     "Yes",
+                     "frmCompanyInfo", Sub(f)
+                                           counts.Add(Grid(f, "dgvOfficeMst").RowCount)
+                                           f.Close()
+                                       End Sub)
+        Assert.Equal(New Integer() {2, 2, 1}, counts.ToArray())
+        Assert.Equal("主たる事務所", Value("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeNM"))
+        Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "大阪支店", "ID"))
+    End Sub
+
+End Class
