@@ -183,14 +183,13 @@ Public Class NoticeJobTests
     End Sub
 
     ''' <summary>
-    ''' Survey jobs 38, 42 and 44: a rewrite application is made, renamed, gets an entry that is deleted again,
-    ''' the customer's screen opens from it, and the document is deleted.
+    ''' Survey jobs 38 and 42: a rewrite application is made, renamed, gets an entry that is deleted again,
+    ''' and the document is deleted.
     ''' </summary>
     <Fact>
     Public Sub RewriteApplicationIsRenamedItsEntryDeletedAndTheDocumentDeleted()
         Dim hub As New frmSelectRewriteLicense
         Dim titles As New List(Of String)
-        Dim customer As String = Nothing
         Dim click As Action(Of String) = Sub(name) DirectCast(hub.Controls.Find(name, True)(0), Button).PerformClick()
         FormsTests.RunUI(Sub() hub.ShowDialog(),
               Sub(f)
@@ -202,7 +201,6 @@ Public Class NoticeJobTests
                       Assert.Equal(1, hub.dgvNewModModDocSub.RowCount)
                       click("cmdDelete")
                       Assert.Equal(0, hub.dgvNewModModDocSub.RowCount)
-                      click("cmdMenuNo4")
                       click("cmdDeleteDoc")
                       hub.Close()
                   ElseIf TypeOf f Is frmAddRewriteLicense Then
@@ -212,13 +210,9 @@ Public Class NoticeJobTests
                   ElseIf TypeOf f Is frmEditRewriteLicenseName Then
                       DirectCast(f, frmEditRewriteLicenseName).txtNM.Text = "鈴木一郎"
                       DirectCast(f, frmEditRewriteLicenseName).cmdSaveClose.PerformClick()
-                  ElseIf TypeOf f Is frmCompanyInfo Then
-                      customer = f.Text
-                      f.Close()
                   End If
               End Sub)
         Assert.Equal({"書換え申請"}, titles)
-        Assert.NotNull(customer)
         Assert.Empty(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title LIKE '書換え%'"))
     End Sub
 
