@@ -238,6 +238,7 @@ Public Class FormsTests
         Dim frm As New frmLogin
         Dim boxes = RunUI(Sub() frm.ShowDialog(),
                           Sub(f)
+                              frm.cmbUserStaff.SelectedValue = 7
                               frm.txtPass.Text = "wrong"
                               frm.cmdLogin.PerformClick()
                               frm.txtPass.Text = "secret"
