@@ -13,7 +13,8 @@ Public Class CustomerJobTests
     ''' <summary>
     ''' Runs act; each time the top visible form is the one the next step names (its Name, or its type's name for
     ''' a message box, answered by the step "Yes" or "No"), hands it to that step. Forms left open at the end of
-    ''' the steps, or after 30 s without a step, are closed so the test ends.
+    ''' the steps, or after 30 s without a step, are closed so the test ends. A step that is a Func(Of Form, Boolean)
+    ''' is tried again on the next idle until it returns True (a screen that refreshes after its dialog closes).
     ''' </summary>
     Private Shared Sub Drive(act As Action, ParamArray steps() As Object)
         Dim queue As New Queue(Of Object)(steps)
@@ -39,8 +40,9 @@ Public Class CustomerJobTests
                 ElseIf top.Name = name Then
                     queue.Dequeue()
                     last = Now
+                    Dim stepAct As [Delegate] = CType(queue.Dequeue(), [Delegate])
                     Try
-                        CType(queue.Dequeue(), [Delegate]).DynamicInvoke(top)
+                        If Equals(stepAct.DynamicInvoke(top), False) Then queue = New Queue(Of Object)({name, stepAct}.Concat(queue))
                     Catch ex As Exception
                         failure = If(failure, ex.InnerException)
                         top.Close()
@@ -48,10 +50,13 @@ Public Class CustomerJobTests
                 End If
             End Sub
         AddHandler Application.Idle, handler
+        ' ticks wake the message loop so that idle comes again while a step waits
+        Dim tick As New System.Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
         Try
             act()
         Finally
             RemoveHandler Application.Idle, handler
+            tick.Dispose()
         End Try
         If failure IsNot Nothing Then Throw New Exception("step failed", failure)
         Assert.Empty(queue)
@@ -132,10 +137,13 @@ Public Class CustomerJobTests
                                         Click(f, "cmdDelete")
                                     End Sub,
               "Yes",
-              "frmCompanyInfoList", Sub(f)
-                                        listed.Add(Ctl(Of DataGridView)(f, "dgvCompanyInfo").RowCount.ToString())
+              "frmCompanyInfoList", Function(f)
+                                        ' the list refreshes after the message box has closed
+                                        If Ctl(Of DataGridView)(f, "dgvCompanyInfo").RowCount <> 0 Then Return False
+                                        listed.Add("0")
                                         f.Close()
-                                    End Sub)
+                                        Return True
+                                    End Function)
         Assert.Equal(New String() {"緑", "緑", "10,000", "15", "0", "1", "0", "0"}, listed.ToArray())
         Assert.Equal("True", Value("TB_CompanyInfo", "CompanyCD", 1, "DelFlg"))
         Assert.Equal("ﾐﾄﾞﾘ", Value("TB_CompanyInfo", "CompanyCD", 1, "TRNKana"))
@@ -233,6 +241,48 @@ Public Class CustomerJobTests
         Assert.Equal(New Integer() {2, 2, 1}, counts.ToArray())
         Assert.Equal("主たる事務所", Value("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeNM"))
         Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "大阪支店", "ID"))
+    End Sub
+
+    Private Shared Sub Invoke(f As Form, method As String)
+        f.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Ctl(Of Control)(f, "txtZipCD"), EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub StaffMemberIsRegisteredWithTheZipLookupAndListed()
+        NewCatalog()
+        OpenCustomer(clsCommon.enmBtnEvent._Add, Sub(f)
+                                                      ChooseRequired(f)
+                                                      Click(f, "cmdSave")
+                                                  End Sub)
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName) VALUES (13, 13101, '千代田区')"))
+        Dim seen As New List(Of String)
+        ' the zip lookup reads Address.mdb beside the program
+        Dim mdb As String = Path.Combine(Application.StartupPath, "Address.mdb")
+        Dim copied As Boolean = Not File.Exists(mdb)
+        If copied Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Address.mdb"), mdb)
+        Try
+            OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                         Sub(f) Click(f, "cmdAddStaffMast"),
+                         "Yes",
+                         "frmAddStaff", Sub(f)
+                                            Ctl(Of TextBox)(f, "txtNM").Text = "建物 花子"
+                                            Ctl(Of TextBox)(f, "txtZipCD").Text = "100-0001"
+                                            Invoke(f, "txtZipCD_LostFocus")
+                                            seen.Add(Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtAddress1").Text)
+                                            Click(f, "cmdSaveClose")
+                                        End Sub,
+                         "frmCompanyInfo", Function(f)
+                                               Dim g = Grid(f, "dgvStaffMst")
+                                               If g.RowCount < 2 Then Return False
+                                               seen.Add(String.Join(",", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("NM").Value))))
+                                               f.Close()
+                                               Return True
+                                           End Function)
+        Finally
+            If copied Then File.Delete(mdb)
+        End Try
+        Assert.Equal(New String() {"13101 千代田", ",建物 花子"}, seen.ToArray())
+        Assert.Equal("100-0001", Value("TB_StaffMst", "NM", "建物 花子", "ZipCD"))
     End Sub
 
 End Class
