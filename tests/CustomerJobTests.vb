@@ -285,4 +285,31 @@ Public Class CustomerJobTests
         Assert.Equal("100-0001", Value("TB_StaffMst", "NM", "建物 花子", "ZipCD"))
     End Sub
 
+    <Fact>
+    Public Sub PrefecturePickerFillsTheStaffRegistration()
+        NewCatalog()
+        OpenCustomer(clsCommon.enmBtnEvent._Add, Sub(f)
+                                                      ChooseRequired(f)
+                                                      Click(f, "cmdSave")
+                                                  End Sub)
+        Dim seen As String = ""
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdAddStaffMast"),
+                     "Yes",
+                     "frmAddStaff", Sub(f)
+                                        Ctl(Of TextBox)(f, "txtNM").Text = "登録 一郎"
+                                        Click(f, "btnPref")
+                                        seen = Ctl(Of TextBox)(f, "txtCityName").Text & " " & Ctl(Of TextBox)(f, "txtRegistNumber1").Text
+                                        Click(f, "cmdSaveClose")
+                                    End Sub,
+                     "frmMapPrefSelect", Sub(f) Click(f, "cmdPref13"),
+                     "frmCompanyInfo", Function(f)
+                                           If Grid(f, "dgvStaffMst").RowCount < 2 Then Return False
+                                           f.Close()
+                                           Return True
+                                       End Function)
+        Assert.Equal("東京都 13", seen)
+        Assert.Equal("東京都", Value("TB_StaffMst", "NM", "登録 一郎", "RegistPref"))
+    End Sub
+
 End Class
