@@ -245,9 +245,11 @@ Public Class FormsTests
                               frm.cmdLogin.PerformClick()
                           End Sub, DialogResult.OK)
         gConfigOption.blnLoginPass = False
+        Dim chosen = glngUserStaffID
+        glngUserStaffID = 0
         Assert.Single(boxes)
         Assert.Equal(DialogResult.OK, frm.DialogResult)
-        Assert.Equal(7L, glngUserStaffID)
+        Assert.Equal(7L, chosen)
     End Sub
 
     <Fact>
