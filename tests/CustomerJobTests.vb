@@ -220,12 +220,14 @@ Public Class CustomerJobTests
                                          Ctl(Of TextBox)(f, "txtAddress1").Text = "大阪市北区梅田1-1"
                                          Click(f, "cmdSaveClose")
                                      End Sub,
-                     "frmCompanyInfo", Sub(f)
+                     "frmCompanyInfo", Function(f)
                                            Dim g = Grid(f, "dgvOfficeMst")
+                                           If g.RowCount < 2 Then Return False
                                            counts.Add(g.RowCount)
                                            SelectRow(g, "CentralOfficeFlg", True)
                                            Click(f, "cmdDeleteOfficeMst")
-                                       End Sub,
+                                           Return True
+                                       End Function,
                      "Yes",
                      "frmCompanyInfo", Sub(f)
                                            Dim g = Grid(f, "dgvOfficeMst")
