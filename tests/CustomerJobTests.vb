@@ -236,10 +236,13 @@ Public Class CustomerJobTests
                                            Click(f, "cmdDeleteOfficeMst")
                                        End Sub,
                      "Yes",
-                     "frmCompanyInfo", Sub(f)
-                                           counts.Add(Grid(f, "dgvOfficeMst").RowCount)
+                     "frmCompanyInfo", Function(f)
+                                           ' the list refreshes after the message box has closed
+                                           If Grid(f, "dgvOfficeMst").RowCount <> 1 Then Return False
+                                           counts.Add(1)
                                            f.Close()
-                                       End Sub)
+                                           Return True
+                                       End Function)
         Assert.Equal(New Integer() {2, 2, 1}, counts.ToArray())
         Assert.Equal("主たる事務所", Value("TB_OfficeMst", "BelongCompanyCD", 1, "OfficeNM"))
         Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "大阪支店", "ID"))
