@@ -67,20 +67,20 @@ Public Class UtilityJobTests
         Using list As New Aldevo.frmDBBrowserList
             Show(list)
             Dim grid As DataGridView = Field(Of DataGridView)(list, "dgvList")
-            Assert.Contains("TB_CorporateType|法人種別マスタ", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TABLE_NAME").Value) & "|" & CStr(r.Cells("COMMENT").Value)))
+            Assert.Contains("TB_JobTitle|職名マスタ", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TABLE_NAME").Value) & "|" & CStr(r.Cells("COMMENT").Value)))
         End Using
-        Using frm As New Aldevo.frmDBBrowser With {.SelectCommandText = "SELECT * FROM [TB_CorporateType]", .TableName = "TB_CorporateType"}
+        Using frm As New Aldevo.frmDBBrowser With {.SelectCommandText = "SELECT * FROM [TB_JobTitle]", .TableName = "TB_JobTitle"}
             Show(frm)
             Dim table As DataTable = CType(Field(Of DataGridView)(frm, "dgvList").DataSource, DataTable)
-            table.Rows(0)("ShortNM") = "(株)"
+            table.Rows(0)("JobTitle") = "代表取締役"
             table.Rows(1).Delete()
-            table.Rows.Add(Nothing, 99, "一般社団法人", "(一社)", "イッパンシャダンホウジン")
+            table.Rows.Add(Nothing, 99, "監査役")
             Click(frm, "cmdSaveClose")
         End Using
-        Dim saved As String() = Rows("SELECT CorporateCD, CorporateType, ShortNM FROM TB_CorporateType ORDER BY ID")
-        Assert.Equal("1|株式会社|(株)", saved(0))
+        Dim saved As String() = Rows("SELECT JobTitleCD, JobTitle FROM TB_JobTitle ORDER BY ID")
+        Assert.Equal("1|代表取締役", saved(0))
         Assert.DoesNotContain(saved, Function(r) r.StartsWith("2|"))
-        Assert.Equal("99|一般社団法人|(一社)", saved.Last())
+        Assert.Equal("99|監査役", saved.Last())
         Assert.Empty(Messages)
     End Sub
 

@@ -62,7 +62,8 @@ CREATE TABLE [TB_Apology] (
     [Name] nvarchar COLLATE RTRIM
 );
 CREATE TABLE [TB_BUG_REPORT] (
-    [BUG_ID] int PRIMARY KEY,
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [BUG_ID] int UNIQUE,
     [flgPrint] bit,
     [Date] datetime,
     [Display] bit,
@@ -97,7 +98,8 @@ CREATE TABLE [TB_BusinessGuaranteeBack] (
     [UpdateDate] datetime
 );
 CREATE TABLE [TB_City] (
-    [CityCode] int PRIMARY KEY,
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [CityCode] int UNIQUE,
     [PrefName1] nvarchar COLLATE RTRIM,
     [PrefName2] nvarchar COLLATE RTRIM,
     [PrefName3] nvarchar COLLATE RTRIM,
@@ -120,7 +122,8 @@ CREATE TABLE [TB_Closed] (
     [Relationship] int
 );
 CREATE TABLE [TB_CompanyInfo] (
-    [CompanyCD] int PRIMARY KEY,
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [CompanyCD] int UNIQUE,
     [LicenseHoldersCD] int,
     [RegionalBureauCD] int,
     [DaihyouExecutive] nvarchar COLLATE RTRIM,
@@ -212,6 +215,7 @@ CREATE TABLE [TB_Doc] (
     [SheetCnt] int
 );
 CREATE TABLE [TB_FormSubstitute] (
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [FromFileNM] nvarchar COLLATE RTRIM,
     [PageCnt] int,
     [BigShape] nvarchar COLLATE RTRIM,
@@ -278,7 +282,8 @@ CREATE TABLE [TB_JobNMMst] (
     [JobNMCD] int
 );
 CREATE TABLE [TB_JobTitle] (
-    [JobTitleCD] int PRIMARY KEY,
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [JobTitleCD] int UNIQUE,
     [JobTitle] nvarchar COLLATE RTRIM
 );
 CREATE TABLE [TB_MediationInfo] (
@@ -364,7 +369,8 @@ CREATE TABLE [TB_NoLoanOffer] (
     [Title] nvarchar COLLATE RTRIM
 );
 CREATE TABLE [TB_NotificationReason] (
-    [ReasonCD] int PRIMARY KEY,
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [ReasonCD] int UNIQUE,
     [Visible] bit,
     [NM] nvarchar COLLATE RTRIM
 );
@@ -457,7 +463,8 @@ CREATE TABLE [TB_Reissue] (
     [Title] nvarchar COLLATE RTRIM
 );
 CREATE TABLE [TB_Relationship] (
-    [RelationshipCD] int PRIMARY KEY,
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [RelationshipCD] int UNIQUE,
     [Visible] bit,
     [NM] nvarchar COLLATE RTRIM
 );
