@@ -243,6 +243,36 @@ Public Class UtilityJobTests
         Assert.Empty(Messages)
     End Sub
 
+    ' Job 116: Shift + right-click (xdotool) on the bottom-left label reveals the maintenance button, which runs the
+    ' repair batch of the program's folder and waits for it. The batch is not shipped: the test puts a script there.
+    <Fact>
+    Public Sub HiddenMaintenanceRunsTheRepairBatchAndWaits()
+        Dim batch As String = Path.Combine(Application.StartupPath, "DB修復用20190205.bat")
+        Dim ran As String = Path.Combine(Work, "ran.txt")
+        File.WriteAllText(batch, "#!/bin/sh" & vbLf & "sleep 1; echo ok > '" & ran & "'" & vbLf)
+        Process.Start("chmod", "+x """ & batch & """").WaitForExit()
+        Try
+            Using frm As New Aldevo.frmMenuUtility
+                Show(frm)
+                Dim at As Point = Field(Of Label)(frm, "lblUraMenu").PointToScreen(New Point(40, 20))
+                Using Answering()
+                    For Each keys As String In {"mousemove " & at.X & " " & at.Y & " keydown shift", "click 3", "keyup shift"}
+                        Process.Start("xdotool", keys).WaitForExit()
+                        For i As Integer = 1 To 10
+                            Application.DoEvents()
+                            Threading.Thread.Sleep(100)
+                        Next
+                    Next
+                End Using
+                Click(frm, "cmdMente")
+            End Using
+        Finally
+            File.Delete(batch)
+        End Try
+        Assert.Equal({"メンテナンス機能を表示します。。よろしいですか？", "データベースの修復を行いますか？", "データーベースの修復が終了しました。"}, Messages)
+        Assert.Equal("ok", File.ReadAllText(ran).Trim())
+    End Sub
+
     ' Job 107: the repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
     ' the roster rank of the customers and staff imported earlier; a cancelled folder choice stops it.
     <Fact>
@@ -348,7 +378,8 @@ Public Class UtilityJobTests
         Loop
     End Function
 
-    ' Answers each message box that opens while the result lives: Yes where it asks, else OK.
+    ' Answers each message box that opens while the result lives: Yes where it asks (Mono's Yes button has no
+    ' DialogResult, so it is found by its text), else OK.
     Private Function Answering(Optional onForm As Action(Of Form) = Nothing) As IDisposable
         Dim done As New HashSet(Of Form)
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
@@ -363,7 +394,7 @@ Public Class UtilityJobTests
                         Continue For
                     End If
                     Messages.Add(CStr(text.GetValue(dlg)))
-                    dlg.DialogResult = If(dlg.Controls.OfType(Of Button).Any(Function(b) b.DialogResult = DialogResult.Yes), DialogResult.Yes, DialogResult.OK)
+                    dlg.DialogResult = If(dlg.Controls.OfType(Of Button).Any(Function(b) b.Text = "Yes"), DialogResult.Yes, DialogResult.OK)
                 Next
             End Sub
         timer.Start()
