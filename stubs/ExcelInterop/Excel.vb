@@ -1,7 +1,7 @@
 ' Stand-in for Microsoft.Office.Interop.Excel (Excel is not to be had here, and COM does not
 ' exist under Mono): the Application, Workbooks and Workbook that frmPrintOption keeps while a user
 ' layout (.xls) is edited, with the members it calls. Open hands a working copy of the file to the
-' desktop's spreadsheet program for editing; SaveAs writes the edited copy to the path given; the
+' desktop's spreadsheet program (through xdg-open) for editing; SaveAs writes the edited copy to the path given; the
 ' workbook files are read and written by NPOI.
 Imports System.IO
 Imports NPOI.HSSF.UserModel
@@ -43,7 +43,8 @@ Namespace Global.Microsoft.Office.Interop.Excel
                   copy As New FileStream(mWorkingCopy, FileMode.CreateNew)
                 book.Write(copy)
             End Using
-            Process.Start(New ProcessStartInfo(mWorkingCopy) With {.UseShellExecute = True})
+            ' Mono's shell execute runs a document as a program ("Access denied"), so the desktop's opener takes it.
+            Process.Start("xdg-open", """" & mWorkingCopy & """")
         End Sub
 
         ''' <summary>Writes the workbook, as edited so far, to path as .xls.</summary>
