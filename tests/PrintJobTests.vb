@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports Aldevo
 Imports Mono.Data.Sqlite
 Imports NPOI.SS.UserModel
@@ -47,15 +47,19 @@ Public Class PrintJobTests
 
     ' Opens the screen, lets pick choose the record, clicks its print button, answers frmPrintOption with 決定 (decide) or キャンセル,
     ' and hands back what frmPrintViewer showed (Nothing when no preview came up).
-    Private Shared Function PrintFrom(screen As Form, pick As Action(Of Form), button As String, decide As Boolean, ByRef seen As List(Of String)) As AdvanceSoftware.VBReport8.Document
+    ' options, where given, works the print options dialog first; message boxes are answered with Yes.
+    Private Shared Function PrintFrom(screen As Form, pick As Action(Of Form), button As String, decide As Boolean, ByRef seen As List(Of String),
+                                      Optional options As Action(Of Form) = Nothing) As AdvanceSoftware.VBReport8.Document
         Dim shown As AdvanceSoftware.VBReport8.Document = Nothing
         Dim forms As New List(Of String)
+        Dim handled As New HashSet(Of Form)
         Dim handler As EventHandler = Sub(s, e)
                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                              If Not f.Visible OrElse f Is screen Then Continue For
+                                              If Not f.Visible OrElse f Is screen OrElse Not handled.Add(f) Then Continue For
                                               forms.Add(f.Name)
                                               Select Case f.Name
                                                   Case "frmPrintOption"
+                                                      options?.Invoke(f)
                                                       DirectCast(f.Controls.Find(If(decide, "cmdNext", "cmdClose"), True)(0), Button).PerformClick()
                                                   Case "frmPrintResume", "frmPrintSort"
                                                       DirectCast(f.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
@@ -63,7 +67,7 @@ Public Class PrintJobTests
                                                       shown = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document
                                                       f.Close()
                                                   Case Else
-                                                      f.Close()
+                                                      If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes Else f.Close()
                                               End Select
                                           Next
                                       End Sub
@@ -93,13 +97,13 @@ Public Class PrintJobTests
 
     ' The licence application's documents (A01-A18) share this path: the company and its officers
     ' land in the chosen document's fields.
-    Private Function LicenceApplication(decide As Boolean, Optional form As String = "A17") As AdvanceSoftware.VBReport8.Document
+    Private Function LicenceApplication(decide As Boolean, Optional form As String = "A17", Optional options As Action(Of Form) = Nothing) As AdvanceSoftware.VBReport8.Document
         Return PrintFrom(New frmPrintLicenseApplicationForm,
                         Sub(f)
                             Dim g = DirectCast(f.Controls.Find("dgvList", True)(0), DataGridView)
                             g.ClearSelection()
                             g.Rows(CType(g.DataSource, DataTable).Rows.IndexOf(CType(g.DataSource, DataTable).Select("Form = '" & form & "'")(0))).Selected = True
-                        End Sub, "cmdPrint", decide, mSeen)
+                        End Sub, "cmdPrint", decide, mSeen, options)
     End Function
 
     <Fact>
@@ -173,5 +177,75 @@ Public Class PrintJobTests
         Assert.Null(LicenceApplication(True))
         Assert.Contains("frmPrintOption", mSeen)
         Assert.DoesNotContain("frmPrintViewer", mSeen)
+    End Sub
+
+    ' The staff roster (職員名簿, Z09) from the staff tab of the customer: the staff land in it.
+    <Fact>
+    Public Sub StaffRosterPrintsTheCustomersStaff()
+        NewCompany()
+        ' A corporate customer, as its screen saves one.
+        Insert("TB_CompanyInfo", "CompanyCD", 2, "TRN", "宅建商事", "CorporatePrivate", 1, "CorporateType", 1, "CorporateTypePos", 1, "LicenseType", 1, "CurUnit", 0)
+        Insert("TB_OfficeMst", "BelongCompanyCD", 2, "OfficeCD", 2, "OfficeNM", "本社", "CentralOfficeFlg", 1)
+        Insert("TB_StaffMst", "BelongCompanyCD", 2, "StaffCD", 2, "OfficeCD", 2, "NM", "乙野 花子", "StaffKana", "オツノ ハナコ")
+        gCompanyInfo.lngCompanyCD = 2
+        Dim doc = PrintFrom(New frmCompanyInfo With {.btnEvent = clsCommon.enmBtnEvent._Edit, .CompanyCDInfo = 2},
+                            Sub(f) DirectCast(f.Controls.Find("tabCompanyInfo", True)(0), TabControl).SelectTab("tbpStaff"),
+                            "cmdPrintStaffList", True, mSeen)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"乙野 花子", "オツノ ハナコ", "本社", "宅建商事"}, {Field(doc, "氏名1"), Field(doc, "フリガナ1"), Field(doc, "事務所名1"), Field(doc, "顧客名")})
+    End Sub
+
+    ' The renewal list (免許更新対象者リスト, Z02): the customers whose licence ends in the period searched.
+    <Fact>
+    Public Sub RenewalListPrintsTheCustomersFound()
+        NewCompany()
+        Insert("TB_CompanyInfo", "CompanyCD", 2, "TRN", "更新不動産", "DaihyouNM", "更新 次郎", "ExpirationDate", New DateTime(2021, 6, 10),
+               "DelFlg", 0, "ClosedFlg", 0, "LicenseNumber1", 13, "LicenseNumber2", 3, "LicenseNumber3", 777)
+        ' The search reads the date builder's Japanese-era dates as a Japanese system does.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+        Try
+            Dim doc = PrintFrom(New frmUpdateLicenseList, Sub(f)
+                                                              f.Controls.Find("txtPeriodFrom", True)(0).Text = "令和08年06月01日"
+                                                              f.Controls.Find("txtPeriodTo", True)(0).Text = "令和08年06月30日"
+                                                              DirectCast(f.Controls.Find("btnSearch", True)(0), Button).PerformClick()
+                                                          End Sub, "cmdPrint", True, mSeen)
+            Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+            Assert.Equal({"更新不動産", "更新 次郎", "令和08年06月09日", ""},
+                         {Field(doc, "対象1_商号又は名称1"), Field(doc, "対象1_代表者"), Field(doc, "対象1_終了日"), Field(doc, "対象2_商号又は名称1")})
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    ' The user's own layout (ユーザー帳票): 編集 hands a copy to the spreadsheet program, 保存 keeps it in the
+    ' user forms' folder and the print fills it; 削除 removes it and the standard form prints again.
+    <Fact>
+    Public Sub UserLayoutIsSavedPrintedAndDeleted()
+        NewCompany()
+        Dim folder As String = Path.GetDirectoryName(mDb)
+        gstrFormFileUserPath = folder & "\user\"
+        gConfigOption.strPathFormFileUser = gstrFormFileUserPath
+        ' The desktop's spreadsheet program: an opener that leaves the copy as it is.
+        File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(folder, "xdg-open")).WaitForExit()
+        Dim pathVar As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & pathVar)
+        Try
+            Dim doc = LicenceApplication(True, options:=Sub(f)
+                                                            DirectCast(f.Controls.Find("cmdEdit", True)(0), Button).PerformClick()
+                                                            DirectCast(f.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+                                                        End Sub)
+            Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+            Assert.Equal(Path.Combine(folder, "user", "A17.xls"), doc.FileName.Replace("\", "/"))
+            Assert.Equal("株式会社宅建不動産", Field(doc, "商号又は名称"))
+
+            doc = LicenceApplication(True, options:=Sub(f) DirectCast(f.Controls.Find("cmdDelete", True)(0), Button).PerformClick())
+            Assert.False(File.Exists(Path.Combine(folder, "user", "A17.xls")))
+            Assert.Equal("A17.xls", Path.GetFileName(doc.FileName))
+            Assert.NotEqual(Path.Combine(folder, "user", "A17.xls"), doc.FileName.Replace("\", "/"))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", pathVar)
+        End Try
     End Sub
 End Class
