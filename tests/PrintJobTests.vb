@@ -248,4 +248,20 @@ Public Class PrintJobTests
             Environment.SetEnvironmentVariable("PATH", pathVar)
         End Try
     End Sub
+
+    ' The user registration sheet sent by FAX (Z99): what is typed is kept as the user's information and printed from it.
+    <Fact>
+    Public Sub UserRegistrationSheetPrintsTheUserSaved()
+        NewCompany()
+        Dim doc = PrintFrom(New frmClicksUserEntry(1), Sub(f)
+                                                           For Each box In {"txtCorpName=宅建行政書士事務所", "txtPersonName=代理 太郎", "txtPersonKana=ダイリ タロウ", "txtZipCD=105-0011",
+                                                                            "txtAddress1=東京都港区芝公園1-1", "txtTel=03-1111-2222", "txtFax=03-1111-3333"}
+                                                               f.Controls.Find(box.Split("="c)(0), True)(0).Text = box.Split("="c)(1)
+                                                           Next
+                                                           DirectCast(f.Controls.Find("chkSave", True)(0), CheckBox).Checked = True
+                                                       End Sub, "cmdFaxPrt", True, mSeen)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"宅建行政書士事務所", "代理 太郎", "東京都港区芝公園1-1", "03-1111-3333"},
+                     {Field(doc, "事務所名"), Field(doc, "担当者名"), Field(doc, "住所"), Field(doc, "FAX")})
+    End Sub
 End Class
