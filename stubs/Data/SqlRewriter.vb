@@ -17,6 +17,8 @@ Namespace Global.SqlStandIn
         Public ChangesSchema As Boolean
         Public NeedsSys As Boolean
         Public DateAliases As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+        ''' <summary>Aliases of string concatenations: text even when the query returns no row.</summary>
+        Public TextAliases As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     End Class
 
     Public Class ParamRef
@@ -92,7 +94,7 @@ Namespace Global.SqlStandIn
                 Return st
             End If
             t = RewriteCalls(t, st)
-            ConcatStrings(t, con)
+            ConcatStrings(t, con, st)
             ConvertValues(t, st, con)
             For i As Integer = 0 To t.Count - 2
                 If t(i).Kind = "w"c AndAlso t(i).Is("sys") AndAlso t(i + 1).Text = "." Then st.NeedsSys = True
@@ -413,7 +415,7 @@ Namespace Global.SqlStandIn
         ''' A chain a + b + c where one operand is text (a literal, IFNULL(x,'...'), CAST(x AS VARCHAR), a text
         ''' column) is SQL Server's string concatenation: SQLite's is ||.
         ''' </summary>
-        Private Sub ConcatStrings(t As List(Of Token), con As StandInConnection)
+        Private Sub ConcatStrings(t As List(Of Token), con As StandInConnection, st As Statement)
             Dim done As New HashSet(Of Integer)
             For i As Integer = 1 To t.Count - 2
                 If t(i).Kind <> "o"c OrElse t(i).Text <> "+" OrElse done.Contains(i) Then Continue For
@@ -440,6 +442,13 @@ Namespace Global.SqlStandIn
                     For Each p As Integer In pluses
                         t(p) = New Token("o"c, "||")
                     Next
+                    ' Only the brackets around the chain itself: (a + b) AS x, not LEN(a + b) AS x.
+                    Dim b As Integer = operands.Min(Function(o) o.Item1) - 1
+                    While b >= 0 AndAlso t(b).Text = "(" AndAlso (b = 0 OrElse t(b - 1).Kind <> "w"c OrElse t(b - 1).Is("SELECT", "DISTINCT")) AndAlso j < t.Count - 1 AndAlso t(j).Text = ")"
+                        b -= 1
+                        j += 1
+                    End While
+                    If j < t.Count - 1 AndAlso t(j).Is("AS") Then st.TextAliases.Add(t(j + 1).Name)
                 End If
             Next
         End Sub
@@ -667,7 +676,7 @@ Namespace Global.SqlStandIn
         ''' INTEGER identity key as Int32), computed ones from their values (whole numbers as Int32, DATEADD
         ''' results as DateTime). Repeated names get 1, 2... as a DataAdapter gives them.
         ''' </summary>
-        Friend Function Materialize(r As SqliteDataReader, dateAliases As HashSet(Of String)) As DataTable
+        Friend Function Materialize(r As SqliteDataReader, dateAliases As HashSet(Of String), textAliases As HashSet(Of String)) As DataTable
             Dim n As Integer = r.FieldCount
             Dim declared(n - 1) As Boolean
             Dim types(n - 1) As Type
@@ -692,7 +701,7 @@ Namespace Global.SqlStandIn
             Dim t As New DataTable()
             For i As Integer = 0 To n - 1
                 Dim name As String = r.GetName(i)
-                If Not declared(i) Then types(i) = ComputedType(rows, i, dateAliases.Contains(name), r.GetFieldType(i))
+                If Not declared(i) Then types(i) = If(textAliases.Contains(name), GetType(String), ComputedType(rows, i, dateAliases.Contains(name), r.GetFieldType(i)))
                 Dim unique As String = name
                 Dim k As Integer = 0
                 While t.Columns.Contains(unique)

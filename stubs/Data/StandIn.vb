@@ -742,7 +742,7 @@ Namespace Global.SqlStandIn
                         If st.NeedsSys Then _connection.AttachSys()
                         If st.IsQuery Then
                             Using r As SqliteDataReader = cmd.ExecuteReader()
-                                result = SqlRewriter.Materialize(r, st.DateAliases)
+                                result = SqlRewriter.Materialize(r, st.DateAliases, st.TextAliases)
                             End Using
                         Else
                             Dim n As Integer = cmd.ExecuteNonQuery()

@@ -100,9 +100,9 @@ CREATE TABLE [TB_BusinessGuaranteeBack] (
 CREATE TABLE [TB_City] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [CityCode] int UNIQUE,
-    [PrefName1] nvarchar COLLATE RTRIM,
-    [PrefName2] nvarchar COLLATE RTRIM,
-    [PrefName3] nvarchar COLLATE RTRIM,
+    [PrefName1] nvarchar COLLATE RTRIM DEFAULT '',
+    [PrefName2] nvarchar COLLATE RTRIM DEFAULT '',
+    [PrefName3] nvarchar COLLATE RTRIM DEFAULT '',
     [CityName] nvarchar COLLATE RTRIM,
     [PrefCode] int
 );
