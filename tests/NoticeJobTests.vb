@@ -161,12 +161,13 @@ Public Class NoticeJobTests
         Return text.ToString()
     End Function
 
-    ''' <summary>Survey jobs 43, 55 and the roster change's print: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
+    ''' <summary>Survey jobs 43, 51, 55 and the roster change's print: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
     <Theory>
     <InlineData("frmNewModDoc", "cmdTRN", "1", "東西商事", "txtAfterTRNKana", "ﾄｳｻﾞｲｼｮｳｼﾞ", "txtAfterTRN", "東西商事")>
     <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "芝営業所", "cmbOfficeNM", 21, "txtOfficeNMAft", "芝営業所")>
     <InlineData("frmSelectRewriteLicense", "cmdTRN", "41", "大和商事", "txtTRNKana", "ﾔﾏﾄｼｮｳｼﾞ", "txtTRN", "大和商事")>
     <InlineData("frmSelectChiefChangeNotice", "cmdMatters", "34", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事")>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdAddEmployee", "21", "田中次郎", "cmbStaffNM", 32)>
     Public Sub AChangeIsPrintedWithWhatWasEntered(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
         Dim newHub As Func(Of Form) = Function() Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
         Assert.Equal(modType, Change(newHub(), button, aftMod, If(modType = "7", DialogResult.Yes, DialogResult.No), namesValues))
