@@ -8,14 +8,14 @@ Imports Aldevo
 Public Class NoticeJobTests
     Implements IDisposable
 
-    ''' <summary>FormsTests' catalog, with customer 2 (a private business: its offices, an officer and an employee) as the current one.</summary>
+    ''' <summary>FormsTests' catalog, with customer 2 (a licensed private business: its offices, an officer and an employee) as the current one.</summary>
     Public Sub New()
         Dim catalog As New FormsTests()
         gCompanyInfo.lngCompanyCD = 2
         gCompanyInfo.strTRN = "二号不動産"
         If FormsTests.Rows("TB_CompanyInfo", "CompanyCD", 2).Rows.Count > 0 Then Return
-        FormsTests.Exec("INSERT INTO TB_CompanyInfo (CompanyCD,TRN,TRNKana,DaihyouNM,DaihyouKana,Address1,LicenseHoldersCD,LicenseType,CurUnit,CorporatePrivate,CorporateType,CorporateTypePos,DelFlg) VALUES (@CD,@TRN,@K,@NM,@Kana,@A1,@LH,@LT,@CU,@CP,@CT,@Pos,@Del)",
-             "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@LT", 1, "@CU", 0, "@CP", 2, "@CT", 1, "@Pos", 1, "@Del", False)
+        FormsTests.Exec("INSERT INTO TB_CompanyInfo (CompanyCD,TRN,TRNKana,DaihyouNM,DaihyouKana,Address1,LicenseHoldersCD,LicenseType,CurUnit,CorporatePrivate,CorporateType,CorporateTypePos,DelFlg,LicenseNumber1,LicenseNumber2,LicenseNumber3) VALUES (@CD,@TRN,@K,@NM,@Kana,@A1,@LH,@LT,@CU,@CP,@CT,@Pos,@Del,@L1,@L2,@L3)",
+             "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@LT", 1, "@CU", 0, "@CP", 2, "@CT", 1, "@Pos", 1, "@Del", False, "@L1", 13, "@L2", 3, "@L3", 12345)
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
              "@B", 2, "@O", 21, "@N", "本店", "@C", True, "@City", 13103, "@A1", "芝一丁目")
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
@@ -215,6 +215,24 @@ Public Class NoticeJobTests
               End Sub)
         Assert.Equal({"書換え申請"}, titles)
         Assert.Empty(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title LIKE '書換え%'"))
+    End Sub
+
+    ''' <summary>Survey job 44: the rewrite application's staff and office button opens the current customer on its third page.</summary>
+    <Fact>
+    Public Sub RewriteApplicationOpensTheCustomerOnItsStaffPage()
+        Dim hub As New frmSelectRewriteLicense
+        Dim shown As String = ""
+        Dim boxes = FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  If f Is hub Then
+                      hub.cmdMenuNo4.PerformClick()
+                      hub.Close()
+                  ElseIf TypeOf f Is frmCompanyInfo Then
+                      shown = f.Controls.Find("txtTRN", True)(0).Text & DirectCast(f.Controls.Find("tabCompanyInfo", True)(0), TabControl).SelectedIndex
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Equal("二号不動産2", shown & String.Join("/", boxes))
     End Sub
 
     ''' <summary>A full-time broker change that names no staff member is refused with its message, and nothing is stored.</summary>

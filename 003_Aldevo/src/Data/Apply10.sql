@@ -1460,7 +1460,8 @@ INSERT INTO [TB_CorporateType] ([CorporateCD], [CorporateType], [ShortNM], [Corp
     (4, '合資会社', '（資）', 'ゴウシガイシャ'),
     (5, '合同会社', '（同）', 'ゴウドウガイシャ'),
     (6, '一般社団法人', '（一社）', 'イッパンシャダンホウジン'),
-    (7, '一般財団法人', '（一財）', 'イッパンザイダンホウジン');
+    (7, '一般財団法人', '（一財）', 'イッパンザイダンホウジン'),
+    (8, '個人', '', '');
 INSERT INTO [T_CorporateType] ([CorporateCD], [CorporateType], [ShortNM]) VALUES
     (1, '株式会社', '（株）'),
     (2, '有限会社', '（有）'),
