@@ -174,6 +174,32 @@ Public Class NoticeJobTests
         Assert.Contains(aftMod, PrintNewest(newHub()))
     End Sub
 
+    ''' <summary>PrintXlsC01 gives each employee engaged on one notice a slot of its own (five a page, four rows apart).</summary>
+    <Fact>
+    Public Sub EmployeesEngagedOnOneNoticeArePrintedInTheirOwnSlots()
+        Dim hub As New frmSelectEmployeeChangeNotice
+        Dim staff As New Queue(Of Integer)({31, 32})
+        FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  Dim click As Action(Of String) = Sub(name) DirectCast(f.Controls.Find(name, True)(0), Button).PerformClick()
+                  If f Is hub Then
+                      click("cmdNewDoc")
+                      click("cmdAddEmployee")
+                      click("cmdAddEmployee")
+                      hub.Close()
+                  Else
+                      Dim office As Boolean = f.Controls.Find("txtNewTitle", True).Length > 0
+                      DirectCast(f.Controls.Find(If(office, "cmbOfficeNM", "cmbStaffNM"), True)(0), ComboBox).SelectedValue = If(office, 21, staff.Dequeue())
+                      click("cmdSaveClose")
+                  End If
+              End Sub, DialogResult.No)
+        gstrFromFilePath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        Dim doc As AdvanceSoftware.VBReport8.Document = Nothing
+        Assert.True(New clsPrintDocment().PrintXlsC01(doc, 2, "C01", CLng(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("", "ID DESC")(0)("ID"))))
+        Dim filled = doc.Book.GetSheetAt(0).Cast(Of NPOI.SS.UserModel.IRow)().Where(Function(r) r.GetCell(0) IsNot Nothing AndAlso r.GetCell(1) IsNot Nothing).ToDictionary(Function(r) r.GetCell(0).ToString(), Function(r) r.GetCell(1).ToString())
+        Assert.Equal({"鈴木一郎", "田中次郎"}, {filled("新_氏名"), filled("新_氏名 2")})
+    End Sub
+
     ''' <summary>Survey job 27: the licence application forms (group 1) are listed, and the first one prints the customer.</summary>
     <Fact>
     Public Sub LicenceApplicationFormsAreListedAndTheFirstPrintsTheCustomer()
