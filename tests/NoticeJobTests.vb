@@ -8,14 +8,14 @@ Imports Aldevo
 Public Class NoticeJobTests
     Implements IDisposable
 
-    ''' <summary>FormsTests' catalog, with customer 2 (a private business: its offices, an officer and an employee) as the current one.</summary>
+    ''' <summary>FormsTests' catalog, with customer 2 (a licensed private business: its offices, an officer and an employee) as the current one.</summary>
     Public Sub New()
         Dim catalog As New FormsTests()
         gCompanyInfo.lngCompanyCD = 2
         gCompanyInfo.strTRN = "二号不動産"
         If FormsTests.Rows("TB_CompanyInfo", "CompanyCD", 2).Rows.Count > 0 Then Return
-        FormsTests.Exec("INSERT INTO TB_CompanyInfo (CompanyCD,TRN,TRNKana,DaihyouNM,DaihyouKana,Address1,LicenseHoldersCD,LicenseType,CurUnit,CorporatePrivate,CorporateType,CorporateTypePos,DelFlg) VALUES (@CD,@TRN,@K,@NM,@Kana,@A1,@LH,@LT,@CU,@CP,@CT,@Pos,@Del)",
-             "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@LT", 1, "@CU", 0, "@CP", 2, "@CT", 1, "@Pos", 1, "@Del", False)
+        FormsTests.Exec("INSERT INTO TB_CompanyInfo (CompanyCD,TRN,TRNKana,DaihyouNM,DaihyouKana,Address1,LicenseHoldersCD,LicenseType,CurUnit,CorporatePrivate,CorporateType,CorporateTypePos,DelFlg,LicenseNumber1,LicenseNumber2,LicenseNumber3) VALUES (@CD,@TRN,@K,@NM,@Kana,@A1,@LH,@LT,@CU,@CP,@CT,@Pos,@Del,@L1,@L2,@L3)",
+             "@CD", 2, "@TRN", "二号不動産", "@K", "ﾆｺﾞｳﾌﾄﾞｳｻﾝ", "@NM", "鈴木一郎", "@Kana", "ｽｽﾞｷｲﾁﾛｳ", "@A1", "東京都港区", "@LH", 13, "@LT", 1, "@CU", 0, "@CP", 2, "@CT", 1, "@Pos", 1, "@Del", False, "@L1", 13, "@L2", 3, "@L3", 12345)
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
              "@B", 2, "@O", 21, "@N", "本店", "@C", True, "@City", 13103, "@A1", "芝一丁目")
         FormsTests.Exec("INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,Address1) VALUES (@B,@O,@N,@C,@City,@A1)",
@@ -161,16 +161,43 @@ Public Class NoticeJobTests
         Return text.ToString()
     End Function
 
-    ''' <summary>Survey jobs 43, 55 and the roster change's print: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
+    ''' <summary>Survey jobs 43, 51, 55 and the roster change's print: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
     <Theory>
     <InlineData("frmNewModDoc", "cmdTRN", "1", "東西商事", "txtAfterTRNKana", "ﾄｳｻﾞｲｼｮｳｼﾞ", "txtAfterTRN", "東西商事")>
     <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "芝営業所", "cmbOfficeNM", 21, "txtOfficeNMAft", "芝営業所")>
     <InlineData("frmSelectRewriteLicense", "cmdTRN", "41", "大和商事", "txtTRNKana", "ﾔﾏﾄｼｮｳｼﾞ", "txtTRN", "大和商事")>
     <InlineData("frmSelectChiefChangeNotice", "cmdMatters", "34", "新日本商事", "txtLicenseNumber3", "12345", "txtTRN", "新日本商事")>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdAddEmployee", "21", "田中次郎", "cmbStaffNM", 32)>
     Public Sub AChangeIsPrintedWithWhatWasEntered(hub As String, button As String, modType As String, aftMod As String, ParamArray namesValues() As Object)
         Dim newHub As Func(Of Form) = Function() Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
         Assert.Equal(modType, Change(newHub(), button, aftMod, If(modType = "7", DialogResult.Yes, DialogResult.No), namesValues))
         Assert.Contains(aftMod, PrintNewest(newHub()))
+    End Sub
+
+    ''' <summary>PrintXlsC01 gives each employee engaged on one notice a slot of its own (five a page, four rows apart).</summary>
+    <Fact>
+    Public Sub EmployeesEngagedOnOneNoticeArePrintedInTheirOwnSlots()
+        Dim hub As New frmSelectEmployeeChangeNotice
+        Dim staff As New Queue(Of Integer)({31, 32})
+        FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  Dim click As Action(Of String) = Sub(name) DirectCast(f.Controls.Find(name, True)(0), Button).PerformClick()
+                  If f Is hub Then
+                      click("cmdNewDoc")
+                      click("cmdAddEmployee")
+                      click("cmdAddEmployee")
+                      hub.Close()
+                  Else
+                      Dim office As Boolean = f.Controls.Find("txtNewTitle", True).Length > 0
+                      DirectCast(f.Controls.Find(If(office, "cmbOfficeNM", "cmbStaffNM"), True)(0), ComboBox).SelectedValue = If(office, 21, staff.Dequeue())
+                      click("cmdSaveClose")
+                  End If
+              End Sub, DialogResult.No)
+        gstrFromFilePath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        Dim doc As AdvanceSoftware.VBReport8.Document = Nothing
+        Assert.True(New clsPrintDocment().PrintXlsC01(doc, 2, "C01", CLng(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("", "ID DESC")(0)("ID"))))
+        Dim filled = doc.Book.GetSheetAt(0).Cast(Of NPOI.SS.UserModel.IRow)().Where(Function(r) r.GetCell(0) IsNot Nothing AndAlso r.GetCell(1) IsNot Nothing).ToDictionary(Function(r) r.GetCell(0).ToString(), Function(r) r.GetCell(1).ToString())
+        Assert.Equal({"鈴木一郎", "田中次郎"}, {filled("新_氏名"), filled("新_氏名 2")})
     End Sub
 
     ''' <summary>Survey job 27: the licence application forms (group 1) are listed, and the first one prints the customer.</summary>
@@ -214,6 +241,24 @@ Public Class NoticeJobTests
               End Sub)
         Assert.Equal({"書換え申請"}, titles)
         Assert.Empty(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title LIKE '書換え%'"))
+    End Sub
+
+    ''' <summary>Survey job 44: the rewrite application's staff and office button opens the current customer on its third page.</summary>
+    <Fact>
+    Public Sub RewriteApplicationOpensTheCustomerOnItsStaffPage()
+        Dim hub As New frmSelectRewriteLicense
+        Dim shown As String = ""
+        Dim boxes = FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  If f Is hub Then
+                      hub.cmdMenuNo4.PerformClick()
+                      hub.Close()
+                  ElseIf TypeOf f Is frmCompanyInfo Then
+                      shown = f.Controls.Find("txtTRN", True)(0).Text & DirectCast(f.Controls.Find("tabCompanyInfo", True)(0), TabControl).SelectedIndex
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Equal("二号不動産2", shown & String.Join("/", boxes))
     End Sub
 
     ''' <summary>A full-time broker change that names no staff member is refused with its message, and nothing is stored.</summary>
