@@ -317,4 +317,28 @@ Public Class CustomerJobTests
         Assert.Equal("東京都", Value("TB_StaffMst", "NM", "登録 一郎", "RegistPref"))
     End Sub
 
+    ''' <summary>A new customer, saved; its staff list is where the staff jobs start.</summary>
+    Private Shared Sub NewCustomer()
+        NewCatalog()
+        OpenCustomer(clsCommon.enmBtnEvent._Add, Sub(f)
+                                                      ChooseRequired(f)
+                                                      Click(f, "cmdSave")
+                                                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegisteredDomicileIsSavedFromTheStaffMember()
+        NewCustomer()
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmbDomicile"),
+                     "frmAddStaffDomicile", Sub(f)
+                                                Ctl(Of TextBox)(f, "txtAddress").Text = "京都市左京区1-1"
+                                                Click(f, "cmdSaveClose")
+                                            End Sub,
+                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal("京都市左京区1-1", Value("TB_StaffMst", "BelongCompanyCD", 1, "Domicile"))
+    End Sub
+
 End Class

@@ -241,12 +241,21 @@ Partial Public Class frmAddStaff
             chkStockHolderFlg.DataBindings.Add(New Binding("Checked", TStaffMstBindingSource, "StockHolderFlag", True))
             '従業員・パートユーザー区分
             chkEmployeeFlg.DataBindings.Add(New Binding("Checked", TStaffMstBindingSource, "EmployeeFlag", True))
+            ' Mono parses an empty box to the column's type instead of taking the null value given
+            ' above; a number fails, and Mono validates every box before the form closes
+            For Each txt As TextBox In {txtBirthday, txtJoinedDate, txtRegistNumber1, txtRegistrySeq, txtRegistDate, txtShootingDate, txtExpirationDate}
+                AddHandler txt.DataBindings(0).Parse, AddressOf NullText_Parse
+            Next
 
         Catch ex As Exception
             Call gErrMsg("frmAddStaff - Set_Bindings", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New AddStaffException
         End Try
 
+    End Sub
+
+    Private Sub NullText_Parse(sender As Object, e As ConvertEventArgs)
+        If e.Value.Equals(CType(sender, Binding).NullValue) Then e.Value = DBNull.Value
     End Sub
 
     ''' <summary>
