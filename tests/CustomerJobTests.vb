@@ -341,4 +341,64 @@ Public Class CustomerJobTests
         Assert.Equal("京都市左京区1-1", Value("TB_StaffMst", "BelongCompanyCD", 1, "Domicile"))
     End Sub
 
+    ''' <summary>The resume is saved by its print button, which reaches the print viewer and then shows the saved rows again (jobs 19-20).</summary>
+    <Fact>
+    Public Sub ResumeIsSavedPrintedAndShownAgain()
+        NewCustomer()
+        gConfigOption.strPathFormFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gstrFromFilePath = gConfigOption.strPathFormFile
+        ' the resume's print reads the staff member's city (the staff screen asks for it)
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
+        Assert.True(New clsCommonProc().Exec_SQL("UPDATE TB_StaffMst SET CityCD = 13101"))
+        Dim seen As New List(Of String)
+        Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmbResume"),
+                     "frmAddResume", Sub(f As Form)
+                                         Dim row As DataRow = table(f).NewRow()
+                                         row("PeriodFromYear") = "7"
+                                         row("JobDescription") = "宅建株式会社 入社"
+                                         table(f).Rows.Add(row)
+                                         Click(f, "cmdMenuNo1")
+                                     End Sub,
+                     "Yes",
+                     "frmPrintLicenseApplicationForm", Sub(f) Click(f, "cmdPrint"),
+                     "frmPrintOption", Sub(f) Click(f, "cmdNext"),
+                     "frmPrintResume", Sub(f) Click(f, "cmdPrint"),
+                     "frmPrintViewer", Sub(f As Form)
+                                           seen.Add(Path.GetFileName(f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document.FileName))
+                                           f.Close()
+                                       End Sub,
+                     "frmPrintLicenseApplicationForm", Sub(f) f.Close(),
+                     "frmAddResume", Sub(f As Form)
+                                         seen.Add(table(f).Rows.Count & ":" & CStr(table(f).Rows(0)("JobDescription")))
+                                         f.Close()
+                                     End Sub,
+                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal({"A14.xls", "1:宅建株式会社 入社"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub CityPickerFillsTheStaffMemberSavedOnEdit()
+        NewCustomer()
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
+        Dim seen As String = ""
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "btnCityCD"),
+                     "frmMapCitySelect", Sub(f)
+                                             Click(f, "cmdPref13")
+                                             Ctl(Of ComboBox)(f, "mcmbCity").SelectedIndex = 0
+                                         End Sub,
+                     "frmAddStaff", Sub(f)
+                                        seen = Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtCityNMShow").Text
+                                        Click(f, "cmdSaveClose")
+                                    End Sub,
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal("13101 東京都千代田区", seen)
+        Assert.Equal("13101", Value("TB_StaffMst", "BelongCompanyCD", 1, "CityCD"))
+    End Sub
+
 End Class

@@ -339,8 +339,8 @@ Public Class frmAddResume
             Dim Menu As New frmAddResume()
             ' Text is converted to Long implicitly.
             Menu.StaffCDInfo = txtStaffCD.Text
-            Me.Dispose()
             Menu.ShowDialog()
+            Me.Dispose()
 
         Catch ex As Exception
             gErrMsg("frmAddResume - mrowAddresume_DefaultValuesNeeded", ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -749,8 +749,9 @@ Public Class frmAddResume
                 ' A new screen for the same staff reloads the data saved just before printing.
                 Dim Menu As New frmAddResume()
                 Menu.StaffCDInfo = txtStaffCD.Text
-                Me.Dispose()
+                ' Mono shows no dialog called from a disposed one, so this screen goes after it
                 Menu.ShowDialog()
+                Me.Dispose()
             Else
                 ' Declining the prompt closes the screen without saving.
                 Me.Close()

@@ -366,6 +366,9 @@ Partial Public Class frmAddStaff
             '戻り値をセット
             txtCityCD.Text = frmSelect.IniCityCD
             txtCityNMShow.Text = frmSelect.IniCityNM
+            ' Mono's EndEdit on saving doesn't take a bound box's text as .NET's does: the chosen
+            ' code goes to the edited record now
+            If txtCityCD.Text <> "" Then txtCityCD.DataBindings("Text")?.WriteValue()
 
             frmSelect.Dispose()
         Catch ex As Exception
