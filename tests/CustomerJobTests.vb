@@ -401,4 +401,50 @@ Public Class CustomerJobTests
         Assert.Equal("13101", Value("TB_StaffMst", "BelongCompanyCD", 1, "CityCD"))
     End Sub
 
+    ''' <summary>Types into the box and leaves it for the button, as a user does (the box validates and hands its text to the record).</summary>
+    Private Shared Sub TypeInto(f As Form, box As String, text As String, button As String)
+        f.ActiveControl = Ctl(Of TextBox)(f, box)
+        Ctl(Of TextBox)(f, box).Text = text
+        f.ActiveControl = Ctl(Of Button)(f, button)
+        Click(f, button)
+    End Sub
+
+    <Fact>
+    Public Sub ApplicantIsNamedFromTheCustomerAndCopiedToIt()
+        NewCustomer()
+        Dim shown As String = ""
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "btnDaihyou"),
+                     "frmAddStaff", Sub(f) TypeInto(f, "txtNM", "宅建 花子", "cmdSaveClose"),
+                     "frmCompanyInfo", Function(f As Form)
+                                           ' the name comes after the staff screen's dialog has returned
+                                           shown = Ctl(Of TextBox)(f, "txtDaihyouNM").Text
+                                           If shown = "" Then Return False
+                                           f.Close()
+                                           Return True
+                                       End Function)
+        Assert.Equal({"宅建 花子", "宅建 花子", "宅建 花子"}, {shown, Value("TB_CompanyInfo", "CompanyCD", 1, "DaihyouNM"), Value("TB_StaffMst", "ApplicantFlag", 1, "NM")})
+    End Sub
+
+    <Fact>
+    Public Sub StaffFinderOpensTheStaffMemberFound()
+        NewCustomer()
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM) VALUES (1, 2, '建物 花子')"))
+        Dim found As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdSearchStaffMst"),
+                     "frmAddStaffSearch", Sub(f As Form)
+                                              Ctl(Of TextBox)(f, "txtS_NM").Text = "建物"
+                                              Click(f, "cmdSearch")
+                                              found.Add(Grid(f, "dgvList").RowCount.ToString())
+                                              Click(f, "cmdNext")
+                                          End Sub,
+                     "frmAddStaff", Sub(f As Form)
+                                        found.Add(Ctl(Of TextBox)(f, "txtNM").Text)
+                                        Click(f, "cmbClose")
+                                    End Sub,
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal({"1", "建物 花子"}, found)
+    End Sub
+
 End Class
