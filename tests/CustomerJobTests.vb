@@ -429,7 +429,7 @@ Public Class CustomerJobTests
     <Fact>
     Public Sub StaffFinderOpensTheStaffMemberFound()
         NewCustomer()
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM) VALUES (1, 2, '建物 花子')"))
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM, CityCD) VALUES (1, 2, '建物 花子', 0)"))
         Dim found As New List(Of String)
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
                      Sub(f) Click(f, "cmdSearchStaffMst"),
@@ -445,6 +445,33 @@ Public Class CustomerJobTests
                                     End Sub,
                      "frmCompanyInfo", Sub(f) f.Close())
         Assert.Equal({"1", "建物 花子"}, found)
+    End Sub
+
+    <Fact>
+    Public Sub StockholderIsAddedShownAgainAndDeleted()
+        NewCustomer()
+        Dim seen As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdAddStock"),
+                     "frmAddStockholder", Sub(f) TypeInto(f, "txtPersonName", "株主 一郎", "cmdClose"),
+                     "frmCompanyInfo", Function(f As Form)
+                                           If Grid(f, "dgvStockHolder").RowCount <> 1 Then Return False
+                                           seen.Add(Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
+                                           Click(f, "cmdEditStock")
+                                           Return True
+                                       End Function,
+                     "frmAddStockholder", Sub(f As Form)
+                                              seen.Add(Ctl(Of TextBox)(f, "txtPersonName").Text)
+                                              Click(f, "cmdDelete")
+                                          End Sub,
+                     "Yes",
+                     "frmCompanyInfo", Function(f As Form)
+                                           If Grid(f, "dgvStockHolder").RowCount <> 0 Then Return False
+                                           f.Close()
+                                           Return True
+                                       End Function)
+        Assert.Equal({"株主 一郎", "株主 一郎"}, seen)
+        Assert.Equal("", Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
     End Sub
 
 End Class

@@ -57,6 +57,14 @@ Partial Public Class frmAddStaff
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' Mono validates every box before the form closes, where .NET validates only the one being
+    ''' left: a city code 0 (stored for none) would refuse every close.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

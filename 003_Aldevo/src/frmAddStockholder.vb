@@ -64,6 +64,14 @@ Public Class frmAddStockholder
         End Set
     End Property
 
+    ''' <summary>
+    ''' Mono validates every box before the form closes, where .NET validates only the one being
+    ''' left: a city code 0 (stored for none) would refuse every close.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
     Private Sub frmAddStockholder_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Try
