@@ -206,7 +206,8 @@ Public Class CustomerJobTests
     End Function
 
     Private Shared Sub SelectRow(g As DataGridView, column As String, value As Object)
-        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(column).Value.Equals(value)).Cells(column)
+        ' a user clicks a shown cell of the row (the column may be a hidden one)
+        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(column).Value.Equals(value)).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
     End Sub
 
     <Fact>
@@ -472,6 +473,34 @@ Public Class CustomerJobTests
                                        End Function)
         Assert.Equal({"株主 一郎", "株主 一郎"}, seen)
         Assert.Equal("", Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
+    End Sub
+
+    ''' <summary>True once the list shows n rows (it refreshes after its dialog or message box has closed); notes n.</summary>
+    Private Shared Function Listed(f As Form, n As Integer, counts As List(Of Integer)) As Boolean
+        If Grid(f, "dgvList").RowCount <> n Then Return False
+        counts.Add(n)
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub OfficeWizardFromTheStaffMemberAddsAndDeletesAnOffice()
+        Dim counts As New List(Of Integer)
+        NewCustomer()
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmdOfficeMstList"),
+                     "frmAddOfficeList", Sub(f) Click(f, "cmdAdd"),
+                     "frmAddOffice", Sub(f) TypeInto(f, "txtOfficeNM", "横浜支店", "cmdSaveClose"),
+                     "frmAddOfficeList", Function(f As Form)
+                                             If Not Listed(f, 2, counts) Then Return False
+                                             SelectRow(Grid(f, "dgvList"), "CentralOfficeFlg", False)
+                                             Click(f, "cmdDelete")
+                                             Return True
+                                         End Function,
+                     "Yes",
+                     "frmAddOfficeList", Function(f As Form) Listed(f, 1, counts))
+        Assert.Equal({2, 1}, counts)
+        Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "横浜支店", "ID"))
     End Sub
 
 End Class
