@@ -17,7 +17,8 @@ Public Class CustomerJobTests
     ''' is tried again on the next idle until it returns True (a screen that refreshes after its dialog closes).
     ''' </summary>
     Private Shared Sub Drive(act As Action, ParamArray steps() As Object)
-        Dim queue As New Queue(Of Object)(steps)
+        ' a step that is an array of steps stands for its steps
+        Dim queue As New Queue(Of Object)(steps.SelectMany(Function(x) If(TypeOf x Is Object(), CType(x, Object()), {x})))
         Dim last As Date = Now
         Dim failure As Exception = Nothing
         Dim handler As EventHandler =
@@ -482,6 +483,17 @@ Public Class CustomerJobTests
         Return True
     End Function
 
+    ''' <summary>The steps that wait for the list's added row, delete the row whose column holds value (Yes) and wait for the list to shrink.</summary>
+    Private Shared Function DeleteFromList(list As String, column As String, value As Object, counts As List(Of Integer)) As Object()
+        Return {list, Function(f As Form)
+                          If Not Listed(f, 2, counts) Then Return False
+                          SelectRow(Grid(f, "dgvList"), column, value)
+                          Click(f, "cmdDelete")
+                          Return True
+                      End Function,
+                "Yes", list, Function(f As Form) Listed(f, 1, counts)}
+    End Function
+
     <Fact>
     Public Sub OfficeWizardFromTheStaffMemberAddsAndDeletesAnOffice()
         Dim counts As New List(Of Integer)
@@ -491,16 +503,28 @@ Public Class CustomerJobTests
                      "frmAddStaff", Sub(f) Click(f, "cmdOfficeMstList"),
                      "frmAddOfficeList", Sub(f) Click(f, "cmdAdd"),
                      "frmAddOffice", Sub(f) TypeInto(f, "txtOfficeNM", "横浜支店", "cmdSaveClose"),
-                     "frmAddOfficeList", Function(f As Form)
-                                             If Not Listed(f, 2, counts) Then Return False
-                                             SelectRow(Grid(f, "dgvList"), "CentralOfficeFlg", False)
-                                             Click(f, "cmdDelete")
-                                             Return True
-                                         End Function,
-                     "Yes",
-                     "frmAddOfficeList", Function(f As Form) Listed(f, 1, counts))
+                     DeleteFromList("frmAddOfficeList", "CentralOfficeFlg", False, counts))
         Assert.Equal({2, 1}, counts)
         Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "横浜支店", "ID"))
+    End Sub
+
+    <Fact>
+    Public Sub StaffWizardFromTheDeathNoticeAddsAndDeletesAStaffMember()
+        Dim counts As New List(Of Integer)
+        NewCustomer()
+        gCompanyInfo.lngCompanyCD = 1
+        Drive(Sub()
+                  Using f As New frmEditOtherDocDeathList
+                      f.ShowDialog()
+                  End Using
+              End Sub,
+              "frmEditOtherDocDeathList", Sub(f) Click(f, "cmdAdd"),
+              "frmEditOtherDocDeath", Sub(f) Click(f, "cmdOfficeMst"),
+              "frmAddStaffList", Sub(f) Click(f, "cmdAdd"),
+              "frmAddStaff", Sub(f) TypeInto(f, "txtNM", "死亡 太郎", "cmdSaveClose"),
+              DeleteFromList("frmAddStaffList", "StaffCD", 2, counts))
+        Assert.Equal({2, 1}, counts)
+        Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
     End Sub
 
 End Class
