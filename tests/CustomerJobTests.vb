@@ -527,4 +527,33 @@ Public Class CustomerJobTests
         Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
     End Sub
 
+    ''' <summary>The main menu's logo and links hand their pages to the browser command (job 2); a recording xdg-open stands first on PATH.</summary>
+    <Fact>
+    Public Sub WebLinksOpenTheBrowserCommand()
+        Dim bin As String = Path.Combine(Path.GetTempPath(), "xo" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(bin)
+        Dim opened As String = Path.Combine(bin, "opened")
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & opened & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim saved As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & saved)
+        Try
+            Using f As New frmMainMenu
+                Dim raise = Sub(c As Control, method As String, e As EventArgs) c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+                raise(Ctl(Of Control)(f, "picWebLink"), "OnClick", EventArgs.Empty)
+                For Each link As String In {"lblHistory", "lblManual"}
+                    raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
+                Next
+            End Using
+            For i As Integer = 1 To 50
+                If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = 3 Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("PATH", saved)
+        End Try
+        Assert.Equal({"http://www.vendor.example", gstrUpdateSite & "verup/aldevoupdatehistory.html", "http://www.vendor.example/download/aldevo/manual/op_manual.html"},
+                     File.ReadAllLines(opened).OrderBy(Function(x) x.Length).ToArray())
+    End Sub
+
 End Class

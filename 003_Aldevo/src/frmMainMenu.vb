@@ -305,7 +305,8 @@ Public Class frmMainMenu
 
     Private Sub picWebLink_Click(sender As System.Object, e As System.EventArgs) Handles picWebLink.Click
 
-        Process.Start("http://www.vendor.example")
+        ' Mono's shell execute finds no browser for a URL (and the error ends the program); xdg-open opens it
+        Process.Start("xdg-open", "http://www.vendor.example")
 
     End Sub
 
@@ -325,7 +326,7 @@ Public Class frmMainMenu
 
         Dim dbWebSite As String
         dbWebSite = gstrUpdateSite & "verup/aldevoupdatehistory.html"
-        Process.Start(dbWebSite)
+        Process.Start("xdg-open", dbWebSite)
 
     End Sub
     Private Sub lblManual_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblManual.LinkClicked
@@ -333,7 +334,7 @@ Public Class frmMainMenu
         Me.lblManual.LinkVisited = True
         Dim dbWebSite As String
         dbWebSite = "http://www.vendor.example/download/aldevo/manual/op_manual.html"
-        Process.Start(dbWebSite)
+        Process.Start("xdg-open", dbWebSite)
 
     End Sub
 
