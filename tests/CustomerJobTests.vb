@@ -383,12 +383,14 @@ Public Class CustomerJobTests
     End Sub
 
     <Fact>
-    Public Sub CityPickerFillsTheStaffMemberSavedOnEdit()
+    Public Sub PickersFillTheStaffMemberSavedOnEdit()
         NewCustomer()
         Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
         Dim seen As String = ""
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
                      Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "btnPref"),
+                     "frmMapPrefSelect", Sub(f) Click(f, "cmdPref13"),
                      "frmAddStaff", Sub(f) Click(f, "btnCityCD"),
                      "frmMapCitySelect", Sub(f)
                                              Click(f, "cmdPref13")
@@ -400,7 +402,7 @@ Public Class CustomerJobTests
                                     End Sub,
                      "frmCompanyInfo", Sub(f) f.Close())
         Assert.Equal("13101 東京都千代田区", seen)
-        Assert.Equal("13101", Value("TB_StaffMst", "BelongCompanyCD", 1, "CityCD"))
+        Assert.Equal({"13101", "東京都"}, {Value("TB_StaffMst", "BelongCompanyCD", 1, "CityCD"), Value("TB_StaffMst", "BelongCompanyCD", 1, "RegistPref")})
     End Sub
 
     ''' <summary>Types into the box and leaves it for the button, as a user does (the box validates and hands its text to the record).</summary>

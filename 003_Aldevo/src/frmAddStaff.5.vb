@@ -398,6 +398,9 @@ Partial Public Class frmAddStaff
             ' The chosen prefecture name and code go into txtCityName and txtRegistNumber1, which
             ' the INSERT saves as RegistPref and RegistNumber1.
             txtRegistNumber1.Text = mapForm.IniPrefCD.ToString()
+            ' and, as the picked city code, to the edited record now (Mono's EndEdit takes no box's text)
+            txtCityName.DataBindings("Text")?.WriteValue()
+            txtRegistNumber1.DataBindings("Text")?.WriteValue()
             iniPrefCD = mapForm.IniPrefCD.ToString()
             mapForm.Dispose()
 
