@@ -242,7 +242,7 @@ Partial Public Class frmAddStaff
             '従業員・パートユーザー区分
             chkEmployeeFlg.DataBindings.Add(New Binding("Checked", TStaffMstBindingSource, "EmployeeFlag", True))
             ' Mono parses an empty box to the column's type instead of taking the null value given
-            ' above; a number fails, and Mono validates every box before the form closes
+            ' above; a number fails, and its box keeps the focus
             For Each txt As TextBox In {txtBirthday, txtJoinedDate, txtRegistNumber1, txtRegistrySeq, txtRegistDate, txtShootingDate, txtExpirationDate}
                 AddHandler txt.DataBindings(0).Parse, AddressOf NullText_Parse
             Next
