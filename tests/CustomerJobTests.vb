@@ -17,7 +17,8 @@ Public Class CustomerJobTests
     ''' is tried again on the next idle until it returns True (a screen that refreshes after its dialog closes).
     ''' </summary>
     Private Shared Sub Drive(act As Action, ParamArray steps() As Object)
-        Dim queue As New Queue(Of Object)(steps)
+        ' a step that is an array of steps stands for its steps
+        Dim queue As New Queue(Of Object)(steps.SelectMany(Function(x) If(TypeOf x Is Object(), CType(x, Object()), {x})))
         Dim last As Date = Now
         Dim failure As Exception = Nothing
         Dim handler As EventHandler =
@@ -206,7 +207,8 @@ Public Class CustomerJobTests
     End Function
 
     Private Shared Sub SelectRow(g As DataGridView, column As String, value As Object)
-        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(column).Value.Equals(value)).Cells(column)
+        ' a user clicks a shown cell of the row (the column may be a hidden one)
+        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(column).Value.Equals(value)).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
     End Sub
 
     <Fact>
@@ -315,6 +317,245 @@ Public Class CustomerJobTests
                                        End Function)
         Assert.Equal("東京都 13", seen)
         Assert.Equal("東京都", Value("TB_StaffMst", "NM", "登録 一郎", "RegistPref"))
+    End Sub
+
+    ''' <summary>A new customer, saved; its staff list is where the staff jobs start.</summary>
+    Private Shared Sub NewCustomer()
+        NewCatalog()
+        OpenCustomer(clsCommon.enmBtnEvent._Add, Sub(f)
+                                                      ChooseRequired(f)
+                                                      Click(f, "cmdSave")
+                                                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegisteredDomicileIsSavedFromTheStaffMember()
+        NewCustomer()
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmbDomicile"),
+                     "frmAddStaffDomicile", Sub(f)
+                                                Ctl(Of TextBox)(f, "txtAddress").Text = "京都市左京区1-1"
+                                                Click(f, "cmdSaveClose")
+                                            End Sub,
+                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal("京都市左京区1-1", Value("TB_StaffMst", "BelongCompanyCD", 1, "Domicile"))
+    End Sub
+
+    ''' <summary>The resume is saved by its print button, which reaches the print viewer and then shows the saved rows again (jobs 19-20).</summary>
+    <Fact>
+    Public Sub ResumeIsSavedPrintedAndShownAgain()
+        NewCustomer()
+        gConfigOption.strPathFormFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gstrFromFilePath = gConfigOption.strPathFormFile
+        ' the resume's print reads the staff member's city (the staff screen asks for it)
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
+        Assert.True(New clsCommonProc().Exec_SQL("UPDATE TB_StaffMst SET CityCD = 13101"))
+        Dim seen As New List(Of String)
+        Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmbResume"),
+                     "frmAddResume", Sub(f As Form)
+                                         Dim row As DataRow = table(f).NewRow()
+                                         row("PeriodFromYear") = "7"
+                                         row("JobDescription") = "宅建株式会社 入社"
+                                         table(f).Rows.Add(row)
+                                         Click(f, "cmdMenuNo1")
+                                     End Sub,
+                     "Yes",
+                     "frmPrintLicenseApplicationForm", Sub(f) Click(f, "cmdPrint"),
+                     "frmPrintOption", Sub(f) Click(f, "cmdNext"),
+                     "frmPrintResume", Sub(f) Click(f, "cmdPrint"),
+                     "frmPrintViewer", Sub(f As Form)
+                                           seen.Add(Path.GetFileName(f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document.FileName))
+                                           f.Close()
+                                       End Sub,
+                     "frmPrintLicenseApplicationForm", Sub(f) f.Close(),
+                     "frmAddResume", Sub(f As Form)
+                                         seen.Add(table(f).Rows.Count & ":" & CStr(table(f).Rows(0)("JobDescription")))
+                                         f.Close()
+                                     End Sub,
+                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal({"A14.xls", "1:宅建株式会社 入社"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub PickersFillTheStaffMemberSavedOnEdit()
+        NewCustomer()
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
+        Dim seen As String = ""
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "btnPref"),
+                     "frmMapPrefSelect", Sub(f) Click(f, "cmdPref13"),
+                     "frmAddStaff", Sub(f) Click(f, "btnCityCD"),
+                     "frmMapCitySelect", Sub(f)
+                                             Click(f, "cmdPref13")
+                                             Ctl(Of ComboBox)(f, "mcmbCity").SelectedIndex = 0
+                                         End Sub,
+                     "frmAddStaff", Sub(f)
+                                        seen = Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtCityNMShow").Text
+                                        Click(f, "cmdSaveClose")
+                                    End Sub,
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal("13101 東京都千代田区", seen)
+        Assert.Equal({"13101", "東京都"}, {Value("TB_StaffMst", "BelongCompanyCD", 1, "CityCD"), Value("TB_StaffMst", "BelongCompanyCD", 1, "RegistPref")})
+    End Sub
+
+    ''' <summary>Types into the box and leaves it for the button, as a user does (the box validates and hands its text to the record).</summary>
+    Private Shared Sub TypeInto(f As Form, box As String, text As String, button As String)
+        f.ActiveControl = Ctl(Of TextBox)(f, box)
+        Ctl(Of TextBox)(f, box).Text = text
+        f.ActiveControl = Ctl(Of Button)(f, button)
+        Click(f, button)
+    End Sub
+
+    <Fact>
+    Public Sub ApplicantIsNamedFromTheCustomerAndCopiedToIt()
+        NewCustomer()
+        Dim shown As String = ""
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "btnDaihyou"),
+                     "frmAddStaff", Sub(f) TypeInto(f, "txtNM", "宅建 花子", "cmdSaveClose"),
+                     "frmCompanyInfo", Function(f As Form)
+                                           ' the name comes after the staff screen's dialog has returned
+                                           shown = Ctl(Of TextBox)(f, "txtDaihyouNM").Text
+                                           If shown = "" Then Return False
+                                           f.Close()
+                                           Return True
+                                       End Function)
+        Assert.Equal({"宅建 花子", "宅建 花子", "宅建 花子"}, {shown, Value("TB_CompanyInfo", "CompanyCD", 1, "DaihyouNM"), Value("TB_StaffMst", "ApplicantFlag", 1, "NM")})
+    End Sub
+
+    <Fact>
+    Public Sub StaffFinderOpensTheStaffMemberFound()
+        NewCustomer()
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM, CityCD) VALUES (1, 2, '建物 花子', 0)"))
+        Dim found As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdSearchStaffMst"),
+                     "frmAddStaffSearch", Sub(f As Form)
+                                              Ctl(Of TextBox)(f, "txtS_NM").Text = "建物"
+                                              Click(f, "cmdSearch")
+                                              found.Add(Grid(f, "dgvList").RowCount.ToString())
+                                              Click(f, "cmdNext")
+                                          End Sub,
+                     "frmAddStaff", Sub(f As Form)
+                                        found.Add(Ctl(Of TextBox)(f, "txtNM").Text)
+                                        Click(f, "cmbClose")
+                                    End Sub,
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal({"1", "建物 花子"}, found)
+    End Sub
+
+    <Fact>
+    Public Sub StockholderIsAddedShownAgainAndDeleted()
+        NewCustomer()
+        Dim seen As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdAddStock"),
+                     "frmAddStockholder", Sub(f) TypeInto(f, "txtPersonName", "株主 一郎", "cmdClose"),
+                     "frmCompanyInfo", Function(f As Form)
+                                           If Grid(f, "dgvStockHolder").RowCount <> 1 Then Return False
+                                           seen.Add(Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
+                                           Click(f, "cmdEditStock")
+                                           Return True
+                                       End Function,
+                     "frmAddStockholder", Sub(f As Form)
+                                              seen.Add(Ctl(Of TextBox)(f, "txtPersonName").Text)
+                                              Click(f, "cmdDelete")
+                                          End Sub,
+                     "Yes",
+                     "frmCompanyInfo", Function(f As Form)
+                                           If Grid(f, "dgvStockHolder").RowCount <> 0 Then Return False
+                                           f.Close()
+                                           Return True
+                                       End Function)
+        Assert.Equal({"株主 一郎", "株主 一郎"}, seen)
+        Assert.Equal("", Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
+    End Sub
+
+    ''' <summary>True once the list shows n rows (it refreshes after its dialog or message box has closed); notes n.</summary>
+    Private Shared Function Listed(f As Form, n As Integer, counts As List(Of Integer)) As Boolean
+        If Grid(f, "dgvList").RowCount <> n Then Return False
+        counts.Add(n)
+        Return True
+    End Function
+
+    ''' <summary>The steps that wait for the list's added row, delete the row whose column holds value (Yes) and wait for the list to shrink.</summary>
+    Private Shared Function DeleteFromList(list As String, column As String, value As Object, counts As List(Of Integer)) As Object()
+        Return {list, Function(f As Form)
+                          If Not Listed(f, 2, counts) Then Return False
+                          SelectRow(Grid(f, "dgvList"), column, value)
+                          Click(f, "cmdDelete")
+                          Return True
+                      End Function,
+                "Yes", list, Function(f As Form) Listed(f, 1, counts)}
+    End Function
+
+    <Fact>
+    Public Sub OfficeWizardFromTheStaffMemberAddsAndDeletesAnOffice()
+        Dim counts As New List(Of Integer)
+        NewCustomer()
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmdOfficeMstList"),
+                     "frmAddOfficeList", Sub(f) Click(f, "cmdAdd"),
+                     "frmAddOffice", Sub(f) TypeInto(f, "txtOfficeNM", "横浜支店", "cmdSaveClose"),
+                     DeleteFromList("frmAddOfficeList", "CentralOfficeFlg", False, counts))
+        Assert.Equal({2, 1}, counts)
+        Assert.Equal("", Value("TB_OfficeMst", "OfficeNM", "横浜支店", "ID"))
+    End Sub
+
+    <Fact>
+    Public Sub StaffWizardFromTheDeathNoticeAddsAndDeletesAStaffMember()
+        Dim counts As New List(Of Integer)
+        NewCustomer()
+        gCompanyInfo.lngCompanyCD = 1
+        Drive(Sub()
+                  Using f As New frmEditOtherDocDeathList
+                      f.ShowDialog()
+                  End Using
+              End Sub,
+              "frmEditOtherDocDeathList", Sub(f) Click(f, "cmdAdd"),
+              "frmEditOtherDocDeath", Sub(f) Click(f, "cmdOfficeMst"),
+              "frmAddStaffList", Sub(f) Click(f, "cmdAdd"),
+              "frmAddStaff", Sub(f) TypeInto(f, "txtNM", "死亡 太郎", "cmdSaveClose"),
+              DeleteFromList("frmAddStaffList", "StaffCD", 2, counts))
+        Assert.Equal({2, 1}, counts)
+        Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
+    End Sub
+
+    ''' <summary>The main menu's logo and links hand their pages to the browser command (job 2); a recording xdg-open stands first on PATH.</summary>
+    <Fact>
+    Public Sub WebLinksOpenTheBrowserCommand()
+        Dim bin As String = Path.Combine(Path.GetTempPath(), "xo" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(bin)
+        Dim opened As String = Path.Combine(bin, "opened")
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & opened & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim saved As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & saved)
+        Try
+            Using f As New frmMainMenu
+                Dim raise = Sub(c As Control, method As String, e As EventArgs) c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+                raise(Ctl(Of Control)(f, "picWebLink"), "OnClick", EventArgs.Empty)
+                For Each link As String In {"lblHistory", "lblManual"}
+                    raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
+                Next
+            End Using
+            For i As Integer = 1 To 50
+                If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = 3 Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("PATH", saved)
+        End Try
+        Assert.Equal({"http://www.vendor.example", gstrUpdateSite & "verup/aldevoupdatehistory.html", "http://www.vendor.example/download/aldevo/manual/op_manual.html"},
+                     File.ReadAllLines(opened).OrderBy(Function(x) x.Length).ToArray())
     End Sub
 
 End Class

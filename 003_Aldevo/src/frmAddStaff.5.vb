@@ -366,6 +366,9 @@ Partial Public Class frmAddStaff
             '戻り値をセット
             txtCityCD.Text = frmSelect.IniCityCD
             txtCityNMShow.Text = frmSelect.IniCityNM
+            ' Mono's EndEdit on saving doesn't take a bound box's text as .NET's does: the chosen
+            ' code goes to the edited record now
+            If txtCityCD.Text <> "" Then txtCityCD.DataBindings("Text")?.WriteValue()
 
             frmSelect.Dispose()
         Catch ex As Exception
@@ -395,6 +398,9 @@ Partial Public Class frmAddStaff
             ' The chosen prefecture name and code go into txtCityName and txtRegistNumber1, which
             ' the INSERT saves as RegistPref and RegistNumber1.
             txtRegistNumber1.Text = mapForm.IniPrefCD.ToString()
+            ' and, as the picked city code, to the edited record now (Mono's EndEdit takes no box's text)
+            txtCityName.DataBindings("Text")?.WriteValue()
+            txtRegistNumber1.DataBindings("Text")?.WriteValue()
             iniPrefCD = mapForm.IniPrefCD.ToString()
             mapForm.Dispose()
 
