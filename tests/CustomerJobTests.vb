@@ -338,8 +338,10 @@ Public Class CustomerJobTests
                                                 Ctl(Of TextBox)(f, "txtAddress").Text = "京都市左京区1-1"
                                                 Click(f, "cmdSaveClose")
                                             End Sub,
-                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmAddStaff", Sub(f) TypeInto(f, "txtJobType", "営業", "cmdSaveClose"),
                      "frmCompanyInfo", Sub(f) f.Close())
+        ' the staff member's own save afterwards keeps the domicile
+        Assert.Equal("営業", Value("TB_StaffMst", "BelongCompanyCD", 1, "JobType"))
         Assert.Equal("京都市左京区1-1", Value("TB_StaffMst", "BelongCompanyCD", 1, "Domicile"))
     End Sub
 
@@ -529,9 +531,46 @@ Public Class CustomerJobTests
         Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
     End Sub
 
-    ''' <summary>The main menu's logo and links hand their pages to the browser command (job 2); a recording xdg-open stands first on PATH.</summary>
+    ''' <summary>The main menu's logo and links hand their pages to the browser command (job 2).</summary>
     <Fact>
     Public Sub WebLinksOpenTheBrowserCommand()
+        Dim opened As String() = OpenedInBrowser(3,
+            Sub()
+                Using f As New frmMainMenu
+                    Raise(Ctl(Of Control)(f, "picWebLink"), "OnClick", EventArgs.Empty)
+                    For Each link As String In {"lblHistory", "lblManual"}
+                        Raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
+                    Next
+                End Using
+            End Sub)
+        Assert.Equal({"http://www.vendor.example", gstrUpdateSite & "verup/aldevoupdatehistory.html", "http://www.vendor.example/download/aldevo/manual/op_manual.html"}.OrderBy(Function(x) x),
+                     opened.OrderBy(Function(x) x))
+    End Sub
+
+    ''' <summary>The work menu's version history opens, and the latest update downloads after Yes (job 28).</summary>
+    <Fact>
+    Public Sub WorkMenuOpensTheVersionHistoryAndTheLatestUpdate()
+        Dim opened As String() = OpenedInBrowser(2,
+            Sub() Drive(Sub()
+                            Using m As New frmMenuWorkSelect
+                                m.ShowDialog()
+                            End Using
+                        End Sub,
+                        "frmMenuWorkSelect", Sub(f As Form)
+                                                 For Each link As String In {"lblHistory", "lblVerupFile"}
+                                                     Raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
+                                                 Next
+                                             End Sub,
+                        "Yes"))
+        Assert.Equal({gstrUpdateSite & "verup/aldevoupdatehistory.html", gstrVersionUpFile}, opened)
+    End Sub
+
+    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>The addresses act hands to xdg-open, read from a recording xdg-open put first on PATH.</summary>
+    Private Shared Function OpenedInBrowser(count As Integer, act As Action) As String()
         Dim bin As String = Path.Combine(Path.GetTempPath(), "xo" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(bin)
         Dim opened As String = Path.Combine(bin, "opened")
@@ -540,22 +579,15 @@ Public Class CustomerJobTests
         Dim saved As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", bin & ":" & saved)
         Try
-            Using f As New frmMainMenu
-                Dim raise = Sub(c As Control, method As String, e As EventArgs) c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
-                raise(Ctl(Of Control)(f, "picWebLink"), "OnClick", EventArgs.Empty)
-                For Each link As String In {"lblHistory", "lblManual"}
-                    raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
-                Next
-            End Using
+            act()
             For i As Integer = 1 To 50
-                If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = 3 Then Exit For
+                If File.Exists(opened) AndAlso File.ReadAllLines(opened).Length = count Then Exit For
                 Threading.Thread.Sleep(100)
             Next
         Finally
             Environment.SetEnvironmentVariable("PATH", saved)
         End Try
-        Assert.Equal({"http://www.vendor.example", gstrUpdateSite & "verup/aldevoupdatehistory.html", "http://www.vendor.example/download/aldevo/manual/op_manual.html"},
-                     File.ReadAllLines(opened).OrderBy(Function(x) x.Length).ToArray())
-    End Sub
+        Return File.ReadAllLines(opened)
+    End Function
 
 End Class

@@ -328,8 +328,8 @@ Public Class frmMenuWorkSelect
 
     Private Sub lblHistory_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblHistory.LinkClicked
         ' gstrUpdateSite is joined straight to a relative path, so it must end with a slash.
-        ' Process.Start hands the address to the shell, which opens it in the default browser.
-        Process.Start(gstrUpdateSite & "verup/aldevoupdatehistory.html")
+        ' xdg-open opens the address in the default browser (Mono's shell execute finds none for a URL).
+        Process.Start("xdg-open", gstrUpdateSite & "verup/aldevoupdatehistory.html")
     End Sub
 
     Private Sub lblVerupFile_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblVerupFile.LinkClicked
@@ -337,7 +337,7 @@ Public Class frmMenuWorkSelect
         If MsgBox("最新のバージョンアップファイルをダウンロードします。" & vbCrLf &
                   "よろしいですか？", vbQuestion + vbYesNo, "確認") = vbYes Then
 
-            Process.Start(gstrVersionUpFile)
+            Process.Start("xdg-open", gstrVersionUpFile)
         End If
 
     End Sub

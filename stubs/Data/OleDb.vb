@@ -319,6 +319,11 @@ Namespace Global.System.Data.OleDb
             If Builder IsNot Nothing AndAlso dataRows.Length > 0 Then Builder.MakeCommands(Me, dataRows(0).Table)
             Return MyBase.Update(dataRows, tableMapping)
         End Function
+
+        Protected Overrides Sub OnRowUpdating(value As Common.RowUpdatingEventArgs)
+            If Builder IsNot Nothing AndAlso value.StatementType = StatementType.Update Then value.Command = Builder.ChangedUpdate(value.Command, value.Row)
+            MyBase.OnRowUpdating(value)
+        End Sub
     End Class
 
     ''' <summary>
@@ -329,6 +334,8 @@ Namespace Global.System.Data.OleDb
         Inherits Component
 
         Private _made As New List(Of OleDbCommand)
+        Private _table, _where As String
+        Private _updated, _key As List(Of String)
 
         Public Sub New(adapter As OleDbDataAdapter)
             adapter.Builder = Me
@@ -357,6 +364,7 @@ Namespace Global.System.Data.OleDb
             Dim inserted As List(Of String) = columns.Where(Function(c) Not c.Equals(info.Identity, StringComparison.OrdinalIgnoreCase)).ToList()
             Dim updated As List(Of String) = columns.Where(Function(c) Not info.Key.Contains(c)).ToList()
             Dim where As String = String.Join(" AND ", info.Key.Select(Function(c) "[" & c & "] = ?"))
+            _table = info.Name : _updated = updated : _key = info.Key : _where = where
             If adapter.InsertCommand Is Nothing OrElse _made.Contains(adapter.InsertCommand) Then
                 adapter.InsertCommand = Make(sel, "INSERT INTO [" & info.Name & "] (" & String.Join(", ", inserted.Select(Function(c) "[" & c & "]")) & ") VALUES (" & String.Join(", ", inserted.Select(Function(c) "?")) & ")",
                                              inserted, Nothing)
@@ -369,6 +377,24 @@ Namespace Global.System.Data.OleDb
                 adapter.DeleteCommand = Make(sel, "DELETE FROM [" & info.Name & "] WHERE " & where, New List(Of String), info.Key)
             End If
         End Sub
+
+        ''' <summary>
+        ''' As a builder whose SetAllValues is False: the UPDATE of one row sets only the columns it changed, so a value
+        ''' another screen saved meanwhile stays. The builder's own command where nothing changed.
+        ''' </summary>
+        Friend Function ChangedUpdate(made As IDbCommand, row As DataRow) As IDbCommand
+            If Not _made.Contains(TryCast(made, OleDbCommand)) Then Return made
+            Dim changed As List(Of String) = _updated.Where(Function(c) Not Equals(row(c, DataRowVersion.Original), row(c, DataRowVersion.Current))).ToList()
+            If changed.Count = 0 Then Return made
+            Dim sel As OleDbCommand = DirectCast(made, OleDbCommand)
+            Dim cmd As OleDbCommand = Make(sel, "UPDATE [" & _table & "] SET " & String.Join(", ", changed.Select(Function(c) "[" & c & "] = ?")) & " WHERE " & _where, changed, _key)
+            _made.Remove(cmd)
+            ' the adapter has filled the parameters of its own command already; these take the row's values here
+            For Each p As OleDbParameter In cmd.Parameters
+                p.Value = row(p.SourceColumn, p.SourceVersion)
+            Next
+            Return cmd
+        End Function
 
         Private Function Make(sel As OleDbCommand, sql As String, current As List(Of String), original As List(Of String)) As OleDbCommand
             Dim cmd As New OleDbCommand(sql, sel.Connection, sel.Transaction)
