@@ -370,8 +370,7 @@ Namespace Global.System.Data.OleDb
                                              inserted, Nothing)
             End If
             If adapter.UpdateCommand Is Nothing OrElse _made.Contains(adapter.UpdateCommand) Then
-                adapter.UpdateCommand = Make(sel, "UPDATE [" & info.Name & "] SET " & String.Join(", ", updated.Select(Function(c) "[" & c & "] = ?")) & " WHERE " & where,
-                                             updated, info.Key)
+                adapter.UpdateCommand = MakeUpdate(sel, updated)
             End If
             If adapter.DeleteCommand Is Nothing OrElse _made.Contains(adapter.DeleteCommand) Then
                 adapter.DeleteCommand = Make(sel, "DELETE FROM [" & info.Name & "] WHERE " & where, New List(Of String), info.Key)
@@ -386,14 +385,18 @@ Namespace Global.System.Data.OleDb
             If Not _made.Contains(TryCast(made, OleDbCommand)) Then Return made
             Dim changed As List(Of String) = _updated.Where(Function(c) Not Equals(row(c, DataRowVersion.Original), row(c, DataRowVersion.Current))).ToList()
             If changed.Count = 0 Then Return made
-            Dim sel As OleDbCommand = DirectCast(made, OleDbCommand)
-            Dim cmd As OleDbCommand = Make(sel, "UPDATE [" & _table & "] SET " & String.Join(", ", changed.Select(Function(c) "[" & c & "] = ?")) & " WHERE " & _where, changed, _key)
+            Dim cmd As OleDbCommand = MakeUpdate(DirectCast(made, OleDbCommand), changed)
             _made.Remove(cmd)
             ' the adapter has filled the parameters of its own command already; these take the row's values here
             For Each p As OleDbParameter In cmd.Parameters
                 p.Value = row(p.SourceColumn, p.SourceVersion)
             Next
             Return cmd
+        End Function
+
+        ''' <summary>UPDATE of the columns given, finding the row by the table's key.</summary>
+        Private Function MakeUpdate(sel As OleDbCommand, columns As List(Of String)) As OleDbCommand
+            Return Make(sel, "UPDATE [" & _table & "] SET " & String.Join(", ", columns.Select(Function(c) "[" & c & "] = ?")) & " WHERE " & _where, columns, _key)
         End Function
 
         Private Function Make(sel As OleDbCommand, sql As String, current As List(Of String), original As List(Of String)) As OleDbCommand
