@@ -190,7 +190,7 @@ Partial Public Class frmApplyNetConvert
 
         Call gLog("frmLogin_Load-バックアップ実行-")
 
-        p = Process.Start(AppPath & "\DBBackUp.exe", "/bg")
+        p = Process.Start(IO.Path.Combine(AppPath, "DBBackUp.exe"), "/bg")
         p.WaitForExit()
 
         strSourceFolder = "C:\Aldevo"

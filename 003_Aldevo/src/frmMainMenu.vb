@@ -241,7 +241,7 @@ Public Class frmMainMenu
                                 fTitle = "バックアップ"
                                 gMsgbox(fMsgBtn, fMsg, fTitle)
                                 'バックアップ
-                                Dim objProcess As Process = System.Diagnostics.Process.Start(AppPath & "\DBBackUp.exe", "/bg")
+                                Dim objProcess As Process = System.Diagnostics.Process.Start(IO.Path.Combine(AppPath, "DBBackUp.exe"), "/bg")
                                 ' 処理が完了するまで待機する
                                 objProcess.WaitForExit()
                         End Select

@@ -402,7 +402,7 @@ Partial Public Class frmMdbConv
             gLog("frmLogin_Load-バックアップ実行-")
             ' WaitForExit blocks until the backup program ends, so nothing after it runs during
             ' the backup.
-            Dim process As System.Diagnostics.Process = System.Diagnostics.Process.Start(AppPath & "\DBBackUp.exe", "/bg")
+            Dim process As System.Diagnostics.Process = System.Diagnostics.Process.Start(IO.Path.Combine(AppPath, "DBBackUp.exe"), "/bg")
             process.WaitForExit()
 
             'レジストリに書き込む値を作成

@@ -164,7 +164,7 @@ Public Class frmMenuImport
             End If
             gLog("frmLogin_Load-バックアップ実行-")
             ' WaitForExit holds the repair until the backup process has finished writing.
-            Dim proc As Process = Process.Start(AppPath & "\DBBackUp.exe", "/bg")
+            Dim proc As Process = Process.Start(IO.Path.Combine(AppPath, "DBBackUp.exe"), "/bg")
             proc.WaitForExit()
             ' The registry path is fixed and does not follow AppPath.
             Microsoft.Win32.Registry.SetValue(gRegKeyBase & "\Config\", "BackUpPath", "C:\Aldevo\DBBackup")
