@@ -88,7 +88,7 @@ Public Class AutoUpdateFullRunTests
     <Fact>
     Public Sub TheUpdateMdbAltersTheDatabase()
         Assert.Contains("データベース更新", run.Boxes)
-        Using con As New SqliteConnection("Data Source=" & run.Catalog)
+        Using con As New SqliteConnection("Data Source=" & run.Catalog & ";Journal Mode=WAL")
             con.Open()
             Using cmd As New SqliteCommand("SELECT ID || ':' || Note FROM TB_UpdateTest", con)
                 ' The second INSERT ITEMS row of ID 1 finds the row there and adds none.

@@ -225,7 +225,7 @@ Public Class DBBackUpTests
     ' Every row of the tables in Tables, as text.
     Private Function Snapshot() As List(Of String)
         Dim rows As New List(Of String)
-        Using con As New SqliteConnection("Data Source=" & Catalog)
+        Using con As New SqliteConnection("Data Source=" & Catalog & ";Journal Mode=WAL")
             con.Open()
             For Each t As String In Tables
                 Using cmd As New SqliteCommand("SELECT * FROM [" & t & "] ORDER BY 1", con), rd As SqliteDataReader = cmd.ExecuteReader()
@@ -239,7 +239,7 @@ Public Class DBBackUpTests
     End Function
 
     Private Sub Sql(text As String)
-        Using con As New SqliteConnection("Data Source=" & Catalog), cmd As New SqliteCommand(text, con)
+        Using con As New SqliteConnection("Data Source=" & Catalog & ";Journal Mode=WAL"), cmd As New SqliteCommand(text, con)
             con.Open()
             cmd.ExecuteNonQuery()
         End Using

@@ -31,7 +31,7 @@ Public Class PrintJobTests
     End Sub
 
     Private Sub Insert(table As String, ParamArray pairs() As Object)
-        Using con As New SqliteConnection("Data Source=" & mDb)
+        Using con As New SqliteConnection("Data Source=" & mDb & ";Journal Mode=WAL")
             con.Open()
             Using cmd As New SqliteCommand("", con)
                 Dim names As New List(Of String)

@@ -110,7 +110,7 @@ Public Class ReportTests
             Using app As New Aldevo.clsApplication
                 app.GetTBDocData("E01")
             End Using
-            Using con As New SqliteConnection("Data Source=" & Path.Combine(dbDir, "Apply10.db"))
+            Using con As New SqliteConnection("Data Source=" & Path.Combine(dbDir, "Apply10.db") & ";Journal Mode=WAL")
                 con.Open()
                 Using cmd As New SqliteCommand("INSERT INTO TB_Apology (ID, Date, Licensee, Sentence, TRN, DaihyouExecutive, Name) VALUES (@ID, @Date, @Licensee, @Sentence, @TRN, @Exec, @Name)", con)
                     cmd.Parameters.AddWithValue("@ID", 7)

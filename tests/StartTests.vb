@@ -113,7 +113,7 @@ Public Class StartTests
                 result.Add(frm.txtSendMsg.Text)
                 result.Add(frm.txtErr.Text)
             End Using
-            Using c As New SqliteConnection("Data Source=" & Path.Combine(work, "Apply10.db"))
+            Using c As New SqliteConnection("Data Source=" & Path.Combine(work, "Apply10.db") & ";Journal Mode=WAL")
                 c.Open()
                 Using cmd As SqliteCommand = c.CreateCommand()
                     cmd.CommandText = "SELECT ifnull(group_concat(CompanyCD || ':' || CorporatePrivate), '') FROM (SELECT * FROM TB_CompanyInfo ORDER BY CompanyCD)"

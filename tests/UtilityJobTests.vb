@@ -419,7 +419,7 @@ Public Class UtilityJobTests
     End Sub
 
     Private Function Open() As SqliteConnection
-        Dim con As New SqliteConnection("Data Source=" & Catalog)
+        Dim con As New SqliteConnection("Data Source=" & Catalog & ";Journal Mode=WAL")
         con.Open()
         Return con
     End Function
