@@ -204,8 +204,8 @@ Public Class UtilityJobTests
         Assert.Equal(2, Messages.Count)
     End Sub
 
-    ' Job 102: importing from both products, closing the older product's import leads on to the sister product's
-    ' import screen, whose customers then come over too.
+    ' Job 102: importing from both products backs up first; closing the older product's import leads on to the
+    ' sister product's import screen, whose customers then come over too.
     <Fact>
     Public Sub BothProductsImportLeadsOnToTheSisterProductsScreen()
         Dim folder As String = MakeBuild2()
@@ -214,6 +214,7 @@ Public Class UtilityJobTests
             Show(frm)
             Click(frm, "cmdPathBuild2Data", Sub(dlg) PickFolder(dlg, folder))
             Click(frm, "cmdAllImport")
+            Assert.True(File.Exists(Path.Combine(Work, "宅建業_" & Now.ToString("yyyyMMdd") & "bk_1", "TB_CompanyInfo.csv")))
             Click(frm, "cmdClose", Sub(dlg)
                                        Assert.IsType(Of Aldevo.frmApplyNetConvert)(dlg)
                                        Field(Of Button)(dlg, "cmdAllImport").PerformClick()
