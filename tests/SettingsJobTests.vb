@@ -273,7 +273,7 @@ Public Class SettingsJobTests
             Assert.True(p.WaitForExit(60000))
             For i As Integer = 1 To 100
                 Try
-                    started = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) File.Exists(d & "/cmdline") AndAlso File.ReadAllText(d & "/cmdline").Contains(bin & "\DBBackUp.exe"))
+                    started = Directory.GetDirectories("/proc").FirstOrDefault(Function(d) File.Exists(d & "/cmdline") AndAlso File.ReadAllText(d & "/cmdline").Contains(Path.Combine(bin, "DBBackUp.exe")))
                     If started IsNot Nothing Then Exit For
                 Catch ex As IOException ' a process that ended meanwhile
                 End Try

@@ -316,7 +316,7 @@ UpdateFinished:
 
         Try
 
-            Shell(AppPath & "\" & AppEXE & " " & Chr(34) & "auto" & Chr(34), 1)
+            Shell(IO.Path.Combine(AppPath, AppEXE) & " " & Chr(34) & "auto" & Chr(34), 1)
 
         Catch ex As IO.FileNotFoundException
 

@@ -34,7 +34,7 @@ Public Class frmBackUp
             If MsgBox("【宅建業】.NETを終了し、バックアップ/リストアを行います。" + vbCrLf + "よろしいですか？", MsgBoxStyle.YesNo, "バックアップ/リストア確認") = MsgBoxResult.Yes Then
                 ' End stops this whole application right after the backup tool starts. Unsaved
                 ' changes on this screen are dropped.
-                Shell(AppPath + "\DBBackUp.exe", vbNormalFocus)
+                Shell(IO.Path.Combine(AppPath, "DBBackUp.exe"), vbNormalFocus)
                 Close()
                 Dispose()
                 End
