@@ -284,6 +284,26 @@ Public Class SettingsJobTests
         Process.GetProcessById(CInt(Path.GetFileName(started))).Kill()
     End Sub
 
+    ' Job 3: with the automatic backup on at exit, the main menu's exit asks, tells of the backup and runs
+    ' DBBackUp.exe /bg beside it into BackUpPath before 003 ends (End ends the test driver's process).
+    <Fact>
+    Public Sub ExitRunsTheBackupIntoTheBackUpFolder()
+        For Each v In {({"BackUpOptin", 0}), ({"BackUpTiming", 2}), ({"BackUpPath", Dir})}
+            RegistryAccess.Write(gRegKeyBase & "\Config", CStr(v(0)), v(1))
+        Next
+        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        Dim info As New ProcessStartInfo("mono", """" & bin & "/DBBackUpDriver.exe"" cmdClose none 003:frmMainMenu") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        info.EnvironmentVariables("ALDEVO_DB_DIR") = Dir
+        info.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & StartTests.Serve("【サポート情報】", New List(Of String))
+        Using p As Process = Process.Start(info)
+            Dim output As String = p.StandardOutput.ReadToEnd()
+            Assert.True(p.WaitForExit(120000))
+            Assert.Contains("msgbox: バックアップを実行します。", output)
+        End Using
+        Assert.True(File.Exists(Path.Combine(Dir, "宅建業_" & Now.ToString("yyyyMMdd") & "bk_1", "TB_CompanyInfo.csv")))
+    End Sub
+
     <Fact>
     Public Sub MastersKeepNewRows()
         Using f As New frmMst

@@ -11,7 +11,7 @@ Imports Mono.Data.Sqlite
 Public Class StartTests
 
     ' A plain HTTP server on 127.0.0.1 that answers every request with body; it keeps the request lines.
-    Private Shared Function Serve(body As String, requests As List(Of String)) As Integer
+    Friend Shared Function Serve(body As String, requests As List(Of String)) As Integer
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim t As New Thread(

@@ -5,13 +5,15 @@
 ' its line breaks as |.
 ' Arguments: the button (cmdBackup or cmdImport), the folder or file to pick, and "old" to switch to the old
 ' mode first by Ctrl + double-click on lblHidden (xdotool; near its top, as Mono shows the form's bottom cut off)
-' or "003" to show 003's copy of the screen instead, or "003:<form>" another 003 form (Yes to frmBackUp's question whether to quit 003).
+' or "003" to show 003's copy of the screen instead, or "003:<form>" another 003 form (Yes to frmBackUp's question whether to quit 003 and to the main menu's exit question).
 Imports System.Reflection
 Imports System.Threading
 
 Module DBBackUpDriver
     Sub Main(args As String())
-        ' 003's form is made by name, so that the driver builds while 003 leaves that file out.
+        ' 003's form is made by name, so that the driver builds while 003 leaves that file out; another 003 form
+        ' after 003's start-up loads the saved settings, as My.Application does.
+        If args.Length > 2 AndAlso args(2).StartsWith("003:") Then Assembly.Load("Aldevo").GetType("Aldevo.mdlPublicDefinition", True).GetMethod("gLoadReg").Invoke(Nothing, Nothing)
         Dim frm As Form = If(args.Length > 2 AndAlso args(2).StartsWith("003"), CType(Activator.CreateInstance(Assembly.Load("Aldevo").GetType("Aldevo." & If(args(2) = "003", "frmDBBackup", args(2).Substring(4)), True)), Form), New DBBackUp.frmDBBackup)
         AddHandler frm.Shown,
             Sub()
@@ -50,7 +52,7 @@ Module DBBackUpDriver
                     Else
                         Dim text As String = CStr(dlg.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg))
                         Console.WriteLine("msgbox: " & text.Replace(vbCrLf, "|"))
-                        dlg.DialogResult = If(text.Contains("旧形式") OrElse text.Contains("復元を行いますか") OrElse text.Contains(".NETを終了し、"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
+                        dlg.DialogResult = If(text.Contains("旧形式") OrElse text.Contains("復元を行いますか") OrElse text.Contains(".NETを終了し、") OrElse text.StartsWith("終了します"), DialogResult.Yes, If(text.Contains("バージョンアップ"), DialogResult.No, DialogResult.OK))
                     End If
                 Next
             End Sub
