@@ -4,8 +4,9 @@ Imports Mono.Data.Sqlite
 Imports Aldevo
 
 ' Jobs 3, 85-100 and 117-118 (shared/survey/jobs.md): the exit-time backup, the renewal list, user profiles,
-' environment settings, masters and backup settings, through the forms as frmMainMenu and frmMst open them, on a fresh catalog of the
-' SQL Server stand-in. The registry keys the forms write are saved first and put back afterwards.
+' environment settings, masters and backup settings, through the forms as frmMainMenu and frmMst open them, on a
+' fresh catalog of the SQL Server stand-in. The registry keys the forms write are saved first and put back
+' afterwards.
 Public Class SettingsJobTests
     Implements IDisposable
 
