@@ -14,12 +14,16 @@ fi
 pgrep -x cupsd >/dev/null || cupsd
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 dotnet build Aldevo.sln
+# Each run is a new machine: an empty registry of its own (Mono keeps HKEY_LOCAL_MACHINE in the folder that
+# MONO_REGISTRY_PATH names) and an empty default catalog folder for the stand-in.
+export MONO_REGISTRY_PATH=$(mktemp -d) ALDEVO_DB_DIR=$(mktemp -d)
 # The SQL Server stand-in's setup (registry entries and folders of the instance Apply10) and its tools on the PATH.
 mono stubs/SqlTools/bin/SqlServerSetup.exe
 export PATH="$PWD/stubs/SqlTools/bin:$PATH"
 log=$(mktemp)
 set +e
-dotnet test Aldevo.sln --no-build 2>&1 | tee "$log"
+# A test that waits longer than 10 minutes (a message box no one answers) ends the run as failed.
+dotnet test Aldevo.sln --no-build --blame-hang-timeout 10m --blame-hang-dump-type none 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 set -e
 summary=$(grep -E "(Passed|Failed)! +- +Failed: " "$log" | tail -1)

@@ -29,6 +29,7 @@ Public Class SettingsJobTests
         Directory.CreateDirectory(Dir)
         Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", Dir)
         gstrCon = DBCON_STR.Replace("サーバー名", ".")
+        gConfigOption.strDBConStr = ""
         Sql("DELETE FROM TB_City WHERE 1 = 0")
     End Sub
 

@@ -67,9 +67,15 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' A first exit saves no connection (""): the next start keeps the default one; a connection saved by the settings
+    ' screen is read and written back.
     <Fact>
     Public Sub ClosingWritesTheSavedConnectionBack()
         Dim con As String = Aldevo.mdlPublicDefinition.DBCON_STR.Replace("サーバー名", ".")
+        Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", "")
+        Aldevo.mdlPublicDefinition.gLoadReg()
+        Assert.Equal(con, Aldevo.mdlPublicDefinition.gstrCon)
+        Assert.Equal(con.Replace("Provider=SQLOLEDB;", ""), New Aldevo.clsDatabase().GetConnectionStrings())
         Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", con)
         Aldevo.mdlPublicDefinition.gLoadReg()
         Using frm As New Aldevo.frmMainMenu
@@ -77,6 +83,27 @@ Public Class StartTests
         End Using
         Assert.Equal(con, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", Nothing))
         Assert.Equal(Aldevo.mdlPublicDefinition.gstrUpdateSite, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase, "UpdateSite", Nothing))
+    End Sub
+
+    ' 003 started twice on a machine with no settings (a registry of its own), 業務の終了 answered Yes each time: no
+    ' message but the exit question, and the program ends.
+    <Fact>
+    Public Sub FirstStartAndExitOnEmptySettingsShowOnlyTheExitQuestion()
+        Dim reg As String = Path.Combine(Path.GetTempPath(), "reg" & Guid.NewGuid().ToString("N"))
+        Dim bin As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        For run As Integer = 1 To 2
+            Dim info As New ProcessStartInfo("mono", """" & bin & "/DBBackUpDriver.exe"" cmdClose none 003:frmMainMenu") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            info.EnvironmentVariables("MONO_IOMAP") = "all"
+            info.EnvironmentVariables("MONO_REGISTRY_PATH") = reg
+            info.EnvironmentVariables("http_proxy") = "http://127.0.0.1:" & Serve("【サポート情報】", New List(Of String))
+            Using p As Process = Process.Start(info)
+                Dim exited As Boolean = p.WaitForExit(60000)
+                If Not exited Then p.Kill()
+                Assert.True(exited)
+                Assert.Equal("msgbox: 終了します。よろしいですか？", p.StandardOutput.ReadToEnd().Trim())
+                Assert.Equal(0, p.ExitCode)
+            End Using
+        Next
     End Sub
 
     ' Runs frmMdbConv on a Build2_be.mdb of two companies and one staff member, into a new Apply10; click presses

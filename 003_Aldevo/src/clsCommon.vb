@@ -426,8 +426,8 @@ Public Class clsCommon
 
         ''' <summary>
         ''' Only the tax, completed-work pattern, path and connection fields listed below get
-        ''' defaults. Fields such as blnFirstBoot, blnLoginPass, blnCheckNewVer, strDBConStr and the
-        ''' title strings keep their current values.
+        ''' defaults; strDBConStr starts empty (no saved connection). Fields such as blnFirstBoot,
+        ''' blnLoginPass, blnCheckNewVer and the title strings keep their current values.
         ''' </summary>
         Sub initConfigOption()
             intTaxRate = 5
@@ -440,6 +440,7 @@ Public Class clsCommon
             strPathKeishin = String.Empty
             strPathZaimuData = String.Empty
             strPathKeishinData = String.Empty
+            strDBConStr = String.Empty
             strDBConServer = String.Empty
             strVerupID = String.Empty
             strVerupPass = String.Empty

@@ -1503,7 +1503,7 @@ Module mdlPublicDefinition
             gADPrtOption.blnFormalityAgent = Registry.GetValue(gRegKeyBase & REG_KEY_PRTOPT_ADDON, "FormalityAgent", False)
 
 
-            If IsNothing(Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "DBConStr", Nothing)) Then
+            If CStr(Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "DBConStr", Nothing)) = "" Then
                 gstrCon = DBCON_STR.Replace("サーバー名", ".")
             Else
                 gstrCon = Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "DBConStr", String.Empty)
