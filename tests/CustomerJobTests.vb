@@ -565,6 +565,23 @@ Public Class CustomerJobTests
         Assert.Equal({gstrUpdateSite & "verup/aldevoupdatehistory.html", gstrVersionUpFile}, opened)
     End Sub
 
+    ''' <summary>環境設定's remote-support button (its リモート tab) hands its page to the browser command (job 93).</summary>
+    <Fact>
+    Public Sub RemoteSupportButtonOpensTheBrowserCommand()
+        NewCatalog()
+        Dim opened As String() = OpenedInBrowser(1,
+            Sub() Drive(Sub()
+                            Using f As New frmEnv(0)
+                                f.ShowDialog()
+                            End Using
+                        End Sub,
+                        "frmEnv", Sub(f As Form)
+                                      Ctl(Of TabControl)(f, "tabEnvInfo").SelectedTab = Ctl(Of TabPage)(f, "TabPage2")
+                                      Click(f, "cmdAnySupport")
+                                  End Sub))
+        Assert.Equal({"http://www.support.example/top/remote.php"}, opened)
+    End Sub
+
     Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
         c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub

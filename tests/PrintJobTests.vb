@@ -161,6 +161,17 @@ Public Class PrintJobTests
         Assert.Equal(10 / 25.4, doc.Pages(0).Sheet.GetMargin(MarginType.TopMargin), 3)
     End Sub
 
+    ' A print refused for a customer without an applicant (A09) leaves the next print, for a customer with one, to preview.
+    <Fact>
+    Public Sub PrintAfterARefusedPrintShowsItsPreview()
+        NewCompany()
+        Insert("TB_CompanyInfo", "CompanyCD", 2, "TRN", "申請者なし不動産")
+        gCompanyInfo.lngCompanyCD = 2
+        Assert.Null(LicenceApplication(True, "A09"))
+        gCompanyInfo.lngCompanyCD = 1
+        Assert.NotNull(LicenceApplication(True))
+    End Sub
+
     ' キャンセル on the print options prints nothing.
     <Fact>
     Public Sub CancelledOptionsPrintNothing()

@@ -450,6 +450,7 @@ Public Class clsCommonProc
                               Optional ByVal objData As Object = Nothing, Optional ByVal lngStaffID As Long = 0) As Boolean
         Try
             If drFromFileList Is Nothing Then Return False
+            gPrintCancel = False
             Dim strForm As String = CStr(gvarNullToEmpty(drFromFileList("Form")))
             Dim strTemplate As String = strForm
             gstrFormFileName(strTemplate, mlngPrintDocCD, gPrtOption.lngPrefCD, gPrtOption.blnFormalityAgent, gPrtOption.blnH27, False)

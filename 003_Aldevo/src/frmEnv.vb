@@ -224,7 +224,7 @@ Public Class frmEnv
 
         Try
 
-            Process.Start("http://www.support.example/top/remote.php")
+            Process.Start("xdg-open", "http://www.support.example/top/remote.php")
 
         Catch ex As Exception
             gErrMsg(cstrProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -239,7 +239,7 @@ Public Class frmEnv
 
         Try
 
-            Process.Start("http://www.teamviewer.com")
+            Process.Start("xdg-open", "http://www.teamviewer.com")
 
         Catch ex As Exception
             gErrMsg(cstrProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
