@@ -172,6 +172,17 @@ Public Class PrintJobTests
         Assert.NotNull(LicenceApplication(True))
     End Sub
 
+    ' The power of attorney (委任状, E05) from its list: the principal is the customer's representative, the agent the user's.
+    <Fact>
+    Public Sub PowerOfAttorneyNamesTheCustomersRepresentativeAsPrincipal()
+        NewCompany()
+        Insert("TB_UserInfo", "UserNM", "行政書士法人さくら事務所", "DaihyouNM", "桜井 一郎")
+        Insert("TB_Proxy", "CompanyCD", 1, "Title", "委任状")
+        Dim doc = PrintFrom(New frmProxyList, Sub(f) Return, "cmdPrint", True, mSeen)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"代表取締役  宅建 太郎", "桜井 一郎"}, {Field(doc, "委任者_氏名"), Field(doc, "受任者_氏名")})
+    End Sub
+
     ' キャンセル on the print options prints nothing.
     <Fact>
     Public Sub CancelledOptionsPrintNothing()

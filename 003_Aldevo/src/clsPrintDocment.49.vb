@@ -452,7 +452,7 @@ Partial Public Class clsPrintDocment
                 ''委任者（法人)
                 XlsReport1.Cell("**委任者_所在地").Value = Nz(CentralView(0).Item("ApplicantAddress"), "")
                 XlsReport1.Cell("**委任者_商号又は名称").Value = CorporateData
-                XlsReport1.Cell("**委任者_氏名").Value = Nz(CompanyView(0).Item("DaihyouExecutive"), "") & "  " & Nz(UserView(0).Item("DaihyouNM"), "")
+                XlsReport1.Cell("**委任者_氏名").Value = Nz(CompanyView(0).Item("DaihyouExecutive"), "") & "  " & Nz(CompanyView(0).Item("DaihyouNM"), "")
 
             End Using
 
