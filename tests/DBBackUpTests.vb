@@ -71,7 +71,8 @@ Public Class DBBackUpTests
         For Each pair In Saved
             SetValue(AldevoKey & Path.GetDirectoryName(pair.Key), Path.GetFileName(pair.Key), pair.Value)
         Next
-        Directory.Delete(Work, True)
+        ' rm, as Mono with MONO_IOMAP=all deletes no file whose name holds a backslash (a C:\ path's, as a backup's can)
+        Process.Start("rm", "-rf " & Work).WaitForExit()
     End Sub
 
     <Fact>
@@ -113,6 +114,15 @@ Public Class DBBackUpTests
             Assert.StartsWith("2,2,,,,,,0,,1,0,,,,,,," & vbNullChar & ",,,,,,,", csv(1))
         Next
         Assert.Equal(Tables.Last() & " Exported", GetValue(AldevoKey, "ExportResult"))
+    End Sub
+
+    ' Job 133 after an import (jobs 101, 103, 107), which sets BackUpPath to C:\Aldevo\DBBackup: Mono takes that path as a
+    ' file name in the working folder (README), where /bg makes the day's folder and bcp writes each file under its name.
+    <Fact>
+    Public Sub BackgroundRunIntoTheImportsBackUpPathWritesIntoTheWorkingFolder()
+        SetValue(AldevoKey & "\Config", "BackUpPath", "C:\Aldevo\DBBackup")
+        Run(Work, "DBBackUp.exe", "/bg")
+        Assert.Contains(Path.Combine(Work, "C:\Aldevo\DBBackup\宅建業_" & Day & "bk_1\TB_CompanyInfo.csv"), Directory.GetFiles(Work))
     End Sub
 
     ' Jobs 132 and 134: back up, change rows, restore from the backup's folder: the rows are as backed up.

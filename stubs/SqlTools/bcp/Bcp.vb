@@ -34,6 +34,9 @@ Module Bcp
                 opt(key) = args(i)
             End If
         Next
+        For Each key As String In {"f", "o", "e"}
+            If opt.ContainsKey(key) Then opt(key) = LocalFile(opt(key))
+        Next
         Dim log As TextWriter = If(opt.ContainsKey("o"), New StreamWriter(opt("o"), False, Ansi), Console.Out)
         If opt.ContainsKey("e") Then File.WriteAllText(opt("e"), "")
         Try
@@ -48,9 +51,9 @@ Module Bcp
                     Case "format"
                         WriteFormatFile(opt("f"), columns)
                     Case "out"
-                        log.WriteLine(CopyOut(con, table, ReadFormatFile(opt("f"), columns), args(2)) & " rows copied.")
+                        log.WriteLine(CopyOut(con, table, ReadFormatFile(opt("f"), columns), LocalFile(args(2))) & " rows copied.")
                     Case "in"
-                        log.WriteLine(CopyIn(con, table, ReadFormatFile(opt("f"), columns), args(2), opt.ContainsKey("E")) & " rows copied.")
+                        log.WriteLine(CopyIn(con, table, ReadFormatFile(opt("f"), columns), LocalFile(args(2)), opt.ContainsKey("E")) & " rows copied.")
                 End Select
             End Using
             Return 0
@@ -62,6 +65,12 @@ Module Bcp
             log.Flush()
             If log IsNot Console.Out Then log.Close()
         End Try
+    End Function
+
+    ' A file named as the programs name it under Mono with MONO_IOMAP=all (README): in a path from the root a backslash
+    ' parts folders; any other path, a C:\ path too, is one file name in the working folder.
+    Private Function LocalFile(name As String) As String
+        Return If(name.StartsWith("/"), name.Replace("\", "/"), Path.GetFullPath(name))
     End Function
 
     ' The table's columns with their SQL Server types, the last one ending the row.
@@ -115,7 +124,10 @@ Module Bcp
     ' The fields in file order, each with the column it fills; identity as the table has it.
     Private Function ReadFormatFile(path As String, columns As List(Of Field)) As List(Of Field)
         Dim doc As New XmlDocument
-        doc.Load(path)
+        ' Through a stream: a path handed to Load is read as a URI, whose backslashes part folders.
+        Using s As Stream = File.OpenRead(path)
+            doc.Load(s)
+        End Using
         Dim ns As New XmlNamespaceManager(doc.NameTable)
         ns.AddNamespace("f", FormatNs)
         Dim result As New List(Of Field)
