@@ -61,7 +61,7 @@ Public Class PrintJobTests
                                                   Case "frmPrintOption"
                                                       options?.Invoke(f)
                                                       DirectCast(f.Controls.Find(If(decide, "cmdNext", "cmdClose"), True)(0), Button).PerformClick()
-                                                  Case "frmPrintResume", "frmPrintSort"
+                                                  Case "frmPrintResume", "frmPrintSort", "frmPrintOfficeTitle"
                                                       DirectCast(f.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
                                                   Case "frmPrintViewer"
                                                       shown = f.Controls.OfType(Of AdvanceSoftware.VBReport8.ViewerControl)().Single().Document
@@ -128,6 +128,16 @@ Public Class PrintJobTests
         Assert.Contains("frmPrintResume", mSeen)
         Assert.Equal({"宅建 太郎", "タッケン タロウ", "昭和", "45", "東京都港区芝公園1-1"},
                      {Field(doc, "氏名"), Field(doc, "フリガナ"), Field(doc, "生年月日_元号"), Field(doc, "生年月日_年"), Field(doc, "住所1")})
+    End Sub
+
+    ' Job 27: the office photo form (A13) of an office entered as the screens enter one, with no city
+    ' code and no owner type: the company itself is the owner.
+    <Fact>
+    Public Sub OfficePhotoFormPrintsAnOfficeWithoutCityOrOwnerType()
+        NewCompany()
+        Dim doc = LicenceApplication(True, "A13")
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"本店", "丸の内1-1", "株式会社宅建不"}, {Field(doc, "事項1_事務所名1"), Field(doc, "事項1_所在地1"), Field(doc, "事項1_所有者1")})
     End Sub
 
     ' The roster of employees (A16) asks for its order in frmPrintSort; the office's employees land in it.

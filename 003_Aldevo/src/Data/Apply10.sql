@@ -398,7 +398,7 @@ CREATE TABLE [TB_OfficeMst] (
     [Tel] nvarchar COLLATE RTRIM,
     [ZipCD] nvarchar COLLATE RTRIM,
     [DirectorCD] int,
-    [OwnerType] nvarchar COLLATE RTRIM,
+    [OwnerType] int DEFAULT 0,
     [ApplicantZipCD] nvarchar COLLATE RTRIM,
     [ApplicantAddress] nvarchar COLLATE RTRIM,
     [Transport] nvarchar COLLATE RTRIM,
@@ -1460,6 +1460,8 @@ INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [Regiona
     (11, '九州地方整備局', '');
 -- The staff in charge (UserStaffCD 0) that a customer gets before anyone signs in; the lists join on it.
 INSERT INTO [TB_UserStaff] ([UserStaffCD], [UserStaffNM]) VALUES (0, '未設定');
+-- The city code 0 that an office or staff member without a city has (the prints look its names up).
+INSERT INTO [TB_City] ([CityCode], [PrefName1]) VALUES (0, NULL);
 INSERT INTO [TB_CorporateType] ([CorporateCD], [CorporateType], [ShortNM], [CorporateTypeKana]) VALUES
     (1, '株式会社', '（株）', 'カブシキガイシャ'),
     (2, '有限会社', '（有）', 'ユウゲンガイシャ'),
