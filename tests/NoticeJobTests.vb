@@ -116,6 +116,32 @@ Public Class NoticeJobTests
         Assert.Equal(modType, Change(form, button, aftMod, DialogResult.No, namesValues))
     End Sub
 
+    ''' <summary>Survey jobs 46 and 53: a document renamed through its name dialog keeps the office or applicant it is for.</summary>
+    <Theory>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmbOfficeNM", 21)>
+    <InlineData("frmSelectChiefChangeNotice", "cmbStaffNM", 31)>
+    Public Sub ARenamedDocumentKeepsItsOfficeOrApplicant(hub As String, combo As String, code As Integer)
+        Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
+        Dim dialogs As Integer = 0
+        Dim boxes = FormsTests.RunUI(Sub() form.ShowDialog(),
+              Sub(f)
+                  Dim click As Action(Of String) = Sub(name) DirectCast(f.Controls.Find(name, True)(0), Button).PerformClick()
+                  If f Is form Then
+                      click("cmdNewDoc")
+                      click("cmdEditDoc")
+                      form.Close()
+                  Else
+                      dialogs += 1
+                      Dim c As ComboBox = f.Controls.Find(combo, True)(0)
+                      If dialogs = 1 Then c.SelectedValue = code Else Assert.Equal(code, c.SelectedValue)
+                      f.Controls.Find("txtNewTitle", True)(0).Text = "届出" & dialogs
+                      click("cmdSaveClose")
+                  End If
+              End Sub)
+        Dim doc As DataRow = FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("", "ID DESC")(0)
+        Assert.Equal({"届出2", CStr(code), ""}, {doc("Title"), doc("DescribedBelow"), String.Join("/", boxes)})
+    End Sub
+
     ''' <summary>
     ''' Prints the newest document of the hub as a user does: its print button, the forms its entries
     ''' preselect, the print options, then the preview; returns the text of every filled cell.

@@ -17,7 +17,7 @@ Public Class frmEditChiefChangeNoticeDocName
     Dim mblnLoad As Boolean = True
     Dim mintEventValue As clsCommon.enmBtnEvent
     Dim mlngAttachCD As Long
-    Dim mlngDocTitle, mlngDocCD As String
+    Dim mlngDocTitle As String, mlngDocCD As Integer
 #End Region
 
     Public WriteOnly Property btnEvent() As clsCommon.enmBtnEvent

@@ -39,7 +39,7 @@ Public Class frmEditEmployeeChangeNoticeDocName
     Private mintEventValue As clsCommon.enmBtnEvent
     Private mlngAttachCD As Long
     Private mlngDocTitle As String
-    Private mlngDocCD As String
+    Private mlngDocCD As Integer
 
     ''' <summary>
     ''' btnEvent, pAttachCD, pDocTitle and pDocCD are read in Load, so they must be set before the
