@@ -142,6 +142,21 @@ Public Class NoticeJobTests
         Assert.Equal({"届出2", CStr(code), ""}, {doc("Title"), doc("DescribedBelow"), String.Join("/", boxes)})
     End Sub
 
+    ''' <summary>Survey jobs 47, 48 and 50: an entry added to an employee-change document brings the document's 更新日 up to date.</summary>
+    <Theory>
+    <InlineData("cmdAddEmployee", 0)>
+    <InlineData("cmdDeleteEmployee", 0)>
+    <InlineData("cmdRelocation", 22)>
+    Public Sub AnEmployeeEntryUpdatesItsDocument(button As String, office As Integer)
+        Dim dr As DataRow = AddThroughHub(New frmSelectEmployeeChangeNotice, button,
+                                          Sub(f)
+                                              FormsTests.Exec("UPDATE TB_NewModModDocMain SET UpdateDate=@D WHERE ID=(SELECT MAX(ID) FROM TB_NewModModDocMain)", "@D", New Date(2000, 1, 1))
+                                              DirectCast(f.Controls.Find("cmbStaffNM", True)(0), ComboBox).SelectedValue = 32
+                                              If office > 0 Then DirectCast(f.Controls.Find("cmbOfficeNM", True)(0), ComboBox).SelectedValue = office
+                                          End Sub, Sub(f) Return, DialogResult.No)
+        Assert.Equal(Today, CDate(FormsTests.Rows("TB_NewModModDocMain", "ID", CInt(dr("AttachCD"))).Rows(0)("UpdateDate")).Date)
+    End Sub
+
     ''' <summary>
     ''' Prints the newest document of the hub as a user does: its print button, the forms its entries
     ''' preselect, the print options, then the preview; returns the text of every filled cell.

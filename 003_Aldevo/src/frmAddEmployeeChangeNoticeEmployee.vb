@@ -466,7 +466,7 @@ Public Class frmAddEmployeeChangeNoticeEmployee
                     ' The list is reused for the second statement. Clearing it stops the notice
                     ' parameters from being sent again.
                     prmList.Clear()
-                    prmList.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = mlngAttachCD
+                    prmList.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = mlngMainAttachCD
                     prmList.AddSqlParameter(New SqlParameter("@UpdateDate", SqlDbType.DateTime)).Value = Now
                     'SQL文を実行します。
                     mclsDB.ExecuteScalar(sqlstr, prmList)

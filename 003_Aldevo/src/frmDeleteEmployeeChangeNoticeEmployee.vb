@@ -450,7 +450,7 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
                     update_sql = "update TB_NewModModDocMain set UpdateDate=@UpdateDate where ID=@ID"
                     prms.Clear()
 
-                    prms.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = mlngAttachCD
+                    prms.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = mlngMainAttachCD
                     prms.AddSqlParameter(New SqlParameter("@UpdateDate", SqlDbType.DateTime)).Value = DateTime.Now
 
                     clsDB.ExecuteScalar(update_sql, prms)

@@ -373,7 +373,7 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                     clsDB.ExecuteScalar(strSQL, prmSub)
                     strSQL = "update TB_NewModModDocMain set UpdateDate=@UpdateDate where ID=@ID"
                     prmSub.Clear()
-                    prmSub.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = mlngAttachCD
+                    prmSub.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = mlngMainAttachCD
                     prmSub.AddSqlParameter(New SqlParameter("@UpdateDate", SqlDbType.DateTime)).Value = DateTime.Now
 
                     clsDB.ExecuteScalar(strSQL, prmSub)
