@@ -287,6 +287,32 @@ Public Class OtherDocJobTests
         Assert.Equal({"JR中央線", "新宿"}, {Printed("Z03", "線路名"), Printed("Z03", "最寄駅")})
     End Sub
 
+    ' Jobs 56 and 76: a saved notice opened again from its list saves again and closes.
+    <Theory>
+    <InlineData("cmdDeathList", "frmEditOtherDocDeathList", "frmEditOtherDocDeath")>
+    <InlineData("cmd502", "frm502List", "frm502")>
+    Public Sub NoticeOpenedAgainIsSavedAgain(menuButton As String, list As String, editor As String)
+        NewCustomer()
+        Dim closed As Boolean = False
+        Dim errors = Drive(S("frmMenuWorkSelect", Sub(f) Click(f, menuButton)),
+                           S(list, Sub(f) Click(f, "cmdAdd")),
+                           S(editor, Sub(f)
+                                         Ctl(f, "txtTitle").Text = "届出"
+                                         If editor = "frmEditOtherDocDeath" Then CType(Ctl(f, "cmbStaffNM"), ComboBox).SelectedValue = 7
+                                         Click(f, "cmdSaveClose")
+                                     End Sub),
+                           S(list, Sub(f) Click(f, "cmdEdit")),
+                           S(editor, Sub(f)
+                                         Click(f, "cmdSaveClose")
+                                         closed = Not f.Visible
+                                         ' A screen left open is closed past its validation, so that the run goes on.
+                                         If Not closed Then f.DialogResult = DialogResult.Cancel
+                                     End Sub),
+                           S(list, Sub(f) Click(f, "cmdClose")),
+                           S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose")))
+        Assert.True(closed AndAlso errors.Count = 0, String.Join(vbLf, errors.Append(editor & " closed: " & closed)))
+    End Sub
+
     ' The death notice checks that a broker is chosen: saving without one says so and stores nothing.
     <Fact>
     Public Sub DeathNoticeWithoutABrokerIsNotSaved()

@@ -131,6 +131,15 @@ Public Class frm502
 #End Region
 
     ''' <summary>
+    ''' Mono validates every box before the form closes, where .NET validates only the one being
+    ''' left: the disabled txtLicenseeCode, bound to LicenseHoldersCD and showing the holder's name,
+    ''' would refuse every close.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
+    ''' <summary>
     ''' フォームLOAD処理
     ''' </summary>
     ''' <param name="sender"></param>

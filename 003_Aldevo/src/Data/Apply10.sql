@@ -188,7 +188,7 @@ CREATE TABLE [TB_Death] (
     [Licensee2] nvarchar COLLATE RTRIM,
     [Name] nvarchar COLLATE RTRIM,
     [NotificationDate] datetime,
-    [NotificationReason] nvarchar COLLATE RTRIM,
+    [NotificationReason] int,
     [NotificationStaffAddress] nvarchar COLLATE RTRIM,
     [NotificationStaffID] nvarchar COLLATE RTRIM,
     [NotificationStaffName] nvarchar COLLATE RTRIM,
@@ -196,9 +196,9 @@ CREATE TABLE [TB_Death] (
     [RegistNumber] nvarchar COLLATE RTRIM,
     [RegistNumber2] nvarchar COLLATE RTRIM,
     [RegistNumber3] nvarchar COLLATE RTRIM,
-    [Relationship] nvarchar COLLATE RTRIM,
+    [Relationship] int,
     [Sex] nvarchar COLLATE RTRIM,
-    [StaffCD] nvarchar COLLATE RTRIM,
+    [StaffCD] int,
     [TRN] nvarchar COLLATE RTRIM,
     [Title] nvarchar COLLATE RTRIM
 );
