@@ -157,6 +157,27 @@ Public Class NoticeJobTests
         Assert.Equal(Today, CDate(FormsTests.Rows("TB_NewModModDocMain", "ID", CInt(dr("AttachCD"))).Rows(0)("UpdateDate")).Date)
     End Sub
 
+    ''' <summary>Survey jobs 36 and 37: the print list preselects for a broker or a manager change the form named for it.</summary>
+    <Theory>
+    <InlineData("cmdTrading", "専任の宅地建物取引士")>
+    <InlineData("cmdEmployee", "政令使用人")>
+    Public Sub ARosterChangePreselectsTheFormNamedForIt(button As String, docName As String)
+        Change(New frmNewModDoc, button, "田中次郎", DialogResult.No, "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32)
+        Dim hub As New frmNewModDoc
+        Dim selected As String = ""
+        FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  If f Is hub Then
+                      DirectCast(hub.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
+                      hub.Close()
+                  Else
+                      selected = String.Join("/", DirectCast(f.Controls.Find("dgvList", True)(0), DataGridView).SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("DocName").Value))
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Contains(docName, selected)
+    End Sub
+
     ''' <summary>
     ''' Prints the newest document of the hub as a user does: its print button, the forms its entries
     ''' preselect, the print options, then the preview; returns the text of every filled cell.
