@@ -116,6 +116,68 @@ Public Class NoticeJobTests
         Assert.Equal(modType, Change(form, button, aftMod, DialogResult.No, namesValues))
     End Sub
 
+    ''' <summary>Survey jobs 46 and 53: a document renamed through its name dialog keeps the office or applicant it is for.</summary>
+    <Theory>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmbOfficeNM", 21)>
+    <InlineData("frmSelectChiefChangeNotice", "cmbStaffNM", 31)>
+    Public Sub ARenamedDocumentKeepsItsOfficeOrApplicant(hub As String, combo As String, code As Integer)
+        Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
+        Dim dialogs As Integer = 0
+        Dim boxes = FormsTests.RunUI(Sub() form.ShowDialog(),
+              Sub(f)
+                  Dim click As Action(Of String) = Sub(name) DirectCast(f.Controls.Find(name, True)(0), Button).PerformClick()
+                  If f Is form Then
+                      click("cmdNewDoc")
+                      click("cmdEditDoc")
+                      form.Close()
+                  Else
+                      dialogs += 1
+                      Dim c As ComboBox = f.Controls.Find(combo, True)(0)
+                      If dialogs = 1 Then c.SelectedValue = code Else Assert.Equal(code, c.SelectedValue)
+                      f.Controls.Find("txtNewTitle", True)(0).Text = "届出" & dialogs
+                      click("cmdSaveClose")
+                  End If
+              End Sub)
+        Dim doc As DataRow = FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("", "ID DESC")(0)
+        Assert.Equal({"届出2", CStr(code), ""}, {doc("Title"), doc("DescribedBelow"), String.Join("/", boxes)})
+    End Sub
+
+    ''' <summary>Survey jobs 47, 48 and 50: an entry added to an employee-change document brings the document's 更新日 up to date.</summary>
+    <Theory>
+    <InlineData("cmdAddEmployee", 0)>
+    <InlineData("cmdDeleteEmployee", 0)>
+    <InlineData("cmdRelocation", 22)>
+    Public Sub AnEmployeeEntryUpdatesItsDocument(button As String, office As Integer)
+        Dim dr As DataRow = AddThroughHub(New frmSelectEmployeeChangeNotice, button,
+                                          Sub(f)
+                                              FormsTests.Exec("UPDATE TB_NewModModDocMain SET UpdateDate=@D WHERE ID=(SELECT MAX(ID) FROM TB_NewModModDocMain)", "@D", New Date(2000, 1, 1))
+                                              DirectCast(f.Controls.Find("cmbStaffNM", True)(0), ComboBox).SelectedValue = 32
+                                              If office > 0 Then DirectCast(f.Controls.Find("cmbOfficeNM", True)(0), ComboBox).SelectedValue = office
+                                          End Sub, Sub(f) Return, DialogResult.No)
+        Assert.Equal(Today, CDate(FormsTests.Rows("TB_NewModModDocMain", "ID", CInt(dr("AttachCD"))).Rows(0)("UpdateDate")).Date)
+    End Sub
+
+    ''' <summary>Survey jobs 36 and 37: the print list preselects for a broker or a manager change the form named for it.</summary>
+    <Theory>
+    <InlineData("cmdTrading", "専任の宅地建物取引士")>
+    <InlineData("cmdEmployee", "政令使用人")>
+    Public Sub ARosterChangePreselectsTheFormNamedForIt(button As String, docName As String)
+        Change(New frmNewModDoc, button, "田中次郎", DialogResult.No, "cmbOfficeNM", 21, "cmbExecutiveStaffCD", 32)
+        Dim hub As New frmNewModDoc
+        Dim selected As String = ""
+        FormsTests.RunUI(Sub() hub.ShowDialog(),
+              Sub(f)
+                  If f Is hub Then
+                      DirectCast(hub.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
+                      hub.Close()
+                  Else
+                      selected = String.Join("/", DirectCast(f.Controls.Find("dgvList", True)(0), DataGridView).SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("DocName").Value))
+                      f.Close()
+                  End If
+              End Sub)
+        Assert.Contains(docName, selected)
+    End Sub
+
     ''' <summary>
     ''' Prints the newest document of the hub as a user does: its print button, the forms its entries
     ''' preselect, the print options, then the preview; returns the text of every filled cell.

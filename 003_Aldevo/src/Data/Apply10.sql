@@ -188,7 +188,7 @@ CREATE TABLE [TB_Death] (
     [Licensee2] nvarchar COLLATE RTRIM,
     [Name] nvarchar COLLATE RTRIM,
     [NotificationDate] datetime,
-    [NotificationReason] nvarchar COLLATE RTRIM,
+    [NotificationReason] int,
     [NotificationStaffAddress] nvarchar COLLATE RTRIM,
     [NotificationStaffID] nvarchar COLLATE RTRIM,
     [NotificationStaffName] nvarchar COLLATE RTRIM,
@@ -196,9 +196,9 @@ CREATE TABLE [TB_Death] (
     [RegistNumber] nvarchar COLLATE RTRIM,
     [RegistNumber2] nvarchar COLLATE RTRIM,
     [RegistNumber3] nvarchar COLLATE RTRIM,
-    [Relationship] nvarchar COLLATE RTRIM,
+    [Relationship] int,
     [Sex] nvarchar COLLATE RTRIM,
-    [StaffCD] nvarchar COLLATE RTRIM,
+    [StaffCD] int,
     [TRN] nvarchar COLLATE RTRIM,
     [Title] nvarchar COLLATE RTRIM
 );
@@ -398,7 +398,7 @@ CREATE TABLE [TB_OfficeMst] (
     [Tel] nvarchar COLLATE RTRIM,
     [ZipCD] nvarchar COLLATE RTRIM,
     [DirectorCD] int,
-    [OwnerType] nvarchar COLLATE RTRIM,
+    [OwnerType] int DEFAULT 0,
     [ApplicantZipCD] nvarchar COLLATE RTRIM,
     [ApplicantAddress] nvarchar COLLATE RTRIM,
     [Transport] nvarchar COLLATE RTRIM,
@@ -1460,6 +1460,8 @@ INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [Regiona
     (11, '九州地方整備局', '');
 -- The staff in charge (UserStaffCD 0) that a customer gets before anyone signs in; the lists join on it.
 INSERT INTO [TB_UserStaff] ([UserStaffCD], [UserStaffNM]) VALUES (0, '未設定');
+-- The city code 0 that an office or staff member without a city has (the prints look its names up).
+INSERT INTO [TB_City] ([CityCode], [PrefName1]) VALUES (0, NULL);
 INSERT INTO [TB_CorporateType] ([CorporateCD], [CorporateType], [ShortNM], [CorporateTypeKana]) VALUES
     (1, '株式会社', '（株）', 'カブシキガイシャ'),
     (2, '有限会社', '（有）', 'ユウゲンガイシャ'),
@@ -1557,8 +1559,8 @@ INSERT INTO [TB_Doc] ([ID], [Form], [DocName], [GroupID], [Invisible], [OldForm]
     (218, 'A18', '宅地建物取引業に従事する者の名簿', 1, 0, '', 18, 0, 0, 1),
     (301, 'B01', '変更届出書（商号・事務所）', 2, 0, '', 1, 0, 0, 1),
     (302, 'B02', '変更届出書（役員・政令使用人）', 2, 0, '', 2, 0, 0, 1),
-    (303, 'B03', '変更届出書（専任の宅地建物取引士）', 2, 0, '', 3, 0, 0, 1),
-    (304, 'B04', '変更届出書（事務所の新設・廃止）', 2, 0, '', 4, 0, 0, 1),
+    (303, 'B03', '変更届出書（事務所・政令使用人）', 2, 0, '', 3, 0, 0, 1),
+    (304, 'B04', '変更届出書（専任の宅地建物取引士）', 2, 0, '', 4, 0, 0, 1),
     (305, 'B05', '変更届出書（その他）', 2, 0, '', 5, 0, 0, 1),
     (401, 'C01', '従業者名簿の変更', 3, 0, '', 1, 0, 0, 1),
     (501, 'D01', '専任の宅地建物取引士の変更届出書', 4, 0, '', 1, 0, 0, 1),
