@@ -432,15 +432,17 @@ Public Class CustomerJobTests
         Assert.Equal({"宅建 花子", "宅建 花子", "宅建 花子"}, {shown, Value("TB_CompanyInfo", "CompanyCD", 1, "DaihyouNM"), Value("TB_StaffMst", "ApplicantFlag", 1, "NM")})
     End Sub
 
+    ''' <summary>The finder finds by name and by the era birthday that the date builder writes (job 9).</summary>
     <Fact>
     Public Sub StaffFinderOpensTheStaffMemberFound()
         NewCustomer()
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM, CityCD) VALUES (1, 2, '建物 花子', 0)"))
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM, CityCD, Birthday) VALUES (1, 2, '建物 花子', 0, '1985-09-12')"))
         Dim found As New List(Of String)
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
                      Sub(f) Click(f, "cmdSearchStaffMst"),
                      "frmAddStaffSearch", Sub(f As Form)
                                               Ctl(Of TextBox)(f, "txtS_NM").Text = "建物"
+                                              Ctl(Of TextBox)(f, "txtS_Birthday").Text = "昭和60年09月12日"
                                               Click(f, "cmdSearch")
                                               found.Add(Grid(f, "dgvList").RowCount.ToString())
                                               Click(f, "cmdNext")

@@ -55,6 +55,8 @@ Namespace Global.SqlStandIn
 
         Public Const StoredDate As String = "yyyy-MM-dd HH:mm:ss"
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+        ''' <summary>SQL Server's date literals ('yyyyMMdd', 'yyyy-MM-dd', 'yyyy/MM/dd', with or without time): its own Gregorian calendar.</summary>
+        Private ReadOnly SqlDates As String() = (From d In {"yyyyMMdd", "yyyy-M-d", "yyyy/M/d"} From t In {"", " H:m", " H:m:s.FFF"} Select d & t).ToArray()
         Private ReadOnly Comparisons As String() = {"=", "<>", "!=", "<", ">", "<=", ">="}
         Private ReadOnly NotAliases As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
             "WHERE", "ON", "LEFT", "RIGHT", "INNER", "OUTER", "JOIN", "ORDER", "GROUP", "SET", "VALUES", "AS", "SELECT",
@@ -636,7 +638,7 @@ Namespace Global.SqlStandIn
                     If text IsNot Nothing Then
                         If text.Trim() = "" Then Return New DateTime(1900, 1, 1).ToString(StoredDate, Inv)
                         Dim d As DateTime
-                        If DateTime.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, d) OrElse DateTime.TryParse(text, Inv, DateTimeStyles.None, d) Then
+                        If DateTime.TryParseExact(text, SqlDates, Inv, DateTimeStyles.AllowWhiteSpaces, d) OrElse DateTime.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, d) OrElse DateTime.TryParse(text, Inv, DateTimeStyles.None, d) Then
                             Return d.ToString(StoredDate, Inv)
                         End If
                         If isParameter Then Throw New StandInError("Invalid character value for cast specification.", DB_E_ERRORSOCCURRED)
