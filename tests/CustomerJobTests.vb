@@ -202,6 +202,32 @@ Public Class CustomerJobTests
         Next
     End Sub
 
+    ''' <summary>A date picked through the calendar into a grid's date cell is still that date when the user moves on (jobs 12, 19).</summary>
+    <Fact>
+    Public Sub DatePickedIntoTheBusinessHistoryIsKept()
+        NewCustomer()
+        Dim seen As New List(Of Object)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f)
+                         Dim g = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "MrowBusinessHistory")
+                         ' a click on the first date cell, below the 21-pixel column header, opens the calendar
+                         g.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 26, 0)})
+                         ' the picked date stands in the cell's editor as the cell shows it, and is kept when the user moves on
+                         seen.Add(g.Controls(0).Text)
+                         g.EndEdit()
+                         seen.Add(g.Rows(0).Cells("txtDate1").Value)
+                         f.Close()
+                     End Sub,
+                     "frmDateBuilder", Sub(f)
+                                           Ctl(Of ListBox)(f, "lstJPEra").Text = "平成"
+                                           Ctl(Of TextBox)(f, "txtNen").Text = "31"
+                                           Ctl(Of TextBox)(f, "txtMon").Text = "04"
+                                           Ctl(Of TextBox)(f, "txtDay").Text = "01"
+                                           Click(f, "cmdOk")
+                                       End Sub)
+        Assert.Equal(New Object() {"平成31年04月01日", #4/1/2019#}, seen.ToArray())
+    End Sub
+
     Private Shared Function Grid(f As Form, name As String) As DataGridView
         Return Ctl(Of DataGridView)(f, name)
     End Function

@@ -366,7 +366,7 @@ Public Class GcMultiRow
                 If cb.DropDownStyle = ComboBoxStyle.DropDown Then cb.Text = If(IsDBNull(v) OrElse v Is Nothing, "", v.ToString())
             End If
         Else
-            mEditor.Text = If(IsDBNull(v) OrElse v Is Nothing, "", v.ToString())
+            mEditor.Text = If(IsDBNull(v) OrElse v Is Nothing, "", If(TypeOf v Is Date, c.DisplayText, v.ToString()))
         End If
     End Sub
 
