@@ -216,6 +216,8 @@ Public Class CustomerJobTests
                          seen.Add(g.Controls(0).Text)
                          g.EndEdit()
                          seen.Add(g.Rows(0).Cells("txtDate1").Value)
+                         ' the calendar opens again on the date the cell holds
+                         g.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 26, 0)})
                          f.Close()
                      End Sub,
                      "frmDateBuilder", Sub(f)
@@ -224,8 +226,12 @@ Public Class CustomerJobTests
                                            Ctl(Of TextBox)(f, "txtMon").Text = "04"
                                            Ctl(Of TextBox)(f, "txtDay").Text = "01"
                                            Click(f, "cmdOk")
+                                       End Sub,
+                     "frmDateBuilder", Sub(f)
+                                           seen.Add(Ctl(Of ListBox)(f, "lstJPEra").Text & Ctl(Of TextBox)(f, "txtNen").Text)
+                                           Click(f, "cmdCancel")
                                        End Sub)
-        Assert.Equal(New Object() {"平成31年04月01日", #4/1/2019#}, seen.ToArray())
+        Assert.Equal(New Object() {"平成31年04月01日", #4/1/2019#, "平成31"}, seen.ToArray())
     End Sub
 
     Private Shared Function Grid(f As Form, name As String) As DataGridView
@@ -379,7 +385,7 @@ Public Class CustomerJobTests
         gstrFromFilePath = gConfigOption.strPathFormFile
         ' the resume's print reads the staff member's city (the staff screen asks for it)
         Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
-        Assert.True(New clsCommonProc().Exec_SQL("UPDATE TB_StaffMst SET CityCD = 13101"))
+        Assert.True(New clsCommonProc().Exec_SQL("UPDATE TB_StaffMst SET CityCD = 13101, Birthday = '1985-09-12'"))
         Dim seen As New List(Of String)
         Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
@@ -403,11 +409,12 @@ Public Class CustomerJobTests
                      "frmPrintLicenseApplicationForm", Sub(f) f.Close(),
                      "frmAddResume", Sub(f As Form)
                                          seen.Add(table(f).Rows.Count & ":" & CStr(table(f).Rows(0)("JobDescription")))
+                                         seen.Add(Ctl(Of TextBox)(f, "txtBirthday").Text)
                                          f.Close()
                                      End Sub,
                      "frmAddStaff", Sub(f) Click(f, "cmbClose"),
                      "frmCompanyInfo", Sub(f) f.Close())
-        Assert.Equal({"A14.xls", "1:宅建株式会社 入社"}, seen)
+        Assert.Equal({"A14.xls", "1:宅建株式会社 入社", "昭和 60年9月12日"}, seen)
     End Sub
 
     <Fact>
@@ -458,7 +465,7 @@ Public Class CustomerJobTests
         Assert.Equal({"宅建 花子", "宅建 花子", "宅建 花子"}, {shown, Value("TB_CompanyInfo", "CompanyCD", 1, "DaihyouNM"), Value("TB_StaffMst", "ApplicantFlag", 1, "NM")})
     End Sub
 
-    ''' <summary>The finder finds by name and by the era birthday that the date builder writes (job 9).</summary>
+    ''' <summary>The finder finds by name and by the era birthday that the date builder writes, and lists and opens it in the era (job 9).</summary>
     <Fact>
     Public Sub StaffFinderOpensTheStaffMemberFound()
         NewCustomer()
@@ -471,14 +478,16 @@ Public Class CustomerJobTests
                                               Ctl(Of TextBox)(f, "txtS_Birthday").Text = "昭和60年09月12日"
                                               Click(f, "cmdSearch")
                                               found.Add(Grid(f, "dgvList").RowCount.ToString())
+                                              found.Add(CStr(Grid(f, "dgvList").Rows(0).Cells("Birthday").FormattedValue))
                                               Click(f, "cmdNext")
                                           End Sub,
                      "frmAddStaff", Sub(f As Form)
                                         found.Add(Ctl(Of TextBox)(f, "txtNM").Text)
+                                        found.Add(Ctl(Of TextBox)(f, "txtBirthday").Text)
                                         Click(f, "cmbClose")
                                     End Sub,
                      "frmCompanyInfo", Sub(f) f.Close())
-        Assert.Equal({"1", "建物 花子"}, found)
+        Assert.Equal({"1", "昭和60年09月12日", "建物 花子", "昭和60年09月12日"}, found)
     End Sub
 
     <Fact>

@@ -48,7 +48,7 @@ Public Class DBBackUpTests
     Private ReadOnly Catalog As String = Path.Combine(Work, "data", "Apply10.db")
     Private ReadOnly Saved As New Dictionary(Of String, Object)
     Private ReadOnly Tables As New List(Of String)
-    Private ReadOnly Day As String = Now.ToString("yyyyMMdd")
+    Private ReadOnly Day As String = Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture)
 
     Public Sub New()
         For Each name As String In {"\Config\BackUpPath", "\ExportResult", "\importResult", "\AppVersion"}

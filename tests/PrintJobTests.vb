@@ -186,13 +186,13 @@ Public Class PrintJobTests
         ' A corporate customer, as its screen saves one.
         Insert("TB_CompanyInfo", "CompanyCD", 2, "TRN", "宅建商事", "CorporatePrivate", 1, "CorporateType", 1, "CorporateTypePos", 1, "LicenseType", 1, "CurUnit", 0)
         Insert("TB_OfficeMst", "BelongCompanyCD", 2, "OfficeCD", 2, "OfficeNM", "本社", "CentralOfficeFlg", 1)
-        Insert("TB_StaffMst", "BelongCompanyCD", 2, "StaffCD", 2, "OfficeCD", 2, "NM", "乙野 花子", "StaffKana", "オツノ ハナコ")
+        Insert("TB_StaffMst", "BelongCompanyCD", 2, "StaffCD", 2, "OfficeCD", 2, "NM", "乙野 花子", "StaffKana", "オツノ ハナコ", "Birthday", New DateTime(1970, 4, 1))
         gCompanyInfo.lngCompanyCD = 2
         Dim doc = PrintFrom(New frmCompanyInfo With {.btnEvent = clsCommon.enmBtnEvent._Edit, .CompanyCDInfo = 2},
                             Sub(f) DirectCast(f.Controls.Find("tabCompanyInfo", True)(0), TabControl).SelectTab("tbpStaff"),
                             "cmdPrintStaffList", True, mSeen)
         Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
-        Assert.Equal({"乙野 花子", "オツノ ハナコ", "本社", "宅建商事"}, {Field(doc, "氏名1"), Field(doc, "フリガナ1"), Field(doc, "事務所名1"), Field(doc, "顧客名")})
+        Assert.Equal({"乙野 花子", "オツノ ハナコ", "本社", "宅建商事", "昭和45年04月01日"}, {Field(doc, "氏名1"), Field(doc, "フリガナ1"), Field(doc, "事務所名1"), Field(doc, "顧客名"), Field(doc, "生年月日1")})
     End Sub
 
     ' The renewal list (免許更新対象者リスト, Z02): the customers whose licence ends in the period searched.
@@ -201,21 +201,14 @@ Public Class PrintJobTests
         NewCompany()
         Insert("TB_CompanyInfo", "CompanyCD", 2, "TRN", "更新不動産", "DaihyouNM", "更新 次郎", "ExpirationDate", New DateTime(2021, 6, 10),
                "DelFlg", 0, "ClosedFlg", 0, "LicenseNumber1", 13, "LicenseNumber2", 3, "LicenseNumber3", 777)
-        ' The search reads the date builder's Japanese-era dates as a Japanese system does.
-        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
-        Try
-            Dim doc = PrintFrom(New frmUpdateLicenseList, Sub(f)
-                                                              f.Controls.Find("txtPeriodFrom", True)(0).Text = "令和08年06月01日"
-                                                              f.Controls.Find("txtPeriodTo", True)(0).Text = "令和08年06月30日"
-                                                              DirectCast(f.Controls.Find("btnSearch", True)(0), Button).PerformClick()
-                                                          End Sub, "cmdPrint", True, mSeen)
-            Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
-            Assert.Equal({"更新不動産", "更新 次郎", "令和08年06月09日", ""},
-                         {Field(doc, "対象1_商号又は名称1"), Field(doc, "対象1_代表者"), Field(doc, "対象1_終了日"), Field(doc, "対象2_商号又は名称1")})
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-        End Try
+        Dim doc = PrintFrom(New frmUpdateLicenseList, Sub(f)
+                                                          f.Controls.Find("txtPeriodFrom", True)(0).Text = "令和08年06月01日"
+                                                          f.Controls.Find("txtPeriodTo", True)(0).Text = "令和08年06月30日"
+                                                          DirectCast(f.Controls.Find("btnSearch", True)(0), Button).PerformClick()
+                                                      End Sub, "cmdPrint", True, mSeen)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"更新不動産", "更新 次郎", "令和08年06月09日", ""},
+                     {Field(doc, "対象1_商号又は名称1"), Field(doc, "対象1_代表者"), Field(doc, "対象1_終了日"), Field(doc, "対象2_商号又は名称1")})
     End Sub
 
     ' The user's own layout (ユーザー帳票): 編集 hands a copy to the spreadsheet program, 保存 keeps it in the

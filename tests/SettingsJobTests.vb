@@ -125,24 +125,17 @@ Public Class SettingsJobTests
         Sql("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, ExpirationDate, DelFlg, ClosedFlg, LicenseNumber1) VALUES (2, '先の不動産', '2024-06-10', 0, 0, 13)")
         Sql("INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, CentralOfficeFlg, CityCD, Address1) VALUES (1, 1, 1, 13101, '丸の内1-1')")
         Dim rows As New List(Of String)
-        ' The search reads the Japanese-era dates of the date builder in the culture of a Japanese system.
-        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
-        Try
-            Using f As New frmUpdateLicenseList
-                Drive(Sub() f.ShowDialog(), DialogResult.OK,
-                      Stp("frmUpdateLicenseList", Sub(g)
-                                                      f.txtPeriodFrom.Text = "令和08年06月01日"
-                                                      f.txtPeriodTo.Text = "令和08年06月30日"
-                                                      f.btnSearch.PerformClick()
-                                                      For i As Integer = 0 To f.mrowUpdateLicense.Rows.Count - 1
-                                                          rows.Add(f.mrowUpdateLicense.Rows(i).Cells("txtTRN").Value & " " & f.mrowUpdateLicense.Rows(i).Cells("txtExpDate").DisplayText & " " & f.mrowUpdateLicense.Rows(i).Cells("txtAddress").Value)
-                                                      Next
-                                                  End Sub))
-            End Using
-        Finally
-            Threading.Thread.CurrentThread.CurrentCulture = culture
-        End Try
+        Using f As New frmUpdateLicenseList
+            Drive(Sub() f.ShowDialog(), DialogResult.OK,
+                  Stp("frmUpdateLicenseList", Sub(g)
+                                                  f.txtPeriodFrom.Text = "令和08年06月01日"
+                                                  f.txtPeriodTo.Text = "令和08年06月30日"
+                                                  f.btnSearch.PerformClick()
+                                                  For i As Integer = 0 To f.mrowUpdateLicense.Rows.Count - 1
+                                                      rows.Add(f.mrowUpdateLicense.Rows(i).Cells("txtTRN").Value & " " & f.mrowUpdateLicense.Rows(i).Cells("txtExpDate").DisplayText & " " & f.mrowUpdateLicense.Rows(i).Cells("txtAddress").Value)
+                                                  Next
+                                              End Sub))
+        End Using
         Assert.Equal(1, rows.Count)
         Assert.StartsWith("更新不動産", rows(0))
         Assert.Contains("東京都千代田区丸の内1-1", rows(0))
@@ -303,7 +296,7 @@ Public Class SettingsJobTests
             Assert.True(p.WaitForExit(120000))
             Assert.Contains("msgbox: バックアップを実行します。", output)
         End Using
-        Assert.True(File.Exists(Path.Combine(Dir, "宅建業_" & Now.ToString("yyyyMMdd") & "bk_1", "TB_CompanyInfo.csv")))
+        Assert.True(File.Exists(Path.Combine(Dir, "宅建業_" & Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "bk_1", "TB_CompanyInfo.csv")))
     End Sub
 
     <Fact>

@@ -52,7 +52,7 @@ Public Class UtilityJobTests
             grid.Rows(0).Cells(0).Value = True
             Click(frm, "cmdSelectImport")
             Assert.Equal({"株式会社青葉建設|1"}, Rows("SELECT CompanyNM, CorporatePrivate FROM TB_CompanyInfo"))
-            Assert.True(File.Exists(Path.Combine(Work, "宅建業_" & Now.ToString("yyyyMMdd") & "bk_1", "TB_CompanyInfo.csv")))
+            Assert.True(File.Exists(Path.Combine(Work, "宅建業_" & Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "bk_1", "TB_CompanyInfo.csv")))
             Click(frm, "cmdAllImport")
         End Using
         Assert.Equal({"株式会社青葉建設|1", "株式会社青葉建設|1", "山田工務店|2"}, Rows("SELECT CompanyNM, CorporatePrivate FROM TB_CompanyInfo ORDER BY CompanyCD"))
@@ -214,7 +214,7 @@ Public Class UtilityJobTests
             Show(frm)
             Click(frm, "cmdPathBuild2Data", Sub(dlg) PickFolder(dlg, folder))
             Click(frm, "cmdAllImport")
-            Assert.True(File.Exists(Path.Combine(Work, "宅建業_" & Now.ToString("yyyyMMdd") & "bk_1", "TB_CompanyInfo.csv")))
+            Assert.True(File.Exists(Path.Combine(Work, "宅建業_" & Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "bk_1", "TB_CompanyInfo.csv")))
             Click(frm, "cmdClose", Sub(dlg)
                                        Assert.IsType(Of Aldevo.frmApplyNetConvert)(dlg)
                                        Field(Of Button)(dlg, "cmdAllImport").PerformClick()

@@ -242,9 +242,11 @@ Partial Public Class frmAddStaff
             '従業員・パートユーザー区分
             chkEmployeeFlg.DataBindings.Add(New Binding("Checked", TStaffMstBindingSource, "EmployeeFlag", True))
             ' Mono parses an empty box to the column's type instead of taking the null value given
-            ' above; a number fails, and its box keeps the focus
+            ' above; a number fails, and its box keeps the focus. Its Binding constructor also drops
+            ' the formatting asked for, so a date showed without the era format given above
             For Each txt As TextBox In {txtBirthday, txtJoinedDate, txtRegistNumber1, txtRegistrySeq, txtRegistDate, txtShootingDate, txtExpirationDate}
                 AddHandler txt.DataBindings(0).Parse, AddressOf NullText_Parse
+                txt.DataBindings(0).FormattingEnabled = True
             Next
 
         Catch ex As Exception

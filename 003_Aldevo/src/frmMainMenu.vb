@@ -14,6 +14,17 @@ Public Class frmMainMenu
     Private myDTFmtInfo As DateTimeFormatInfo = myCI.DateTimeFormat
     Private jpCal As New JapaneseCalendar
 
+    Public Sub New()
+        InitializeComponent()
+        ' Dates are written and read in the Japanese era calendar. Mono keeps the Gregorian patterns when the
+        ' calendar changes (a date would print its era year without the era), so the culture gets the ones Windows
+        ' gives it; and Mono's Application.CurrentCulture sets only the UI culture, so the thread takes it.
+        myDTFmtInfo.Calendar = jpCal
+        myDTFmtInfo.ShortDatePattern = "gg y/M/d"
+        myDTFmtInfo.LongDatePattern = "gg y'年'M'月'd'日'"
+        Threading.Thread.CurrentThread.CurrentCulture = myCI
+    End Sub
+
     ' ----------------------------------------------------------------------------------
     ' 会社一覧ボタンのクリック時の動作
     ' ----------------------------------------------------------------------------------
