@@ -531,18 +531,24 @@ Public Class CustomerJobTests
         Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
     End Sub
 
-    ''' <summary>The main menu's logo and links hand their pages to the browser command (job 2).</summary>
+    ''' <summary>The main menu's logo and links hand their pages to the browser command, and the logo changes its picture under the mouse (job 2).</summary>
     <Fact>
     Public Sub WebLinksOpenTheBrowserCommand()
+        ' the logo's pictures are read beside the program; under dotnet test that is the test's folder
+        Dim saved As String = AppPath
+        AppPath = AppDomain.CurrentDomain.BaseDirectory
         Dim opened As String() = OpenedInBrowser(3,
             Sub()
                 Using f As New frmMainMenu
-                    Raise(Ctl(Of Control)(f, "picWebLink"), "OnClick", EventArgs.Empty)
+                    For Each e As String In {"OnMouseHover", "OnMouseLeave", "OnClick"}
+                        Raise(Ctl(Of Control)(f, "picWebLink"), e, EventArgs.Empty)
+                    Next
                     For Each link As String In {"lblHistory", "lblManual"}
                         Raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
                     Next
                 End Using
             End Sub)
+        AppPath = saved
         Assert.Equal({"http://www.vendor.example", gstrUpdateSite & "verup/aldevoupdatehistory.html", "http://www.vendor.example/download/aldevo/manual/op_manual.html"}.OrderBy(Function(x) x),
                      opened.OrderBy(Function(x) x))
     End Sub

@@ -312,13 +312,14 @@ Public Class frmMainMenu
 
     Private Sub picWebLink_MouseHover(sender As System.Object, e As System.EventArgs) Handles picWebLink.MouseHover
 
-        picWebLink.Image = Image.FromFile(AppPath & "\logo_vendor2.gif")
+        ' libgdiplus opens the file itself, where MONO_IOMAP does not reach: the path is joined with the system's separator
+        picWebLink.Image = Image.FromFile(IO.Path.Combine(AppPath, "logo_vendor2.gif"))
 
     End Sub
 
     Private Sub picWebLink_MouseLeave(sender As System.Object, e As System.EventArgs) Handles picWebLink.MouseLeave
 
-        Me.picWebLink.Image = Image.FromFile(AppPath & "\logo_vendor1.gif")
+        Me.picWebLink.Image = Image.FromFile(IO.Path.Combine(AppPath, "logo_vendor1.gif"))
 
     End Sub
 
