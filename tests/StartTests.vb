@@ -68,21 +68,24 @@ Public Class StartTests
     End Sub
 
     ' A first exit saves no connection (""): the next start keeps the default one; a connection saved by the settings
-    ' screen is read and written back.
+    ' screen is read and written back, and so is the chosen user information (UserInfoID).
     <Fact>
-    Public Sub ClosingWritesTheSavedConnectionBack()
+    Public Sub ClosingWritesTheSavedSettingsBack()
         Dim con As String = Aldevo.mdlPublicDefinition.DBCON_STR.Replace("サーバー名", ".")
         Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", "")
         Aldevo.mdlPublicDefinition.gLoadReg()
         Assert.Equal(con, Aldevo.mdlPublicDefinition.gstrCon)
         Assert.Equal(con.Replace("Provider=SQLOLEDB;", ""), New Aldevo.clsDatabase().GetConnectionStrings())
         Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", con)
+        Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\PrtOpt\", "UserInfoID", 7)
         Aldevo.mdlPublicDefinition.gLoadReg()
         Using frm As New Aldevo.frmMainMenu
             GetType(Aldevo.frmMainMenu).GetMethod("RegWrite", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
         End Using
         Assert.Equal(con, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\Config\", "DBConStr", Nothing))
         Assert.Equal(Aldevo.mdlPublicDefinition.gstrUpdateSite, Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase, "UpdateSite", Nothing))
+        Assert.Equal("7", CStr(Registry.GetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\PrtOpt\", "UserInfoID", Nothing)))
+        Registry.SetValue(Aldevo.mdlPublicDefinition.gRegKeyBase & "\PrtOpt\", "UserInfoID", 0)
     End Sub
 
     ' 003 started twice on a machine with no settings (a registry of its own), 業務の終了 answered Yes each time: no

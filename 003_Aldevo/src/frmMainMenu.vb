@@ -380,7 +380,7 @@ Public Class frmMainMenu
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "Applicant", gPrtOption.blnApplicant)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "PrefForm", gPrtOption.blnPrefForm)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "PrefCD", gPrtOption.lngPrefCD)
-        Registry.SetValue(gRegKeyBase & "\PrtOpt\", "UserInfoID", gPrtOption.lngPrefCD)
+        Registry.SetValue(gRegKeyBase & "\PrtOpt\", "UserInfoID", gPrtOption.lngUserInfoID)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "ProxyApply", gPrtOption.blnProxyApply)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "ApplyAgent", gPrtOption.blnApplyAgent)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "NMOnlyPrt", gPrtOption.blnNMOnlyPrt)
