@@ -137,7 +137,7 @@ CREATE TABLE [TB_CompanyInfo] (
     [Address1Kana] nvarchar COLLATE RTRIM,
     [Address2] nvarchar COLLATE RTRIM,
     [Address2Kana] nvarchar COLLATE RTRIM,
-    [AfterLicenseHoldersCD] int,
+    [AfterLicenseHoldersCD] int DEFAULT 0,
     [ClosedFlg] bit,
     [CompanyNM] nvarchar COLLATE RTRIM,
     [CorporatePrivate] int,
@@ -1446,7 +1446,9 @@ INSERT INTO [MB_LicenseHolders] ([LicenseHoldersCD], [LicenseHoldersNM], [PrefNM
     (62, '北海道知事（十勝）', '北海道知事（十勝）'),
     (63, '北海道知事（釧路）', '北海道知事（釧路）'),
     (64, '北海道知事（根室）', '北海道知事（根室）');
+-- Row 0, no bureau, is what the customer and art. 50(2) screens select for a governor's licence.
 INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [RegionalBureauDirector]) VALUES
+    (0, '', ''),
     (1, '国土交通大臣', ''),
     (2, '北海道開発局', ''),
     (3, '東北地方整備局', ''),
