@@ -278,7 +278,6 @@ Public Class CustomerJobTests
                                                       ChooseRequired(f)
                                                       Click(f, "cmdSave")
                                                   End Sub)
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName) VALUES (13, 13101, '千代田区')"))
         Dim seen As New List(Of String)
         ' the zip lookup reads Address.mdb beside the program
         Dim mdb As String = Path.Combine(Application.StartupPath, "Address.mdb")
@@ -291,8 +290,11 @@ Public Class CustomerJobTests
                          "frmAddStaff", Sub(f)
                                             Ctl(Of TextBox)(f, "txtNM").Text = "建物 花子"
                                             Ctl(Of TextBox)(f, "txtZipCD").Text = "100-0001"
+                                            ' Tab: the zip box is left for the city box, which the lookup fills and leaves for the address
+                                            f.ActiveControl = Ctl(Of TextBox)(f, "txtCityCD")
                                             Invoke(f, "txtZipCD_LostFocus")
-                                            seen.Add(Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtAddress1").Text)
+                                            f.ActiveControl = Ctl(Of TextBox)(f, "txtAddress1")
+                                            seen.Add(Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtCityNMShow").Text & " " & Ctl(Of TextBox)(f, "txtAddress1").Text)
                                             Click(f, "cmdSaveClose")
                                         End Sub,
                          "frmCompanyInfo", Function(f)
@@ -305,7 +307,7 @@ Public Class CustomerJobTests
         Finally
             If copied Then File.Delete(mdb)
         End Try
-        Assert.Equal(New String() {"13101 千代田", ",建物 花子"}, seen.ToArray())
+        Assert.Equal(New String() {"13101 千代田区 千代田", ",建物 花子"}, seen.ToArray())
         Assert.Equal("100-0001", Value("TB_StaffMst", "NM", "建物 花子", "ZipCD"))
     End Sub
 
@@ -369,7 +371,6 @@ Public Class CustomerJobTests
         gConfigOption.strPathFormFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
         gstrFromFilePath = gConfigOption.strPathFormFile
         ' the resume's print reads the staff member's city (the staff screen asks for it)
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
         Assert.True(New clsCommonProc().Exec_SQL("UPDATE TB_StaffMst SET CityCD = 13101"))
         Dim seen As New List(Of String)
         Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
@@ -404,7 +405,6 @@ Public Class CustomerJobTests
     <Fact>
     Public Sub PickersFillTheStaffMemberSavedOnEdit()
         NewCustomer()
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
         Dim seen As String = ""
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
                      Sub(f) Click(f, "cmdEditStaffMast"),

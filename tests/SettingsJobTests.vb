@@ -120,7 +120,6 @@ Public Class SettingsJobTests
 
     <Fact>
     Public Sub RenewalListFindsCompaniesWhoseTermEndsInTheSearchedPeriod()
-        Sql("INSERT INTO TB_City (PrefCode, CityCode, PrefName1, CityName) VALUES (13, 13101, '東京都', '千代田区')")
         Sql("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, ExpirationDate, DelFlg, ClosedFlg, LicenseNumber1) VALUES (1, '更新不動産', '2021-06-10', 0, 0, 13)")
         Sql("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, ExpirationDate, DelFlg, ClosedFlg, LicenseNumber1) VALUES (2, '先の不動産', '2024-06-10', 0, 0, 13)")
         Sql("INSERT INTO TB_OfficeMst (BelongCompanyCD, OfficeCD, CentralOfficeFlg, CityCD, Address1) VALUES (1, 1, 1, 13101, '丸の内1-1')")
@@ -316,7 +315,6 @@ Public Class SettingsJobTests
                                              Click(g, "cmdSaveClose")
                                          End Sub))
         End Using
-        Sql("INSERT INTO TB_City (PrefCode, CityCode, CityName) VALUES (13, 13101, '千代田区')")
         Sql("INSERT INTO TB_UserStaff (UserStaffCD, UserStaffNM) VALUES (1, '担当 花子')")
         Using f As New frmAddCityCode
             Drive(Sub() f.ShowDialog(), DialogResult.Yes,

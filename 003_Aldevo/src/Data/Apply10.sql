@@ -1460,6 +1460,10 @@ INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [Regiona
     (9, '四国地方整備局', ''),
     (10, '沖縄総合事務局長', ''),
     (11, '九州地方整備局', '');
+-- The municipalities that Address.mdb's zip lookup gives (T_住所録.市区町村ID).
+INSERT INTO [TB_City] ([CityCode], [CityName], [PrefCode], [PrefName1]) VALUES
+    (13101, '千代田区', 13, '東京都'),
+    (13104, '新宿区', 13, '東京都');
 -- The staff in charge (UserStaffCD 0) that a customer gets before anyone signs in; the lists join on it.
 INSERT INTO [TB_UserStaff] ([UserStaffCD], [UserStaffNM]) VALUES (0, '未設定');
 INSERT INTO [TB_CorporateType] ([CorporateCD], [CorporateType], [ShortNM], [CorporateTypeKana]) VALUES
