@@ -402,6 +402,35 @@ Public Class CustomerJobTests
         Assert.Equal({"A14.xls", "1:宅建株式会社 入社"}, seen)
     End Sub
 
+    ''' <summary>並べ替え saves the new periods and shows the resume again in their date order (jobs 19-20).</summary>
+    <Fact>
+    Public Sub ResumeSortShowsThePeriodsInDateOrder()
+        NewCustomer()
+        Dim shown As String = ""
+        Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmbResume"),
+                     "frmAddResume", Sub(f As Form)
+                                         For Each period As String In {"令和 2", "平成 3", "平成 13"}
+                                             table(f).Rows.Add(table(f).NewRow())
+                                             Dim row As DataRow = table(f).Rows(table(f).Rows.Count - 1)
+                                             row("PeriodFromNengo") = period.Split(" "c)(0)
+                                             row("PeriodFromYear") = period.Split(" "c)(1)
+                                             row("PeriodFromMonth") = "4"
+                                             row("PeriodFromDay") = "1"
+                                         Next
+                                         Click(f, "cmdSort")
+                                     End Sub,
+                     "frmAddResume", Sub(f As Form)
+                                         shown = String.Join(",", table(f).Rows.Cast(Of DataRow)().Select(Function(r) r("PeriodFromNengo") & r("PeriodFromYear")))
+                                         f.Close()
+                                     End Sub,
+                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal("平成3,平成13,令和2", shown)
+    End Sub
+
     <Fact>
     Public Sub PickersFillTheStaffMemberSavedOnEdit()
         NewCustomer()

@@ -122,7 +122,7 @@ Public Class PrintJobTests
     Public Sub ResumePrintsTheStaffChosenInItsDialog()
         NewCompany()
         Insert("TB_City", "CityCode", 131032, "PrefName1", "東京都", "PrefName2", "港区")
-        Insert("TB_HISTORY", "StaffCD", 1, "PeriodFrom", New DateTime(1995, 4, 1), "JobDescription", "宅建株式会社 入社")
+        Insert("TB_HISTORY", "StaffCD", 1, "PeriodFromNengo", "平成", "PeriodFromYear", "7", "JobDescription", "宅建株式会社 入社")
         Dim doc = LicenceApplication(True, "A14")
         Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
         Assert.Contains("frmPrintResume", mSeen)

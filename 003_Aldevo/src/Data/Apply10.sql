@@ -261,10 +261,13 @@ CREATE TABLE [TB_Group] (
     [GroupCD] int,
     [SubscribeDate] datetime
 );
+-- PeriodFrom and PeriodTo are computed from the era, year, month and day that the resume screen saves (NULL where one
+-- is missing), as SQL Server computed columns.
 CREATE TABLE [TB_HISTORY] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [StaffCD] int,
-    [PeriodFrom] datetime,
+    [PeriodFrom] datetime GENERATED ALWAYS AS (datetime((CASE [PeriodFromNengo] WHEN '令和' THEN 2018 WHEN '平成' THEN 1988
+        WHEN '昭和' THEN 1925 WHEN '大正' THEN 1911 END + [PeriodFromYear]) || printf('-%02d-%02d', [PeriodFromMonth], [PeriodFromDay]), '+0 days')),
     [JobDescription] nvarchar COLLATE RTRIM,
     [PeriodFromDay] nvarchar COLLATE RTRIM,
     [PeriodFromMonth] nvarchar COLLATE RTRIM,
@@ -274,7 +277,8 @@ CREATE TABLE [TB_HISTORY] (
     [PeriodToMonth] nvarchar COLLATE RTRIM,
     [PeriodToNengo] nvarchar COLLATE RTRIM,
     [PeriodToYear] nvarchar COLLATE RTRIM,
-    [PeriodTo] datetime
+    [PeriodTo] datetime GENERATED ALWAYS AS (datetime((CASE [PeriodToNengo] WHEN '令和' THEN 2018 WHEN '平成' THEN 1988
+        WHEN '昭和' THEN 1925 WHEN '大正' THEN 1911 END + [PeriodToYear]) || printf('-%02d-%02d', [PeriodToMonth], [PeriodToDay]), '+0 days'))
 );
 CREATE TABLE [TB_JobNMMst] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
