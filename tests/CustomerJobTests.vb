@@ -152,6 +152,23 @@ Public Class CustomerJobTests
         Assert.Equal("True", Value("TB_StaffMst", "BelongCompanyCD", 1, "ApplicantFlag"))
     End Sub
 
+    ''' <summary>A customer an import left without the licence holder after a change is saved with a governor as its licence holder (jobs 6-7).</summary>
+    <Fact>
+    Public Sub ImportedCustomerIsSavedWithAGovernorAsLicenceHolder()
+        NewCatalog()
+        ' an import writes only the columns it brings
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, CorporatePrivate, CorporateTypePos, LicenseType, CurUnit) VALUES (1, '都庁不動産', 1, 1, 1, 0)"))
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f)
+                         ChooseRequired(f)
+                         Ctl(Of ComboBox)(f, "mcmbLicenseeCode").SelectedIndex = 13
+                         Ctl(Of TextBox)(f, "txtLicenseNumber2").Text = "1"
+                         Ctl(Of TextBox)(f, "txtLicenseNumber3").Text = "123456"
+                         Click(f, "cmdSave")
+                     End Sub)
+        Assert.Equal({"13", "0", "0"}, {"LicenseHoldersCD", "RegionalBureauCD", "AfterLicenseHoldersCD"}.Select(Function(c) Value("TB_CompanyInfo", "CompanyCD", 1, c)))
+    End Sub
+
     Private Shared ReadOnly Records As String(,) = {
         {"mrowAddTradePerformance", "SaleLandNumber", "3", "TB_Trade_Info"},
         {"mrowAddAgentPerformance", "BuildNumberTrade", "2", "TB_MediationInfo"},
@@ -293,7 +310,6 @@ Public Class CustomerJobTests
                                                       ChooseRequired(f)
                                                       Click(f, "cmdSave")
                                                   End Sub)
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName) VALUES (13, 13101, '千代田区')"))
         Dim seen As New List(Of String)
         ' the zip lookup reads Address.mdb beside the program
         Dim mdb As String = Path.Combine(Application.StartupPath, "Address.mdb")
@@ -306,8 +322,11 @@ Public Class CustomerJobTests
                          "frmAddStaff", Sub(f)
                                             Ctl(Of TextBox)(f, "txtNM").Text = "建物 花子"
                                             Ctl(Of TextBox)(f, "txtZipCD").Text = "100-0001"
+                                            ' Tab: the zip box is left for the city box, which the lookup fills and leaves for the address
+                                            f.ActiveControl = Ctl(Of TextBox)(f, "txtCityCD")
                                             Invoke(f, "txtZipCD_LostFocus")
-                                            seen.Add(Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtAddress1").Text)
+                                            f.ActiveControl = Ctl(Of TextBox)(f, "txtAddress1")
+                                            seen.Add(Ctl(Of TextBox)(f, "txtCityCD").Text & " " & Ctl(Of TextBox)(f, "txtCityNMShow").Text & " " & Ctl(Of TextBox)(f, "txtAddress1").Text)
                                             Click(f, "cmdSaveClose")
                                         End Sub,
                          "frmCompanyInfo", Function(f)
@@ -320,7 +339,7 @@ Public Class CustomerJobTests
         Finally
             If copied Then File.Delete(mdb)
         End Try
-        Assert.Equal(New String() {"13101 千代田", ",建物 花子"}, seen.ToArray())
+        Assert.Equal(New String() {"13101 千代田区 千代田", ",建物 花子"}, seen.ToArray())
         Assert.Equal("100-0001", Value("TB_StaffMst", "NM", "建物 花子", "ZipCD"))
     End Sub
 
@@ -384,7 +403,6 @@ Public Class CustomerJobTests
         gConfigOption.strPathFormFile = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
         gstrFromFilePath = gConfigOption.strPathFormFile
         ' the resume's print reads the staff member's city (the staff screen asks for it)
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
         Assert.True(New clsCommonProc().Exec_SQL("UPDATE TB_StaffMst SET CityCD = 13101, Birthday = '1985-09-12'"))
         Dim seen As New List(Of String)
         Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
@@ -417,10 +435,38 @@ Public Class CustomerJobTests
         Assert.Equal({"A14.xls", "1:宅建株式会社 入社", "昭和 60年9月12日"}, seen)
     End Sub
 
+    ''' <summary>並べ替え saves the new periods and shows the resume again in their date order (jobs 19-20).</summary>
+    <Fact>
+    Public Sub ResumeSortShowsThePeriodsInDateOrder()
+        NewCustomer()
+        Dim shown As String = ""
+        Dim table As Func(Of Form, DataTable) = Function(f) CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "mrowAddResume").DataSource, DataTable)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdEditStaffMast"),
+                     "frmAddStaff", Sub(f) Click(f, "cmbResume"),
+                     "frmAddResume", Sub(f As Form)
+                                         For Each period As String In {"令和 2", "平成 3", "平成 13"}
+                                             table(f).Rows.Add(table(f).NewRow())
+                                             Dim row As DataRow = table(f).Rows(table(f).Rows.Count - 1)
+                                             row("PeriodFromNengo") = period.Split(" "c)(0)
+                                             row("PeriodFromYear") = period.Split(" "c)(1)
+                                             row("PeriodFromMonth") = "4"
+                                             row("PeriodFromDay") = "1"
+                                         Next
+                                         Click(f, "cmdSort")
+                                     End Sub,
+                     "frmAddResume", Sub(f As Form)
+                                         shown = String.Join(",", table(f).Rows.Cast(Of DataRow)().Select(Function(r) r("PeriodFromNengo") & r("PeriodFromYear")))
+                                         f.Close()
+                                     End Sub,
+                     "frmAddStaff", Sub(f) Click(f, "cmbClose"),
+                     "frmCompanyInfo", Sub(f) f.Close())
+        Assert.Equal("平成3,平成13,令和2", shown)
+    End Sub
+
     <Fact>
     Public Sub PickersFillTheStaffMemberSavedOnEdit()
         NewCustomer()
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_City (PrefCode, CityCode, CityName, PrefName1) VALUES (13, 13101, '千代田区', '東京都')"))
         Dim seen As String = ""
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
                      Sub(f) Click(f, "cmdEditStaffMast"),
@@ -568,18 +614,24 @@ Public Class CustomerJobTests
         Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
     End Sub
 
-    ''' <summary>The main menu's logo and links hand their pages to the browser command (job 2).</summary>
+    ''' <summary>The main menu's logo and links hand their pages to the browser command, and the logo changes its picture under the mouse (job 2).</summary>
     <Fact>
     Public Sub WebLinksOpenTheBrowserCommand()
+        ' the logo's pictures are read beside the program; under dotnet test that is the test's folder
+        Dim saved As String = AppPath
+        AppPath = AppDomain.CurrentDomain.BaseDirectory
         Dim opened As String() = OpenedInBrowser(3,
             Sub()
                 Using f As New frmMainMenu
-                    Raise(Ctl(Of Control)(f, "picWebLink"), "OnClick", EventArgs.Empty)
+                    For Each e As String In {"OnMouseHover", "OnMouseLeave", "OnClick"}
+                        Raise(Ctl(Of Control)(f, "picWebLink"), e, EventArgs.Empty)
+                    Next
                     For Each link As String In {"lblHistory", "lblManual"}
                         Raise(Ctl(Of LinkLabel)(f, link), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Ctl(Of LinkLabel)(f, link).Links(0)))
                     Next
                 End Using
             End Sub)
+        AppPath = saved
         Assert.Equal({"http://www.vendor.example", gstrUpdateSite & "verup/aldevoupdatehistory.html", "http://www.vendor.example/download/aldevo/manual/op_manual.html"}.OrderBy(Function(x) x),
                      opened.OrderBy(Function(x) x))
     End Sub

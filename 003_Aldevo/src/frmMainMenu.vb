@@ -323,13 +323,14 @@ Public Class frmMainMenu
 
     Private Sub picWebLink_MouseHover(sender As System.Object, e As System.EventArgs) Handles picWebLink.MouseHover
 
-        picWebLink.Image = Image.FromFile(AppPath & "\logo_vendor2.gif")
+        ' libgdiplus opens the file itself, where MONO_IOMAP does not reach: the path is joined with the system's separator
+        picWebLink.Image = Image.FromFile(IO.Path.Combine(AppPath, "logo_vendor2.gif"))
 
     End Sub
 
     Private Sub picWebLink_MouseLeave(sender As System.Object, e As System.EventArgs) Handles picWebLink.MouseLeave
 
-        Me.picWebLink.Image = Image.FromFile(AppPath & "\logo_vendor1.gif")
+        Me.picWebLink.Image = Image.FromFile(IO.Path.Combine(AppPath, "logo_vendor1.gif"))
 
     End Sub
 
@@ -390,7 +391,7 @@ Public Class frmMainMenu
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "Applicant", gPrtOption.blnApplicant)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "PrefForm", gPrtOption.blnPrefForm)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "PrefCD", gPrtOption.lngPrefCD)
-        Registry.SetValue(gRegKeyBase & "\PrtOpt\", "UserInfoID", gPrtOption.lngPrefCD)
+        Registry.SetValue(gRegKeyBase & "\PrtOpt\", "UserInfoID", gPrtOption.lngUserInfoID)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "ProxyApply", gPrtOption.blnProxyApply)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "ApplyAgent", gPrtOption.blnApplyAgent)
         Registry.SetValue(gRegKeyBase & "\PrtOpt\", "NMOnlyPrt", gPrtOption.blnNMOnlyPrt)

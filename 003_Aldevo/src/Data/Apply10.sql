@@ -137,7 +137,7 @@ CREATE TABLE [TB_CompanyInfo] (
     [Address1Kana] nvarchar COLLATE RTRIM,
     [Address2] nvarchar COLLATE RTRIM,
     [Address2Kana] nvarchar COLLATE RTRIM,
-    [AfterLicenseHoldersCD] int,
+    [AfterLicenseHoldersCD] int DEFAULT 0,
     [ClosedFlg] bit,
     [CompanyNM] nvarchar COLLATE RTRIM,
     [CorporatePrivate] int,
@@ -261,10 +261,13 @@ CREATE TABLE [TB_Group] (
     [GroupCD] int,
     [SubscribeDate] datetime
 );
+-- PeriodFrom and PeriodTo are computed from the era, year, month and day that the resume screen saves (NULL where one
+-- is missing), as SQL Server computed columns.
 CREATE TABLE [TB_HISTORY] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [StaffCD] int,
-    [PeriodFrom] datetime,
+    [PeriodFrom] datetime GENERATED ALWAYS AS (datetime((CASE [PeriodFromNengo] WHEN '令和' THEN 2018 WHEN '平成' THEN 1988
+        WHEN '昭和' THEN 1925 WHEN '大正' THEN 1911 END + [PeriodFromYear]) || printf('-%02d-%02d', [PeriodFromMonth], [PeriodFromDay]), '+0 days')),
     [JobDescription] nvarchar COLLATE RTRIM,
     [PeriodFromDay] nvarchar COLLATE RTRIM,
     [PeriodFromMonth] nvarchar COLLATE RTRIM,
@@ -274,7 +277,8 @@ CREATE TABLE [TB_HISTORY] (
     [PeriodToMonth] nvarchar COLLATE RTRIM,
     [PeriodToNengo] nvarchar COLLATE RTRIM,
     [PeriodToYear] nvarchar COLLATE RTRIM,
-    [PeriodTo] datetime
+    [PeriodTo] datetime GENERATED ALWAYS AS (datetime((CASE [PeriodToNengo] WHEN '令和' THEN 2018 WHEN '平成' THEN 1988
+        WHEN '昭和' THEN 1925 WHEN '大正' THEN 1911 END + [PeriodToYear]) || printf('-%02d-%02d', [PeriodToMonth], [PeriodToDay]), '+0 days'))
 );
 CREATE TABLE [TB_JobNMMst] (
     [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
@@ -1446,7 +1450,9 @@ INSERT INTO [MB_LicenseHolders] ([LicenseHoldersCD], [LicenseHoldersNM], [PrefNM
     (62, '北海道知事（十勝）', '北海道知事（十勝）'),
     (63, '北海道知事（釧路）', '北海道知事（釧路）'),
     (64, '北海道知事（根室）', '北海道知事（根室）');
+-- Row 0, no bureau, is what the customer and art. 50(2) screens select for a governor's licence.
 INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [RegionalBureauDirector]) VALUES
+    (0, '', ''),
     (1, '国土交通大臣', ''),
     (2, '北海道開発局', ''),
     (3, '東北地方整備局', ''),
@@ -1458,6 +1464,10 @@ INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [Regiona
     (9, '四国地方整備局', ''),
     (10, '沖縄総合事務局長', ''),
     (11, '九州地方整備局', '');
+-- The municipalities that Address.mdb's zip lookup gives (T_住所録.市区町村ID).
+INSERT INTO [TB_City] ([CityCode], [CityName], [PrefCode], [PrefName1]) VALUES
+    (13101, '千代田区', 13, '東京都'),
+    (13104, '新宿区', 13, '東京都');
 -- The staff in charge (UserStaffCD 0) that a customer gets before anyone signs in; the lists join on it.
 INSERT INTO [TB_UserStaff] ([UserStaffCD], [UserStaffNM]) VALUES (0, '未設定');
 -- The city code 0 that an office or staff member without a city has (the prints look its names up).
