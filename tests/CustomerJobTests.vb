@@ -152,18 +152,16 @@ Public Class CustomerJobTests
         Assert.Equal("True", Value("TB_StaffMst", "BelongCompanyCD", 1, "ApplicantFlag"))
     End Sub
 
-    ''' <summary>A customer an import left without the licence holder after a change is saved with a governor as its licence holder (jobs 6-7).</summary>
+    ''' <summary>A customer as an import leaves it opens and, its licence numbers 2 and 3 left empty, is saved with a governor as its licence holder (jobs 6-7).</summary>
     <Fact>
     Public Sub ImportedCustomerIsSavedWithAGovernorAsLicenceHolder()
         NewCatalog()
         ' an import writes only the columns it brings
-        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, TRN, CorporatePrivate, CorporateTypePos, LicenseType, CurUnit) VALUES (1, '都庁不動産', 1, 1, 1, 0)"))
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_CompanyInfo (CompanyCD, CorporatePrivate) VALUES (1, 1)"))
         OpenCustomer(clsCommon.enmBtnEvent._Edit,
                      Sub(f)
                          ChooseRequired(f)
                          Ctl(Of ComboBox)(f, "mcmbLicenseeCode").SelectedIndex = 13
-                         Ctl(Of TextBox)(f, "txtLicenseNumber2").Text = "1"
-                         Ctl(Of TextBox)(f, "txtLicenseNumber3").Text = "123456"
                          Click(f, "cmdSave")
                      End Sub)
         Assert.Equal({"13", "0", "0"}, {"LicenseHoldersCD", "RegionalBureauCD", "AfterLicenseHoldersCD"}.Select(Function(c) Value("TB_CompanyInfo", "CompanyCD", 1, c)))

@@ -132,6 +132,14 @@ Partial Public Class frmCompanyInfo
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' Mono validates every box before the form closes, where .NET validates only the one being
+    ''' left: an empty licence number box, bound to an int column, would refuse the close after a save.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate()
+    End Function
+
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
