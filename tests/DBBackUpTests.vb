@@ -110,8 +110,8 @@ Public Class DBBackUpTests
             Assert.All(Tables, Sub(t) Assert.Equal(0, New FileInfo(Path.Combine(dir, t & "_err.log")).Length))
             Dim csv As String() = File.ReadAllLines(Path.Combine(dir, "TB_CompanyInfo.csv"), Text.Encoding.GetEncoding(932))
             Assert.Equal(2, csv.Length)
-            Assert.StartsWith("1,1,,,,,,0,,0,0,,,,,0,,株式会社東京建物,,,,,,2020-04-01 00:00:00.000,,,,,,10000000.0000,", csv(0))
-            Assert.StartsWith("2,2,,,,,,0,,1,0,,,,,0,," & vbNullChar & ",,,,,,,", csv(1))
+            Assert.StartsWith("1,1,,,,,,0,,0,0,,,,,0,,株式会社東京建物,,0,0,,,2020-04-01 00:00:00.000,,,,,,10000000.0000,", csv(0))
+            Assert.StartsWith("2,2,,,,,,0,,1,0,,,,,0,," & vbNullChar & ",,0,0,,,,", csv(1))
         Next
         Assert.Equal(Tables.Last() & " Exported", GetValue(AldevoKey, "ExportResult"))
     End Sub
