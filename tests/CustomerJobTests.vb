@@ -226,13 +226,13 @@ Public Class CustomerJobTests
                      Sub(f)
                          Dim g = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "MrowBusinessHistory")
                          ' a click on the first date cell, below the 21-pixel column header, opens the calendar
-                         g.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 26, 0)})
+                         Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 26, 0))
                          ' the picked date stands in the cell's editor as the cell shows it, and is kept when the user moves on
                          seen.Add(g.Controls(0).Text)
                          g.EndEdit()
                          seen.Add(g.Rows(0).Cells("txtDate1").Value)
                          ' the calendar opens again on the date the cell holds
-                         g.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 5, 26, 0)})
+                         Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 26, 0))
                          f.Close()
                      End Sub,
                      "frmDateBuilder", Sub(f)

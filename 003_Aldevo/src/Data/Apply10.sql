@@ -1464,14 +1464,14 @@ INSERT INTO [T_RegionalBureau] ([RegionalBureauCD], [RegionalBureauNM], [Regiona
     (9, '四国地方整備局', ''),
     (10, '沖縄総合事務局長', ''),
     (11, '九州地方整備局', '');
--- The municipalities that Address.mdb's zip lookup gives (T_住所録.市区町村ID).
+-- The municipalities that Address.mdb's zip lookup gives (T_住所録.市区町村ID), and the city code 0 that an office or
+-- staff member without a city has (the prints look its names up).
 INSERT INTO [TB_City] ([CityCode], [CityName], [PrefCode], [PrefName1]) VALUES
     (13101, '千代田区', 13, '東京都'),
-    (13104, '新宿区', 13, '東京都');
+    (13104, '新宿区', 13, '東京都'),
+    (0, NULL, NULL, NULL);
 -- The staff in charge (UserStaffCD 0) that a customer gets before anyone signs in; the lists join on it.
 INSERT INTO [TB_UserStaff] ([UserStaffCD], [UserStaffNM]) VALUES (0, '未設定');
--- The city code 0 that an office or staff member without a city has (the prints look its names up).
-INSERT INTO [TB_City] ([CityCode], [PrefName1]) VALUES (0, NULL);
 INSERT INTO [TB_CorporateType] ([CorporateCD], [CorporateType], [ShortNM], [CorporateTypeKana]) VALUES
     (1, '株式会社', '（株）', 'カブシキガイシャ'),
     (2, '有限会社', '（有）', 'ユウゲンガイシャ'),
