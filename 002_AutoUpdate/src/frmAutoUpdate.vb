@@ -319,6 +319,7 @@ UpdateFinished:
             Shell(IO.Path.Combine(AppPath, AppEXE) & " " & Chr(34) & "auto" & Chr(34), 1)
 
         Catch ex As IO.FileNotFoundException
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "自動更新エラー")
 
         Finally
             Closeme = True
@@ -379,6 +380,7 @@ UpdateFinished:
 
                 Dim MdbCon As New AccessMdb
                 MdbCon.Connect(String.Empty, -1, Defaults.gstrApply10Update0MDB)
+                Try
 
                 Dim DbT As DataTable = MdbCon.ExecuteSql("SELECT * FROM M_Update WHERE ID > 0 ORDER BY ID", -1)
 
@@ -543,8 +545,10 @@ UpdateFinished:
 
                 End If
 
+                Finally
                 'MDB Disconnect処理を行う
                 MdbCon.Disconnect()
+                End Try
 
             End If
 
@@ -562,6 +566,8 @@ UpdateFinished:
                 objCon.Close()
                 objCon.Dispose()
             End If
+            objCon_SQL.Close()
+            objCon_SQL.Dispose()
 
         End Try
     End Sub
