@@ -30,7 +30,7 @@ Public Module SqlParameterExtension
             ' Only explicit DBNull values are replaced; a parameter whose Value is Nothing passes
             ' through unchanged.
             If IsDBNull(param.Value) Then
-                If objDefaultValue = Nothing Then
+                If objDefaultValue Is Nothing Then
                     Select Case (param.SqlDbType)
                         Case SqlDbType.BigInt
                             param.Value = 0
