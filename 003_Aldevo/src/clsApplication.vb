@@ -263,7 +263,7 @@ Public Class clsApplication
         Dim sqlString As String = String.Empty
         Dim DtsGetData As New DataSet
         oleConn.ConnectionString = gstrCon
-        sqlString = "SELECT * FROM TB_OfficeMst WHERE BelongCompanyCD='" & lngID & "' ORDER BY 'CentralOfficeFlg', 'Seq' DESC , 'ID'"
+        sqlString = "SELECT * FROM TB_OfficeMst WHERE BelongCompanyCD='" & lngID & "' ORDER BY CentralOfficeFlg DESC, Seq DESC , ID"
 
         oleAdapter.SelectCommand = New OleDbCommand(sqlString, oleConn)
         DtsGetData.Clear()
@@ -652,7 +652,7 @@ Public Class clsApplication
         Dim sqlString As String = String.Empty
         Dim DtsGetData As New DataSet
         oleConn.ConnectionString = gstrCon
-        sqlString = "SELECT * FROM TB_MediationInfo WHERE BelongCompanyCD='" & lngID & "' ORDER BY 'Order','PeriodYear1'"
+        sqlString = "SELECT * FROM TB_MediationInfo WHERE BelongCompanyCD='" & lngID & "' ORDER BY [Order],PeriodYear1"
 
         oleAdapter.SelectCommand = New OleDbCommand(sqlString, oleConn)
         DtsGetData.Clear()
@@ -672,7 +672,7 @@ Public Class clsApplication
         Dim DtsGetData As New DataSet
         oleConn.ConnectionString = gstrCon
         sqlString = "SELECT * FROM TB_Trade_Info" _
-                & " WHERE BelongCompanyCD='" & lngID & "' ORDER BY 'Order','PeriodYear1'"
+                & " WHERE BelongCompanyCD='" & lngID & "' ORDER BY [Order],PeriodYear1"
 
         oleAdapter.SelectCommand = New OleDbCommand(sqlString, oleConn)
         DtsGetData.Clear()
@@ -692,7 +692,7 @@ Public Class clsApplication
         Dim DtsGetData As New DataSet
         oleConn.ConnectionString = gstrCon
         sqlString = "SELECT * FROM TB_STOCKHOLDER" _
-                    & " WHERE BelongCompanyCD='" & lngID & "' ORDER BY 'Sort'"
+                    & " WHERE BelongCompanyCD='" & lngID & "' ORDER BY Sort"
 
         oleAdapter.SelectCommand = New OleDbCommand(sqlString, oleConn)
         DtsGetData.Clear()
@@ -710,7 +710,7 @@ Public Class clsApplication
         Dim DtsGetData As New DataSet
         oleConn.ConnectionString = gstrCon
         sqlString = "SELECT * FROM TB_STOCKHOLDER" _
-                    & " WHERE Proportion >= 5 AND BelongCompanyCD='" & lngID & "' ORDER BY 'Sort'"
+                    & " WHERE Proportion >= 5 AND BelongCompanyCD='" & lngID & "' ORDER BY Sort"
 
         oleAdapter.SelectCommand = New OleDbCommand(sqlString, oleConn)
         DtsGetData.Clear()
@@ -731,7 +731,7 @@ Public Class clsApplication
         ' Because of the LEFT JOIN, a staff member with no TB_History rows still returns one row
         ' whose history columns are DBNull. Count is therefore at least 1 whenever the staff
         ' member exists. With history present, the staff columns repeat on every history row.
-        sqlString = "SELECT * FROM TB_StaffMst LEFT JOIN TB_History ON TB_StaffMst.StaffCD=TB_History.StaffCD WHERE TB_StaffMst.StaffCD ='" & lngID & "' ORDER BY 'PeriodFrom'"
+        sqlString = "SELECT * FROM TB_StaffMst LEFT JOIN TB_History ON TB_StaffMst.StaffCD=TB_History.StaffCD WHERE TB_StaffMst.StaffCD ='" & lngID & "' ORDER BY TB_History.PeriodFrom"
 
         oleAdapter.SelectCommand = New OleDbCommand(sqlString, oleConn)
         DtsGetData.Clear()
