@@ -177,7 +177,7 @@ Partial Public Class clsPrintDocment
                 '---------------------------
                 '会社名を個店名に変更 20200227add
                 '会社名の配置位置追加 20220422
-                If Nz(dvCompanyData.Item(0)("CorporatePrivate"), "") = 1 Then
+                If Nz(dvCompanyData.Item(0)("CorporatePrivate"), 0) = 1 Then
                     ' For CorporatePrivate = 1, DBNull CorporateType becomes 0 and DBNull
                     ' CorporateTypePos becomes 1 before the call.
                     XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvCompanyData.Item(0)("TRN"), Nothing), Nz(dvCompanyData.Item(0)("CorporateType"), 0), Nz(dvCompanyData.Item(0)("CorporateTypePos"), 1), 1)
@@ -260,8 +260,8 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**地方整備局長").Value = "地方整備局長"
 
                             'XXXXXXXXXXXXXXXXXXXXXXXXXXXXXX殿
-                            XlsReport1.Cell("C14").Drawing.AddLine(ShapeType.Line, 2.0, 2.5, 27.0, 2.5)
-                            XlsReport1.Cell("C14").Drawing.AddLine(ShapeType.Line, 2.0, 3.5, 27.0, 3.5)
+                            XlsReport1.Cell("C14").Drawing.AddLine(ShapeType.Line, 0.0, 2.5, 27.0, 2.5)
+                            XlsReport1.Cell("C14").Drawing.AddLine(ShapeType.Line, 0.0, 3.5, 27.0, 3.5)
                             XlsReport1.Cell("C15").Drawing.AddLine(ShapeType.Line, 0.0, 2.5, 30.0, 2.5)
                             XlsReport1.Cell("C15").Drawing.AddLine(ShapeType.Line, 0.0, 3.5, 30.0, 3.5)
                         End If
@@ -269,7 +269,7 @@ Partial Public Class clsPrintDocment
                         '---------------------------
                         '3.商号又は名称
                         '---------------------------
-                        If Nz(dvCompanyData.Item(0)("CorporatePrivate"), "") = 1 Then
+                        If Nz(dvCompanyData.Item(0)("CorporatePrivate"), 0) = 1 Then
                             XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvCompanyData.Item(0)("TRN"), Nothing), Nz(dvCompanyData.Item(0)("CorporateType"), 0), Nz(dvCompanyData.Item(0)("CorporateTypePos"), 1), 1)
                         Else
                             XlsReport1.Cell("**商号又は名称").Value = Nz(dvCompanyData.Item(0)("TRN"), "")
