@@ -157,7 +157,7 @@ Partial Public Class clsPrintDocment
 
                     ' Only CorporatePrivate = 1 passes the name through TrnEditAldevo with its
                     ' corporate type and position. Any other value prints TRN as stored.
-                    If Nz(dtvCompany(0).Item("CorporatePrivate"), "") = 1 Then
+                    If Nz(dtvCompany(0).Item("CorporatePrivate"), 0) = 1 Then
                         .Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dtvCompany(0).Item("TRN"), Nothing),
                                                                    Nz(dtvCompany(0).Item("CorporateType"), 0),
                                                                    Nz(dtvCompany(0).Item("CorporateTypePos"), 1),
@@ -242,7 +242,7 @@ Partial Public Class clsPrintDocment
                                 .Cell("C12").Drawing.AddLine(ShapeType.Line, 0, 3.5, 30, 3.5) ''' 3.5mm下から描画
                             End If
 
-                            If Nz(dtvCompany(0).Item("CorporatePrivate"), "") = 1 Then
+                            If Nz(dtvCompany(0).Item("CorporatePrivate"), 0) = 1 Then
                                 .Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dtvCompany(0).Item("TRN"), Nothing),
                                                                        Nz(dtvCompany(0).Item("CorporateType"), 0),
                                                                        Nz(dtvCompany(0).Item("CorporateTypePos"), 1),
