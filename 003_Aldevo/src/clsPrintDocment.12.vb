@@ -266,7 +266,7 @@ Partial Public Class clsPrintDocment
 
                         ' Only the last character is treated as the suffix and removed from the
                         ' printed name.
-                        If Not dvCityCD(0).Item("PrefName2") = "" Then
+                        If Not Nz(dvCityCD(0).Item("PrefName2"), "") = "" Then
                             XadrStr3 = Strings.Right(dvCityCD(0).Item("PrefName2"), 1)
                             XadrStr4 = dvCityCD(0).Item("PrefName2").Length
                             XadrStr = dvCityCD(0).Item("PrefName2").Substring(0, XadrStr4 - 1)
@@ -315,7 +315,7 @@ Partial Public Class clsPrintDocment
                             End Select
                         End If
 
-                        If Not dvCityCD(0).Item("PrefName3") = "" Then
+                        If Not Nz(dvCityCD(0).Item("PrefName3"), "") = "" Then
                             XadrStr4 = Strings.Right(dvCityCD(0).Item("PrefName3"), 1)
                             XadrStr2 = dvCityCD(0).Item("PrefName3").Length
                             XadrStr = dvCityCD(0).Item("PrefName3").Substring(0, XadrStr2 - 1)

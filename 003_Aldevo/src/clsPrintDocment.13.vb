@@ -305,7 +305,7 @@ Partial Public Class clsPrintDocment
 
                         ' Same pattern in column Y with offsets 5.5, 9 and 12.5. "区" can appear
                         ' here and also in the third part, each circled in its own column.
-                        If Not dtCityCD(0)("PrefName2") = "" Then
+                        If Not Nz(dtCityCD(0)("PrefName2"), "") = "" Then
 
                             strPref2Right = Right(dtCityCD(0)("PrefName2"), 1)
                             strPref2Length = dtCityCD(0)("PrefName2").Length
@@ -355,7 +355,7 @@ Partial Public Class clsPrintDocment
                         End If
 
                         ' Same pattern in column AG for the third part of the address.
-                        If Not dtCityCD(0)("PrefName3") = "" Then
+                        If Not Nz(dtCityCD(0)("PrefName3"), "") = "" Then
 
                             strPref3Right = Right(dtCityCD(0)("PrefName3"), 1)
                             strPref3Length = dtCityCD(0)("PrefName3").Length
