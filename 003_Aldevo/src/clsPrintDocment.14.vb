@@ -81,7 +81,7 @@ Partial Public Class clsPrintDocment
 
                         End If
 
-                        If Nz(dvData(0)("CorporatePrivate"), "") = 1 Then
+                        If Nz(dvData(0)("CorporatePrivate"), 0) = 1 Then
                             XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvData(0)("TRN"), Nothing), Nz(dvData(0)("CorporateType"), 0), Nz(dvData(0)("CorporateTypePos"), 1), 1)
                         Else
                             XlsReport1.Cell("**商号又は名称").Value = Nz(dvData(0)("TRN"), "")
@@ -261,7 +261,7 @@ Partial Public Class clsPrintDocment
                 End If
 
 
-                If Nz(dvData(0)("CorporatePrivate"), "") = 1 Then
+                If Nz(dvData(0)("CorporatePrivate"), 0) = 1 Then
                     XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvData(0)("TRN"), Nothing), Nz(dvData(0)("CorporateType"), 0), Nz(dvData(0)("CorporateTypePos"), 1), 1)
                 Else
                     XlsReport1.Cell("**商号又は名称").Value = Nz(dvData(0)("TRN"), "")
