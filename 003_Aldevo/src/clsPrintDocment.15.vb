@@ -103,7 +103,7 @@ Partial Public Class clsPrintDocment
 
                         End If
 
-                        If Nz(dvCompany(0)("CorporatePrivate"), "") = 1 Then
+                        If Nz(dvCompany(0)("CorporatePrivate"), 0) = 1 Then
                             XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvCompany(0)("TRN"), Nothing), Nz(dvCompany(0)("CorporateType"), 0), Nz(dvCompany(0)("CorporateTypePos"), 1), 1)
                         Else
                             XlsReport1.Cell("**商号又は名称").Value = Nz(dvCompany(0)("TRN"), "")
@@ -283,7 +283,7 @@ Partial Public Class clsPrintDocment
 
                 End If
 
-                If Nz(dvCompany(0)("CorporatePrivate"), "") = 1 Then
+                If Nz(dvCompany(0)("CorporatePrivate"), 0) = 1 Then
                     XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvCompany(0)("TRN"), Nothing), Nz(dvCompany(0)("CorporateType"), 0), Nz(dvCompany(0)("CorporateTypePos"), 1), 1)
                 Else
                     XlsReport1.Cell("**商号又は名称").Value = Nz(dvCompany(0)("TRN"), "")
