@@ -114,6 +114,7 @@ Partial Public Class clsPrintDocment
                         Me.XlsReport1.Cell("**職名").Value = Nz(dvJobSeekers(0)("JobTitle"), "") & vbCrLf & Nz(dvJobSeekers(0)("JobTitle2"), "")
                     End If
 
+                    strRegistNumber1 = String.Empty
                     If Not IsDBNull(dvJobSeekers(0)("RegistNumber1")) Then
                         ' The license holder name is looked up only for RegistNumber1 values up to
                         ' 65. Otherwise the cell is not written.
