@@ -28,6 +28,7 @@ Partial Public Class clsPrintDocment
         Dim dtsTBDoc As New DataSet
         Dim dtsFMDoc As New DataSet
         Dim dtvFortune As DataView
+        Dim blnReportOpen As Boolean = False
 
         Try
             Dim arrSection As New ArrayList
@@ -61,6 +62,7 @@ Partial Public Class clsPrintDocment
             XlsReport1.Report.Start()
             XlsReport1.Report.File()
             XlsReport1.Page.Start("Sheet1", CStr(1))
+            blnReportOpen = True
 
             '詳細情報の取得
             Using clsAP = New clsApplication
@@ -99,7 +101,7 @@ Partial Public Class clsPrintDocment
                 '符号印刷判定項目
                 If dtvFortune.Count > 0 Then
                     '資産項目
-                    Dim intA1 As Integer = CInt(dtvFortune.Item(0).Item("CashDepositPrice"))
+                    Dim intA1 As Long = CLng(dtvFortune.Item(0).Item("CashDepositPrice"))
                     ' A zero amount is blanked explicitly because "#,###" renders zero as an empty
                     ' string, which would print a bare "円". Nonzero amounts get thousands
                     ' separators, for example 1234567 becomes "1,234,567円", and a negative amount
@@ -118,7 +120,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_現金摘要2").Value = strA1.Substring(15)
                         End If
                     End If
-                    Dim intB1 As Integer = CInt(dtvFortune.Item(0).Item("SecuritiesPrice"))
+                    Dim intB1 As Long = CLng(dtvFortune.Item(0).Item("SecuritiesPrice"))
                     If intB1 <> 0 Then
                         XlsReport1.Cell("**資産_証券").Value = Format(Val(intB1), "#,###") & "円"
                     Else
@@ -133,7 +135,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_証券摘要2").Value = strB1.Substring(15)
                         End If
                     End If
-                    Dim intC1 As Integer = CInt(dtvFortune.Item(0).Item("AccountsReceivablePrice"))
+                    Dim intC1 As Long = CLng(dtvFortune.Item(0).Item("AccountsReceivablePrice"))
                     If intC1 <> 0 Then
                         XlsReport1.Cell("**資産_未収入金").Value = Format(Val(intC1), "#,###") & "円"
                     Else
@@ -148,7 +150,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_未収入金摘要2").Value = strC1.Substring(15)
                         End If
                     End If
-                    Dim intD1 As Integer = CInt(dtvFortune.Item(0).Item("LandPrice"))
+                    Dim intD1 As Long = CLng(dtvFortune.Item(0).Item("LandPrice"))
                     If intD1 <> 0 Then
                         XlsReport1.Cell("**資産_土地").Value = Format(Val(intD1), "#,###") & "円"
                     Else
@@ -163,7 +165,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_土地摘要2").Value = strD1.Substring(15)
                         End If
                     End If
-                    Dim intE1 As Integer = CInt(dtvFortune.Item(0).Item("BuildingPrice"))
+                    Dim intE1 As Long = CLng(dtvFortune.Item(0).Item("BuildingPrice"))
                     If intE1 <> 0 Then
                         XlsReport1.Cell("**資産_建物").Value = Format(Val(intE1), "#,###") & "円"
                     Else
@@ -178,7 +180,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_建物摘要2").Value = strE1.Substring(15)
                         End If
                     End If
-                    Dim intF1 As Integer = CInt(dtvFortune.Item(0).Item("FixturesPrice"))
+                    Dim intF1 As Long = CLng(dtvFortune.Item(0).Item("FixturesPrice"))
                     If intF1 <> 0 Then
                         XlsReport1.Cell("**資産_備品").Value = Format(Val(intF1), "#,###") & "円"
                     Else
@@ -193,7 +195,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_備品摘要2").Value = strF1.Substring(15)
                         End If
                     End If
-                    Dim intG1 As Integer = CInt(dtvFortune.Item(0).Item("RightPrice"))
+                    Dim intG1 As Long = CLng(dtvFortune.Item(0).Item("RightPrice"))
                     If intG1 <> 0 Then
                         XlsReport1.Cell("**資産_権利").Value = Format(Val(intG1), "#,###") & "円"
                     Else
@@ -208,7 +210,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_権利摘要2").Value = strG1.Substring(15)
                         End If
                     End If
-                    Dim intH1 As Integer = CInt(dtvFortune.Item(0).Item("OtherPrice"))
+                    Dim intH1 As Long = CLng(dtvFortune.Item(0).Item("OtherPrice"))
                     If intH1 <> 0 Then
                         XlsReport1.Cell("**資産_その他").Value = Format(Val(intH1), "#,###") & "円"
                     Else
@@ -223,15 +225,14 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**資産_その他摘要2").Value = strH1.Substring(15)
                         End If
                     End If
-                    ' The eight assets are summed as Integer, so a sum beyond Integer range throws
-                    ' and ends in the Catch. The total is written only when it is above zero, so a
-                    ' zero or negative sum leaves the template's own cell content.
-                    Dim intAA1 As Integer = intA1 + intB1 + intC1 + intD1 + intE1 + intF1 + intG1 + intH1
+                    ' The eight assets are summed as Long. The total is written only when it is
+                    ' above zero, so a zero or negative sum leaves the template's own cell content.
+                    Dim intAA1 As Long = intA1 + intB1 + intC1 + intD1 + intE1 + intF1 + intG1 + intH1
                     If intAA1 > 0 Then
                         XlsReport1.Cell("**資産_計").Value = Format(Val(intAA1), "#,###") & "円"
                     End If
                     '負債項目
-                    Dim intI1 As Integer = CInt(dtvFortune.Item(0).Item("LoanPrice"))
+                    Dim intI1 As Long = CLng(dtvFortune.Item(0).Item("LoanPrice"))
                     If intI1 <> 0 Then
                         XlsReport1.Cell("**負債_借入金").Value = Format(Val(intI1), "#,###") & "円"
                     Else
@@ -246,7 +247,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**負債_借入金摘要2").Value = strI1.Substring(15)
                         End If
                     End If
-                    Dim intJ1 As Integer = CInt(dtvFortune.Item(0).Item("AccountsPayablePrice"))
+                    Dim intJ1 As Long = CLng(dtvFortune.Item(0).Item("AccountsPayablePrice"))
                     If intJ1 <> 0 Then
                         XlsReport1.Cell("**負債_未払金").Value = Format(Val(intJ1), "#,###") & "円"
                     Else
@@ -261,7 +262,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**負債_未払金摘要2").Value = strJ1.Substring(15)
                         End If
                     End If
-                    Dim intK1 As Integer = CInt(dtvFortune.Item(0).Item("DepositPrice"))
+                    Dim intK1 As Long = CLng(dtvFortune.Item(0).Item("DepositPrice"))
                     If intK1 <> 0 Then
                         XlsReport1.Cell("**負債_預り金").Value = Format(Val(intK1), "#,###") & "円"
                     Else
@@ -276,7 +277,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**負債_預り金摘要2").Value = strK1.Substring(15)
                         End If
                     End If
-                    Dim intL1 As Integer = CInt(dtvFortune.Item(0).Item("AdvancePaymentPrice"))
+                    Dim intL1 As Long = CLng(dtvFortune.Item(0).Item("AdvancePaymentPrice"))
                     If intL1 <> 0 Then
                         XlsReport1.Cell("**負債_前受金").Value = Format(Val(intL1), "#,###") & "円"
                     Else
@@ -291,7 +292,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**負債_前受金摘要2").Value = strL1.Substring(15)
                         End If
                     End If
-                    Dim intM1 As Integer = CInt(dtvFortune.Item(0).Item("OtherPrice2"))
+                    Dim intM1 As Long = CLng(dtvFortune.Item(0).Item("OtherPrice2"))
                     If intM1 <> 0 Then
                         XlsReport1.Cell("**負債_その他").Value = Format(Val(intM1), "#,###") & "円"
                     Else
@@ -307,9 +308,8 @@ Partial Public Class clsPrintDocment
                         End If
                     End If
                     ' The liability total covers the five liability items and follows the same
-                    ' rule as the asset total: it is written only when positive, and overflow
-                    ' throws.
-                    Dim intMM1 As Integer = intI1 + intJ1 + intK1 + intL1 + intM1
+                    ' rule as the asset total: it is written only when positive.
+                    Dim intMM1 As Long = intI1 + intJ1 + intK1 + intL1 + intM1
                     If intMM1 > 0 Then
                         XlsReport1.Cell("**負債_計").Value = Format(Val(intMM1), "#,###") & "円"
                     End If
@@ -318,6 +318,7 @@ Partial Public Class clsPrintDocment
 
             ' Page and report are closed before ErrorNo is read, so the check also covers errors
             ' raised while closing.
+            blnReportOpen = False
             XlsReport1.Page.End()
             XlsReport1.Report.End()
             ' The document is handed back only when the report finished without error. Otherwise
@@ -331,12 +332,15 @@ Partial Public Class clsPrintDocment
 
         Catch ex As Exception
             ' Any exception is logged with its stack trace and turned into a False result. This
-            ' includes a DBNull or non-numeric price in CInt, or an Integer overflow in either
-            ' total. objDocument is then left as the caller passed it.
+            ' includes a DBNull or non-numeric price in CLng. objDocument is then left as the
+            ' caller passed it.
             gErrMsg("clsPrintDocment - PrintXlsA15", ex.StackTrace, enmErrMsg.errResumeNext, "")
             PrintXlsA15 = False
         Finally
-
+            If blnReportOpen Then
+                XlsReport1.Page.End()
+                XlsReport1.Report.End()
+            End If
         End Try
 
     End Function
