@@ -71,7 +71,7 @@ Partial Public Class clsPrintDocment
                 ' 【UAT-1049】許可申請（コア版）_「xの表Aの17：履歴事項全部証明書のフリガナ」
                 ' 商号又は名称に[法人（個人）判別]＝１（法人）の場合
                 ' "(corporatePrivate = 1)
-                If CDbl(Nz(dvCompany(0).Item("CorporatePrivate"), "")) = 1 Then
+                If CDbl(Nz(dvCompany(0).Item("CorporatePrivate"), 0)) = 1 Then
                     XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvCompany(0).Item("TRN"), Nothing), CInt(Nz(dvCompany(0).Item("CorporateType"), 0)), CInt(Nz(dvCompany(0).Item("CorporateTypePos"), 1)), 1)
                 Else
                     XlsReport1.Cell("**商号又は名称").Value = Nz(dvCompany(0).Item("TRN"), "")       ' 申請書に記載した個人の氏名等
@@ -131,7 +131,7 @@ Partial Public Class clsPrintDocment
                         '申請者会社情報
                         ' 商号又は名称に[法人（個人）判別]＝１（法人）の場合
                         ' "(corporatePrivate = 1)
-                        If CDbl(Nz(dvCompany(0).Item("CorporatePrivate"), "")) = 1 Then
+                        If CDbl(Nz(dvCompany(0).Item("CorporatePrivate"), 0)) = 1 Then
                             XlsReport1.Cell("**商号又は名称").Value = TrnEditAldevo(Nz(dvCompany(0).Item("TRN"), Nothing), CInt(Nz(dvCompany(0).Item("CorporateType"), 0)), CInt(Nz(dvCompany(0).Item("CorporateTypePos"), 1)), 1)
                         Else
                             XlsReport1.Cell("**商号又は名称").Value = Nz(dvCompany(0).Item("TRN"), "")       ' 申請書に記載した個人の氏名等
@@ -304,8 +304,7 @@ Partial Public Class clsPrintDocment
 
 
         Catch ex As Exception
-            ' Any exception, including a Null CorporatePrivate failing CDbl, is logged and turned
-            ' into False. objDocument is not set.
+            ' Any exception is logged and turned into False. objDocument is not set.
             gErrMsg("clsPrintDocment - PrintXlsA17", ex.StackTrace, enmErrMsg.errResumeNext, "")
             Return False
         Finally
