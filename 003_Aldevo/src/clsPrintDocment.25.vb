@@ -22,6 +22,7 @@ Partial Public Class clsPrintDocment
 
         Dim strTRN As String = String.Empty
         Dim strTRNKana As String = String.Empty
+        Dim blnReportOpen As Boolean = False
 
         Try
 
@@ -55,6 +56,7 @@ Partial Public Class clsPrintDocment
             XlsReport1.Report.Start()
             XlsReport1.Report.File()
             XlsReport1.Page.Start("Sheet1", "1")
+            blnReportOpen = True
 
             Using objApp As New clsApplication
                 ' Margins come from the document record for strFileName. This objApp is disposed
@@ -791,11 +793,11 @@ Partial Public Class clsPrintDocment
                         Case 4
                             XlsReport1.Cell("V6").Drawing.AddShape(ShapeType.WingedArrow, 1.0, -1.0, 6.0, 5.0)
 
-                            ' CDbl of Nz(Yobi5, "") throws for a null or non-numeric Yobi5, the
+                            ' A null Yobi5 counts as 0. CDbl throws for a non-numeric Yobi5, the
                             ' exception reaches the outer Catch and the whole form returns False.
                             ' A numeric value other than 2 leaves only the arrow drawn for this
                             ' row.
-                            If CDbl(Nz(objDR2(i)("Yobi5"), "")) = 2 Then
+                            If CDbl(Nz(objDR2(i)("Yobi5"), 0)) = 2 Then
                                 XlsReport1.Cell("**代表_変更区分").Value = "2"
 
                                 ' As in Modtype 3, ModDate fills the after-change date and
@@ -1160,6 +1162,7 @@ Partial Public Class clsPrintDocment
             End Using
 
             ' The page and report are closed before ErrorNo and Document are read.
+            blnReportOpen = False
             XlsReport1.Page.End()
             XlsReport1.Report.End()
 
@@ -1184,7 +1187,10 @@ Partial Public Class clsPrintDocment
 
             PrintXlsB01_0 = False
         Finally
-
+            If blnReportOpen Then
+                XlsReport1.Page.End()
+                XlsReport1.Report.End()
+            End If
         End Try
 
 
