@@ -808,9 +808,9 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("V6").Drawing.AddShape(ShapeType.Borderbox, 1, -1, 6, 5)
 
 
-                            ' CDbl of an empty or non-numeric Yobi5 throws, and the method then
-                            ' returns False. Rows whose Yobi5 is not 2 draw only the V6 marker.
-                            If CDbl(Nz(dvDoc(i)("Yobi5"), "")) = 2 Then
+                            ' A null Yobi5 counts as 0; CDbl of an empty or non-numeric one throws, and the
+                            ' method then returns False. Rows whose Yobi5 is not 2 draw only the V6 marker.
+                            If CDbl(Nz(dvDoc(i)("Yobi5"), 0)) = 2 Then
                                 ' The change-kind cell gets "2" here and "1" in kind 3. With both
                                 ' kinds present, the later row decides the value.
                                 XlsReport1.Cell("**代表_変更区分").Value = "2"

@@ -700,7 +700,7 @@ Partial Public Class clsPrintDocment
                                 ' Yobi5 is compared with 2 only inside Modtype 4. In Modtype 1 the
                                 ' same column holds kana. A Modtype 4 row with any other Yobi5
                                 ' value draws the arrow and nothing else.
-                                If Nz(dtCnt(q).Item("Yobi5"), "") = 2 Then
+                                If Nz(dtCnt(q).Item("Yobi5"), 0) = 2 Then
 
                                     XlsReport1.Cell("**代表_変更区分").Value = "2"
                                     '決定日を格納する

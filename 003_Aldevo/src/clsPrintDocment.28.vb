@@ -130,7 +130,7 @@ Partial Public Class clsPrintDocment
                             ' the after side, Note 2 fills only the before side, and any other
                             ' value fills both. This test and the one for the before side must
                             ' stay consistent with each other.
-                            If Nz(rowData(Line)("Note"), "") <> 2 Then
+                            If Nz(rowData(Line)("Note"), "0") <> 2 Then
 
                                 ' For Modtype 2 rows, EntryDate is the after-side change date; a
                                 ' null EntryDate leaves those seven boxes blank.
@@ -352,7 +352,7 @@ Partial Public Class clsPrintDocment
                             ' This is the other half of the Note rule. Note 1 skips the before
                             ' side, so the before-side staff lookup and all before-side cells are
                             ' left untouched for that row.
-                            If Nz(rowData(Line)("Note"), "") <> 1 Then
+                            If Nz(rowData(Line)("Note"), "0") <> 1 Then
                                 ' The before-side staff record is looked up by Yobi3 and kept in
                                 ' its own variable. A Note 2 row, which skips the after side,
                                 ' never reads a YakuinData left over from an earlier row.
@@ -538,7 +538,7 @@ Partial Public Class clsPrintDocment
 
                         Case 4
                             '役員・経理に関する事項
-                            If Nz(rowData(Line)("Yobi5"), "") = 1 Then
+                            If Nz(rowData(Line)("Yobi5"), "0") = 1 Then
                                 If Not intYakuinCount < 3 Then
                                     XlsReport1.Page.End()
                                     ' This is the Modtype 4 copy of the page-overflow block. It
