@@ -135,12 +135,12 @@ Partial Public Class clsPrintDocment
                         ' side, and any other value fills both. A row that fills one side still
                         ' takes a whole slot, because Excel_No is incremented for every Modtype 2
                         ' row.
-                        If Nz(tblData(i)("Note"), "") <> 2 Then
+                        If Nz(tblData(i)("Note"), "0") <> 2 Then
                             '役名コード1
 
                             '後_変更年月日
 
-                            If Not IsDBNull(tblData(i)("ModDate")) Then
+                            If Not IsDBNull(tblData(i)("EntryDate")) Then
                                 ' A Date variable cannot hold DBNull. The value read here must
                                 ' convert to a Date, or the cast throws and the whole print ends
                                 ' in the outer Catch with False.
@@ -199,7 +199,7 @@ Partial Public Class clsPrintDocment
 
                             ' This is the before-date block. Its cells use the "_前_" names, while
                             ' the block above used "_後_".
-                            If Not IsDBNull(tblData(i)("EntryDate")) Then
+                            If Not IsDBNull(tblData(i)("ModDate")) Then
                                 Dim ModDate As Date = mclsCP.gvarNullToEmpty(tblData(i)("ModDate"))
                                 ' 変換後の値を入れる変数
                                 Dim syri As String = String.Empty
@@ -452,7 +452,7 @@ Partial Public Class clsPrintDocment
                         ' This is the second half of the Note rule. Note 1 skips this block, so
                         ' the before cells of that slot stay blank. The before-side staff row is
                         ' looked up by Yobi3, while the after side above used Yobi4.
-                        If Nz(tblData(i)("Note"), "") <> 1 Then
+                        If Nz(tblData(i)("Note"), "0") <> 1 Then
 
                             'データセット（常勤役員1 後２人目）
                             tblStaff2 = clsApplication.GetStaffData(Nz(tblData(i)("Yobi3"), ""))
@@ -648,7 +648,7 @@ Partial Public Class clsPrintDocment
 
 
                         'データセット（非常勤役員1　変更事項）
-                        If Nz(tblData(i)("Yobi5"), "") = 1 Then
+                        If Nz(tblData(i)("Yobi5"), "0") = 1 Then
 
                             ' This is the same two-per-sheet rule as the full-time branch. The
                             ' check sits inside the Yobi5 test, so rows that are skipped never
