@@ -619,7 +619,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**事務所の名称").Value = orf
 
                             '事務所_後_郵便番号
-                            If Not IsDBNull(objOfficeData(0)("ZipCD")) And Not objOfficeData(0)("ZipCD") = "" Then
+                            If Not IsDBNull(objOfficeData(0)("ZipCD")) AndAlso Not objOfficeData(0)("ZipCD") = "" Then
                                 XlsReport1.Cell("**事務所_後_郵便番号1").Value = Nz(objOfficeData(0)("ZipCD"), "").Substring(0, 1)
                                 XlsReport1.Cell("**事務所_後_郵便番号2").Value = Nz(objOfficeData(0)("ZipCD"), "").Substring(1, 1)
                                 XlsReport1.Cell("**事務所_後_郵便番号3").Value = Nz(objOfficeData(0)("ZipCD"), "").Substring(2, 1)
@@ -728,7 +728,7 @@ Partial Public Class clsPrintDocment
 
 
                             ' 2004/12/24 UPD START
-                            Dim work_telNo As String = Nz(objOfficeData(0)("TEL"), 0)
+                            Dim work_telNo As String = Nz(objOfficeData(0)("TEL"), "")
                             Dim workTelNoLen As Integer = work_telNo.Length
 
                             If workTelNoLen > 13 Then
@@ -970,7 +970,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**事務所の名称").Value = Nz(objDT(i)("BefMod"), "")
 
                             '事務所_後_郵便番号
-                            If Not IsDBNull(objDT(i)("Yobi3")) And objDT(i)("Yobi3") <> "" Then
+                            If Not IsDBNull(objDT(i)("Yobi3")) AndAlso objDT(i)("Yobi3") <> "" Then
                                 XlsReport1.Cell("**事務所_後_郵便番号1").Value = Nz(objDT(i)("Yobi3"), "").Substring(0, 1)
                                 XlsReport1.Cell("**事務所_後_郵便番号2").Value = Nz(objDT(i)("Yobi3"), "").Substring(1, 1)
                                 XlsReport1.Cell("**事務所_後_郵便番号3").Value = Nz(objDT(i)("Yobi3"), "").Substring(2, 1)
