@@ -208,7 +208,7 @@ Partial Public Class clsPrintDocment
                             'add st 2024.01.29
                             XlsReport1.Cell("**事務所の名称").Value = strZimusyoMei
                             'add ed 2024.01.29
-                            If Not IsDBNull(DtDataOffice(0).Item("ZipCD")) And DtDataOffice(0).Item("ZipCD") <> "" Then
+                            If Not IsDBNull(DtDataOffice(0).Item("ZipCD")) AndAlso DtDataOffice(0).Item("ZipCD") <> "" Then
                                 ' ZipCD must be in 123-4567 form. Index 3 (the hyphen) is skipped
                                 ' and index 7 is read, so anything under 8 characters throws and
                                 ' the whole print returns False. For example, "100-0001" fills
@@ -307,9 +307,9 @@ Partial Public Class clsPrintDocment
                             Next
 
                             '11.電話
-                            Dim strFTel As String = Nz(DtDataOffice(0).Item("TEL"), 0)
-                            ' A null TEL becomes "0" and prints a single 0. Numbers longer than 13
-                            ' characters are cut to 13.
+                            Dim strFTel As String = Nz(DtDataOffice(0).Item("TEL"), "")
+                            ' A null TEL prints nothing. Numbers longer than 13 characters are cut
+                            ' to 13.
                             Dim intFTel As Integer = strFTel.Length
                             If intFTel > 13 Then
                                 intFTel = 13
@@ -541,7 +541,7 @@ Partial Public Class clsPrintDocment
                             'add st 2024.01.29
                             XlsReport1.Cell("**事務所の名称").Value = Nz(DtData(i).Item("BefMod"), "")
                             'add ed 2024.01.29
-                            If Not IsDBNull(DtDataOffice(0).Item("ZipCD")) And DtDataOffice(0).Item("ZipCD") <> "" Then
+                            If Not IsDBNull(DtDataOffice(0).Item("ZipCD")) AndAlso DtDataOffice(0).Item("ZipCD") <> "" Then
                                 ' Same 8-character 123-4567 rule as for a new office; a shorter
                                 ' value throws.
                                 XlsReport1.Cell("**事務所_後_郵便番号1").Value = Nz(DtDataOffice(0).Item("ZipCD"), "").Substring(0, 1)
@@ -626,8 +626,8 @@ Partial Public Class clsPrintDocment
                             Next
 
                             '11.電話
-                            Dim strFTel As String = Nz(DtDataOffice(0).Item("TEL"), 0)
-                            ' Same null-to-"0" and 13-cell rule as for a new office.
+                            Dim strFTel As String = Nz(DtDataOffice(0).Item("TEL"), "")
+                            ' Same null and 13-cell rule as for a new office.
                             Dim intFTel As Integer = strFTel.Length
                             If intFTel > 13 Then
                                 intFTel = 13
@@ -784,7 +784,7 @@ Partial Public Class clsPrintDocment
                             'add ed 2024.01.29
 
                             ''変更後郵便番号
-                            If Not IsDBNull(DtData(i).Item("Yobi3")) And DtData(i).Item("Yobi3") <> "" Then
+                            If Not IsDBNull(DtData(i).Item("Yobi3")) AndAlso DtData(i).Item("Yobi3") <> "" Then
                                 ' Yobi3 must follow the same 123-4567 form: 8 characters, hyphen
                                 ' at index 3.
                                 XlsReport1.Cell("**事務所_後_郵便番号1").Value = Nz(DtData(i).Item("Yobi3"), "").Substring(0, 1)
