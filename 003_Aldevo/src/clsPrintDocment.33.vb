@@ -90,7 +90,7 @@ Partial Public Class clsPrintDocment
                             ' Yobi5 is compared as a number under Option Strict Off. Type 4
                             ' records with any other value print nothing and never trigger a
                             ' page break.
-                            If Nz(objview(i)("Yobi5"), "") = 3 Then
+                            If Val(Nz(objview(i)("Yobi5"), "")) = 3 Then
                                 ' And binds tighter than Or here, and office1OLD is only ever
                                 ' 0 in this method, so the office comparison never decides
                                 ' anything. A new page starts exactly when an earlier printed
@@ -594,7 +594,7 @@ Partial Public Class clsPrintDocment
                             ' block and runs only the block guarded by Note <> 1 below. The
                             ' comparison is numeric under Option Strict Off, so the text "2"
                             ' matches 2.
-                            If Nz(objview(i)("Note"), "") <> 2 Then
+                            If Val(Nz(objview(i)("Note"), "")) <> 2 Then
 
                                 If Not IsDBNull(objview(i)("ModDate")) Then
                                     Dim dt As Date = mclsCP.gvarNullToEmpty(objview(i)("ModDate"))
@@ -835,7 +835,7 @@ Partial Public Class clsPrintDocment
                             ' This is the counterpart of the Note <> 2 test above. The before
                             ' side is read from the staff row keyed by Yobi2, while the after
                             ' side used Yobi3.
-                            If Nz(objview(i)("Note"), "") <> 1 Then
+                            If Val(Nz(objview(i)("Note"), "")) <> 1 Then
                                 objview3 = clsApp.GetStaffData(Nz(objview(i)("Yobi2"), ""))
 
                                 If Not IsDBNull(objview3(0)("RegistNumber1")) Then
