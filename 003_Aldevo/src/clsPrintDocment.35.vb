@@ -118,7 +118,7 @@ Partial Public Class clsPrintDocment
                             ' drops the row entirely: it uses no slot and leaves j and
                             ' prefPrintPageCount unchanged. Rows with any other Modtype are
                             ' skipped the same way.
-                            If Nz(dvDocData(i).Item("Yobi5"), "") = 4 Then
+                            If Val(Nz(dvDocData(i).Item("Yobi5"), "")) = 4 Then
 
 
                                 '-----------------------------------
@@ -584,7 +584,7 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**取引士" & j & "_変更区分").Value = "1" '「一部の」
 
                             '変更後
-                            If Not (Nz(dvDocData(i).Item("Note"), "") = 2) Then
+                            If Not (Nz(dvDocData(i).Item("Note"), 0) = 2) Then
                                 ' 変更後 変更年月日
                                 If Not IsDBNull(dvDocData(i).Item("ModDate")) Then
                                     ' The after side prints unless Note is 2, and the before side
@@ -738,7 +738,7 @@ Partial Public Class clsPrintDocment
                             End If
 
                             ' 変更前
-                            If Not (Nz(dvDocData(i).Item("Note"), "") = 1) Then
+                            If Not (Nz(dvDocData(i).Item("Note"), 0) = 1) Then
                                 ' dvTraderReg holds the before-side staff record, found by Yobi2,
                                 ' and must have at least one row. It is loaded only when the
                                 ' before side prints.
