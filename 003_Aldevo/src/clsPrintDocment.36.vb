@@ -24,6 +24,7 @@ Partial Public Class clsPrintDocment
         Dim dataLine As Integer = 0
         Dim OfficeCD As Integer = 0
         Dim tori = 1
+        Dim blnReportOpen As Boolean = False
         Try
             Dim objColumnsDataOrder As New ArrayList           ' OrderとGroupingオブジェクト用
             Dim objColumnsDataTotal As New ArrayList           ' Totalオブジェクト用
@@ -49,6 +50,7 @@ Partial Public Class clsPrintDocment
             XlsReport1.Report.Start()
             XlsReport1.Report.File()
             XlsReport1.Page.Start("Sheet1", "1")
+            blnReportOpen = True
             Using clsApp As New clsApplication
                 setMargin(clsApp.GetTBDocData(strFileName))
             End Using
@@ -57,8 +59,8 @@ Partial Public Class clsPrintDocment
             Print_HeaderB04_12(lngCompanyCD)
             Using clsApp As New clsApplication
                 dtData = clsApp.GetDocData(CInt(lngID))
-                ' This returns before Page.End and Report.End, so objDocument is left as passed in
-                ' and False tells the caller nothing was produced.
+                ' This returns before objDocument is set, so it is left as passed in and False
+                ' tells the caller nothing was produced. The page and report are ended in Finally.
                 If gPrintCancel Then
                     Return False
                 End If
@@ -72,9 +74,9 @@ Partial Public Class clsPrintDocment
                     ' printed and take a slot. Every other row is skipped without changing tori or
                     ' OfficeCD.
                     If strModtype = "4" Then '申請者の変更
-                        ' Yobi5 is compared with a number, so a null value (Nz gives "") or a
-                        ' non-numeric one throws and ends the whole run in the Catch.
-                        If Nz(dtData(recNo)("Yobi5"), "") = 4 Then '取引士(後)
+                        ' Yobi5 is compared with a number. Val counts a null, empty or
+                        ' non-numeric value as 0.
+                        If Val(Nz(dtData(recNo)("Yobi5"), "")) = 4 Then '取引士(後)
                             ' A page holds at most two agents and only one office. A new page
                             ' starts once both slots are used, or when this row's office differs
                             ' from the one already on the page. OfficeCD > 0 means the page
@@ -397,9 +399,8 @@ Partial Public Class clsPrintDocment
 
                         ' Note decides which halves are filled. Note 1 fills only the after side,
                         ' Note 2 only the before side, and any other number fills both. Like
-                        ' Yobi5, Note is compared with a number, so a null value throws into the
-                        ' Catch.
-                        If Nz(dtData(recNo)("Note"), "") <> 2 Then
+                        ' Yobi5, Note is compared with a number, and Val counts a null as 0.
+                        If Val(Nz(dtData(recNo)("Note"), "")) <> 2 Then
                             If IsDBNull(dtData(recNo)("ModDate")) = False Then
                                 Dim dtmDate As Date = mclsCP.gvarNullToEmpty(dtData(recNo)("ModDate"))
                                 Dim strChar As String = String.Empty
@@ -516,7 +517,7 @@ Partial Public Class clsPrintDocment
                                 XlsReport1.Cell("**取引士" & tori & "_後_生年月日").Value = strChar & CInt(dtmDate.ToString("yy", ci)) & "年" & dtmDate.ToString("MM", ci) & "月" & dtmDate.ToString("dd", ci) & "日"
                             End If
                         End If
-                        If Nz(dtData(recNo)("Note"), "") <> 1 Then
+                        If Val(Nz(dtData(recNo)("Note"), "")) <> 1 Then
                             ' The before side is read from a second staff row keyed by Yobi2, held
                             ' in its own view so the after-side row in dtStaff stays as it was.
                             dtMenkyoView = clsApp.GetStaffData(Nz(dtData(recNo)("Yobi2"), ""))
@@ -641,6 +642,7 @@ Partial Public Class clsPrintDocment
             End Using
             ' This closes the last page. With no printable rows, that is the first page, holding
             ' only the header.
+            blnReportOpen = False
             XlsReport1.Page.End()
             XlsReport1.Report.End()
 
@@ -655,11 +657,14 @@ Partial Public Class clsPrintDocment
 
         Catch ex As Exception
             ' Any exception, including an empty office or staff lookup or a non-numeric Yobi1,
-            ' Yobi5 or Note, is reported through gErrMsg. The method then returns False with no
-            ' document.
+            ' is reported through gErrMsg. The method then returns False with no document.
             Call gErrMsg("clsPrintDocment - PrintXlsB04_12", ex.StackTrace, enmErrMsg.errResumeNext, "")
             Return False
         Finally
+            If blnReportOpen Then
+                XlsReport1.Page.End()
+                XlsReport1.Report.End()
+            End If
         End Try
     End Function
 
