@@ -144,7 +144,7 @@ Partial Public Class clsPrintDocment
                     '事務所種別CDは逆
                     '1:国土交通大臣（複数の場合） 2:国土交通大臣（単独の場合）
                     '注意　マスタは逆
-                    If Nz(dataViewOffice.Item(i)("CentralOfficeFlg"), "") = True Then
+                    If Nz(dataViewOffice.Item(i)("CentralOfficeFlg"), False) = True Then
                         XlsReport1.Cell("**事務所の別").Value = 1
                     Else
                         XlsReport1.Cell("**事務所の別").Value = 2
@@ -187,7 +187,7 @@ Partial Public Class clsPrintDocment
                     If IsDBNull(dataViewCityCD.Item(0)("PrefName1")) = False Then
                         ' CityCD 0 drops the last two characters of PrefName1 and draws no oval.
                         ' Any other code drops one suffix character and circles it below.
-                        If dataViewOffice.Item(i)("CityCD") = 0 Then '東京23区
+                        If Nz(dataViewOffice.Item(i)("CityCD"), 0) = 0 Then '東京23区
 
                             pos1 = dataViewCityCD.Item(0)("PrefName1").Length
                             strName1 = dataViewCityCD.Item(0)("PrefName1").Substring(0, pos1 - 2)
@@ -219,7 +219,7 @@ Partial Public Class clsPrintDocment
                     End If
 
                     '市郡区
-                    If Not dataViewCityCD.Item(0)("PrefName2") = "" Then
+                    If Not Nz(dataViewCityCD.Item(0)("PrefName2"), "") = "" Then
                         code2 = Right(dataViewCityCD.Item(0)("PrefName2"), 1)
                         pos2 = dataViewCityCD.Item(0)("PrefName2").Length
                         strName2 = dataViewCityCD.Item(0)("PrefName2").Substring(0, pos2 - 1)
@@ -239,7 +239,7 @@ Partial Public Class clsPrintDocment
                     End If
 
                     '区町村
-                    If Not dataViewCityCD.Item(0)("PrefName3") = "" Then
+                    If Not Nz(dataViewCityCD.Item(0)("PrefName3"), "") = "" Then
                         code3 = Right(dataViewCityCD.Item(0)("PrefName3"), 1)
                         pos3 = dataViewCityCD.Item(0)("PrefName3").Length
                         strName3 = dataViewCityCD.Item(0)("PrefName3").Substring(0, pos3 - 1)
