@@ -280,7 +280,7 @@ Partial Public Class clsPrintDocment
                                     Dim dvStcode2 As DataView
                                     dvStcode2 = objclsApplication.GetStaffData(CInt(Nz(dvNewStaff.Item(k).Item("Yobi1"), "")))
                                     If Nz(dvNewStaff.Item(k).Item("Yobi4"), "") = False.ToString Then
-                                        If dvNewStaff.Item(k).Item("Yobi3") = CStr(Nz(dvStaff.Item(0).Item("OfficeCD"), "")) Then
+                                        If Not IsDBNull(dvNewStaff.Item(k).Item("Yobi3")) AndAlso dvNewStaff.Item(k).Item("Yobi3") = CStr(Nz(dvStaff.Item(0).Item("OfficeCD"), "")) Then
                                             BelongNum1 = BelongNum1 - 1
                                             If dvStcode2.Item(0).Item("FullTimeTradingChiefFlag") Then
                                                 BelongTradingNum1 = BelongTradingNum1 - 1
