@@ -43,6 +43,7 @@ Partial Public Class clsPrintDocment
         Dim lngOtherRowCount As Integer = 0
         Dim intWorking As Integer = 0
         Dim intIdx As Integer = 0
+        Dim blnReportOpen As Boolean = False
 
         Try
             Dim varException As New ArrayList
@@ -70,6 +71,7 @@ Partial Public Class clsPrintDocment
 
             '   １開始(Begin1)
             XlsReport1.Page.Start("Sheet1", "1")
+            blnReportOpen = True
 
             'ヘッダー情報取得
             Using blClass As New clsApplication
@@ -414,6 +416,7 @@ Partial Public Class clsPrintDocment
 
             'XLS文書の終了(Page-Reportの終了)
             '２終了(End2)
+            blnReportOpen = False
             XlsReport1.Page.End()
 
             'XLS文書の終了(Report-Docの終了)
@@ -434,7 +437,10 @@ Partial Public Class clsPrintDocment
 
             Return False
         Finally
-
+            If blnReportOpen Then
+                XlsReport1.Page.End()
+                XlsReport1.Report.End()
+            End If
         End Try
     End Function
 
