@@ -35,6 +35,7 @@ Partial Public Class clsPrintDocment
         Dim c As Integer = 0
         Dim d As Integer = 0
         Dim flg1, flg2, flg3 As Boolean
+        Dim blnReportOpen As Boolean = False
 
         ''#7
         Dim icnt As Integer = 0
@@ -69,6 +70,7 @@ Partial Public Class clsPrintDocment
             XlsReport1.Report.Start()
             XlsReport1.Report.File()
             XlsReport1.Page.Start("Sheet1", "1")
+            blnReportOpen = True
 
             '帳票設定情報
             Using db As New clsApplication
@@ -383,6 +385,7 @@ PageSet:
 
             End Using
 
+            blnReportOpen = False
             XlsReport1.Page.End()
             XlsReport1.Report.End()
 
@@ -403,6 +406,10 @@ PageSet:
             gErrMsg("clsPrintDocment - PrintXlsC01_4", ex.StackTrace, enmErrMsg.errResumeNext, "")
             Return False
         Finally
+            If blnReportOpen Then
+                XlsReport1.Page.End()
+                XlsReport1.Report.End()
+            End If
         End Try
 
     End Function
