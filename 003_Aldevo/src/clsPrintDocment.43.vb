@@ -48,13 +48,13 @@ Partial Public Class clsPrintDocment
             Dim lngUser As Long = gPrtOption.lngUserInfoID
 
             XlsReport1.FileName = gstrFromFilePath & strFileName & ".xls"
+            If(gPrtOption.strUserLayoutName<>String.Empty) then 
+            XlsReport1.FileName = gConfigOption.strPathFormFileUser & gPrtOption.strUserLayoutName
+            End if 
             XlsReport1.Report.Start()
             XlsReport1.Report.File()
             XlsReport1.Page.Start("Sheet1", "1")
 
-            If(gPrtOption.strUserLayoutName<>String.Empty) then 
-            XlsReport1.FileName = gConfigOption.strPathFormFileUser & gPrtOption.strUserLayoutName
-            End if 
             Using objbase As New clsApplication
                 Call setMargin(objbase.GetTBDocData(strFileName))
             End Using
@@ -101,8 +101,10 @@ Partial Public Class clsPrintDocment
                                     If dvwDataOffice.Count > 0 Then
                                         XlsReport1.Cell("**新_事務所名", lngRow, i * 3).Value = Nz(dvwDataOffice(0)("OfficeNM"), "") '事務所名
                                     End If
-                                    XlsReport1.Cell("**新_氏名", lngRow, i * 3).Value = Nz(dvwDataStaff(0)("NM"), "") '氏名
-                                    XlsReport1.Cell("**新_証明書番号", lngRow, i * 3).Value = Nz(dvwDataStaff(0)("EmployeeNumber2"), "") '証明書番号
+                                    If dvwDataStaff.Count > 0 Then
+                                        XlsReport1.Cell("**新_氏名", lngRow, i * 3).Value = Nz(dvwDataStaff(0)("NM"), "") '氏名
+                                        XlsReport1.Cell("**新_証明書番号", lngRow, i * 3).Value = Nz(dvwDataStaff(0)("EmployeeNumber2"), "") '証明書番号
+                                    End If
                                     ' A null EntryDate leaves the date cell blank.
                                     If Not IsDBNull(dvwData(lngHistory)("EntryDate")) Then
                                         Dim dtmYMD As Date = mclsCP.gvarNullToEmpty(dvwData(lngHistory)("EntryDate"))
@@ -156,8 +158,10 @@ Partial Public Class clsPrintDocment
                                     If dvwDataOffice.Count > 0 Then
                                         XlsReport1.Cell("**旧_事務所名", lngRow, j * 3).Value = Nz(dvwDataOffice(0)("OfficeNM"), "") '事務所名
                                     End If
-                                    XlsReport1.Cell("**旧_氏名", lngRow, j * 3).Value = Nz(dvwDataStaffOld(0)("NM"), "") '氏名
-                                    XlsReport1.Cell("**旧_証明書番号", lngRow, j * 3).Value = Nz(dvwDataStaffOld(0)("EmployeeNumber2"), "") '証明書番号
+                                    If dvwDataStaffOld.Count > 0 Then
+                                        XlsReport1.Cell("**旧_氏名", lngRow, j * 3).Value = Nz(dvwDataStaffOld(0)("NM"), "") '氏名
+                                        XlsReport1.Cell("**旧_証明書番号", lngRow, j * 3).Value = Nz(dvwDataStaffOld(0)("EmployeeNumber2"), "") '証明書番号
+                                    End If
                                     If Not IsDBNull(dvwDataOld(lngHistOld)("EntryDate")) Then
                                         Dim dtmYMD As Date = mclsCP.gvarNullToEmpty(dvwDataOld(lngHistOld)("EntryDate"))
                                         Dim strYMD As String = String.Empty
