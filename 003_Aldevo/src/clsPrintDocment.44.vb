@@ -372,7 +372,7 @@ Partial Public Class clsPrintDocment
                             End If
 
                             '変更後　郵便番号　Yobi2
-                            If Not IsDBNull(mdView.Item(intLoopCnt).Item("Yobi2")) And mdView.Item(intLoopCnt).Item("Yobi2") <> "" And mdView.Item(intLoopCnt).Item("Yobi2").ToString.Length = 8 Then
+                            If Not IsDBNull(mdView.Item(intLoopCnt).Item("Yobi2")) AndAlso mdView.Item(intLoopCnt).Item("Yobi2") <> "" AndAlso mdView.Item(intLoopCnt).Item("Yobi2").ToString.Length = 8 Then
                                 XlsReport1.Cell("**住所_後_郵便番号1").Value = Nz(mdView.Item(intLoopCnt).Item("Yobi2"), "").Substring(0, 1)
                                 XlsReport1.Cell("**住所_後_郵便番号2").Value = Nz(mdView.Item(intLoopCnt).Item("Yobi2"), "").Substring(1, 1)
                                 XlsReport1.Cell("**住所_後_郵便番号3").Value = Nz(mdView.Item(intLoopCnt).Item("Yobi2"), "").Substring(2, 1)
@@ -396,7 +396,7 @@ Partial Public Class clsPrintDocment
                             ' A blank city code is replaced with 0 in the view row itself before
                             ' the lookup. CalctCityCD above has already received the raw value, so
                             ' the code boxes and the name lookup can see different inputs.
-                            If mdView.Item(intLoopCnt).Item("Yobi3") = "" Then
+                            If Not IsDBNull(mdView.Item(intLoopCnt).Item("Yobi3")) AndAlso mdView.Item(intLoopCnt).Item("Yobi3") = "" Then
                                 mdView.Item(intLoopCnt).Item("Yobi3") = 0
                             End If
                             ' dvstaff is reused here for the city lookup, so from this point it no
@@ -507,7 +507,7 @@ Partial Public Class clsPrintDocment
 
                             '変更後　電話番号　Yobi6
                             Dim y2 As String
-                            y2 = Nz(mdView.Item(intLoopCnt).Item("Yobi6"), 0)
+                            y2 = Nz(mdView.Item(intLoopCnt).Item("Yobi6"), "")
                             Dim h2 As Integer
                             h2 = y2.Length
                             ' Only the first 13 characters of the phone number are printed.
@@ -574,7 +574,7 @@ Partial Public Class clsPrintDocment
                                 XlsReport1.Cell("**本籍_後_市区町村コード" & j2).Value = Mid(GSyokanCD2, j2, 1)
                             Next
 
-                            If mdView.Item(intLoopCnt).Item("Yobi3") = "" Then
+                            If Not IsDBNull(mdView.Item(intLoopCnt).Item("Yobi3")) AndAlso mdView.Item(intLoopCnt).Item("Yobi3") = "" Then
                                 mdView.Item(intLoopCnt).Item("Yobi3") = 0
                             End If
                             dvstaff = DB.GetCityCDData(Nz(mdView.Item(intLoopCnt).Item("Yobi3"), 0))
