@@ -367,7 +367,7 @@ Partial Public Class clsPrintDocment
                             ' A blank Yobi3 is replaced with 0 in the view row itself, so the
                             ' lookup gets a numeric key. The change stays in dvTBRegist after this
                             ' call.
-                            If dvTBRegist(ix)("Yobi3") = "" Then
+                            If Nz(dvTBRegist(ix)("Yobi3"), "") = "" Then
                                 dvTBRegist(ix)("Yobi3") = 0
                             End If
                             dvTBCity = objApplication.GetCityCDData(Nz(dvTBRegist(ix)("Yobi3"), 0))
@@ -452,7 +452,7 @@ Partial Public Class clsPrintDocment
 
                             ' The phone number gets one character per cell, including any hyphens,
                             ' and is capped at 13.
-                            Dim strYobi As String = Nz(dvTBRegist(ix)("Yobi6"), 0)
+                            Dim strYobi As String = Nz(dvTBRegist(ix)("Yobi6"), "")
                             intLengthYobi = strYobi.Length
                             If intLengthYobi > 13 Then
                                 intLengthYobi = 13
@@ -510,7 +510,7 @@ Partial Public Class clsPrintDocment
                                 Me.XlsReport1.Cell("**本籍_後_市区町村コード" & i).Value = Mid(strCity, i, 1)
                             Next
 
-                            If dvTBRegist(ix)("Yobi3") = "" Then
+                            If Nz(dvTBRegist(ix)("Yobi3"), "") = "" Then
                                 dvTBRegist(ix)("Yobi3") = 0
                             End If
                             dvTBCity = objApplication.GetCityCDData(Nz(dvTBRegist(ix)("Yobi3"), 0))
