@@ -85,6 +85,8 @@ Partial Public Class clsPrintDocment
                 ' Cancel is checked once, after the company and office data load and before any
                 ' cell is filled.
                 If gPrintCancel = True Then
+                    XlsReport1.Page.End()
+                    XlsReport1.Report.End()
                     Return False
                 End If
 
