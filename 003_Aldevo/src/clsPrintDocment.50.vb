@@ -320,14 +320,13 @@ Partial Public Class clsPrintDocment
 
                                     '<-入力されている場合のみ出力に変更(300dpi対応)
                                     '前供託番号
-                                    Dim strPrevDepositYear As String = Nz(dvSecurityDeposit(intSecurityCount)("DepositYear"), "")
+                                    Dim strPrevDepositYear As String = Nz(dvSecurityDeposit(intSecurityCurrentCount)("DepositYear"), "")
                                     If strPrevDepositYear <> "" Then
 
                                         Dim strYear As String = Microsoft.VisualBasic.Left(strPrevDepositYear, 2)
-                                        ' This needs at least two characters after the era name. A
-                                        ' shorter value throws, and the catch returns False for
-                                        ' the whole print.
-                                        Dim strNum As String = strPrevDepositYear.Replace(strYear, "").Substring(0, 2)
+                                        ' The first two characters after the era name, without the
+                                        ' year suffix.
+                                        Dim strNum As String = Microsoft.VisualBasic.Left(strPrevDepositYear.Replace(strYear, ""), 2).Replace("年", "")
 
                                         Select Case strYear
                                             Case "明治"
@@ -357,7 +356,7 @@ Partial Public Class clsPrintDocment
 
                                     End If
                                     '前供託番号
-                                    Select Case Nz(dvSecurityDeposit(intSecurityCount)("DepositType"), 0)
+                                    Select Case Nz(dvSecurityDeposit(intSecurityCurrentCount)("DepositType"), 0)
                                         Case CStr(0)
                                             XlsReport1.Cell("AI37", 0, intSecurityCount * 2).Drawing.AddShape(ShapeType.Line2, 1, -1, 6, 5)
                                         Case CStr(1)
@@ -367,22 +366,22 @@ Partial Public Class clsPrintDocment
                                     End Select
 
                                     Dim intMoneyDigit5 As Integer '2015/08/26 追加
-                                    intMoneyDigit5 = Nz(dvSecurityDeposit(intSecurityCount)("DepositNumber"), "").Count
+                                    intMoneyDigit5 = Nz(dvSecurityDeposit(intSecurityCurrentCount)("DepositNumber"), "").Count
                                     For intDepositNum As Integer = 0 To intMoneyDigit5 - 1
                                         ' The previous deposit number is right-aligned into boxes
                                         ' 1 to 7 like the current one, but the leading boxes are
                                         ' not padded with "0".
-                                        XlsReport1.Cell("**前供託番号" & intSecurityCount + 1 & "_" & "番号" & 8 - intMoneyDigit5 + intDepositNum).Value = Nz(dvSecurityDeposit(intSecurityCount)("DepositNumber"), "").Substring(intDepositNum, 1) 'MOD 2015/08/26 クリアファイル No.11
+                                        XlsReport1.Cell("**前供託番号" & intSecurityCount + 1 & "_" & "番号" & 8 - intMoneyDigit5 + intDepositNum).Value = Nz(dvSecurityDeposit(intSecurityCurrentCount)("DepositNumber"), "").Substring(intDepositNum, 1) 'MOD 2015/08/26 クリアファイル No.11
                                     Next
 
-                                    If IsDBNull(dvSecurityDeposit(intSecurityCount)("DepositDate")) Then '未入力
+                                    If IsDBNull(dvSecurityDeposit(intSecurityCurrentCount)("DepositDate")) Then '未入力
 
                                     Else
 
-                                        If Nz(dvSecurityDeposit(intSecurityCount)("DepositDate"), "") = Date.MinValue Then  '未入力
+                                        If Nz(dvSecurityDeposit(intSecurityCurrentCount)("DepositDate"), "") = Date.MinValue Then  '未入力
 
                                         Else
-                                            Dim strDepositDate As Date = CDate(mclsCP.gvarNullToEmpty(Nz(dvSecurityDeposit(intSecurityCount)("DepositDate"), "")))
+                                            Dim strDepositDate As Date = CDate(mclsCP.gvarNullToEmpty(Nz(dvSecurityDeposit(intSecurityCurrentCount)("DepositDate"), "")))
                                             Dim strAddDate As String = String.Empty
                                             Dim ci As New System.Globalization.CultureInfo("ja-JP", True)
                                             ci.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
@@ -419,7 +418,7 @@ Partial Public Class clsPrintDocment
                                 If intOfficeCurrentCount <> intOfficeMax Then
                                     ' Each office slot looks up its own office row by OfficeCD,
                                     ' and only the first returned row is printed.
-                                    dvOffice = clsApp.GetOfficeData(Nz(dvSecurityOffice(intOfficeCount)("OfficeCD"), ""))
+                                    dvOffice = clsApp.GetOfficeData(Nz(dvSecurityOffice(intOfficeCurrentCount)("OfficeCD"), ""))
 
                                     '届出時（登記）営業所入力欄３
                                     XlsReport1.Cell("**事務所" & intOfficeCount + 1 & "_名称2").Value = Nz(dvOffice(0)("OfficeNM"), "") '頁指定
