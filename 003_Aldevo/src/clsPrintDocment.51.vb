@@ -111,7 +111,11 @@ Partial Public Class clsPrintDocment
 
 
                 'キャンセル判定
-                If gPrintCancel Then Return False
+                If gPrintCancel Then
+                    XlsReport1.Page.End()
+                    XlsReport1.Report.End()
+                    Return False
+                End If
 
                 ' These totals are fixed before paging. They are compared with intMax1 and intMax2
                 ' to decide when each list is finished.
@@ -357,7 +361,12 @@ Partial Public Class clsPrintDocment
                                         Dim strJapan1 As String = Left(strDepositYear1, 2)
 
                                         '残りの文字列取得
-                                        Dim strYear1 = strDepositYear1.Replace(strJapan1, "").Substring(0, 2)
+                                        Dim strYear1 = strDepositYear1.Replace(strJapan1, "")
+                                        If strYear1.Length > 4 Then
+                                            strYear1 = Left(strYear1, 2)
+                                        Else
+                                            strYear1 = strYear1.Replace("年度", "")
+                                        End If
 
                                         Select Case strJapan1
                                             Case "明治"
