@@ -63,17 +63,17 @@ Partial Public Class clsPrintDocment
             End If
 
             XlsReport1.FileName = gstrFromFilePath & dr.Item("Form") & ".xls"
+            ' When a user layout name is set, FileName is replaced by that file in the user form
+            ' folder. The value set from dr("Form") is then overwritten.
+            if (gPrtOption.strUserLayoutName<>String.Empty) then
+                XlsReport1.FileName = gConfigOption.strPathFormFileUser & gPrtOption.strUserLayoutName
+            end if
             '-----------------------------------------------------------------------------------------------------
             XlsReport1.Report.Start()				                                    '帳票の定義開始
             XlsReport1.Report.File()									                '保存ファイル名を定義する
 
             'ページを定義
             XlsReport1.Page.Start("Sheet1", "1")									    '「Sheet1」を追加
-            ' When a user layout name is set, FileName is replaced by that file in the user form
-            ' folder. The value set from dr("Form") is then overwritten.
-            if (gPrtOption.strUserLayoutName<>String.Empty) then
-                XlsReport1.FileName = gConfigOption.strPathFormFileUser & gPrtOption.strUserLayoutName
-            end if
             '印刷帳票にデータを設定
             Using clsApp As New clsApplication
                 ' Margins come from the TB document settings for strFileName and are applied
@@ -396,7 +396,7 @@ Partial Public Class clsPrintDocment
             Nz2 = vifn
         ElseIf Value Is Nothing Then
             Nz2 = vifn
-        ElseIf Value = "" Then
+        ElseIf Value.ToString = "" Then
             Nz2 = vifn
         Else
             Nz2 = Value.ToString
