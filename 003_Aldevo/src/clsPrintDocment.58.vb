@@ -637,13 +637,13 @@ Partial Public Class clsPrintDocment
             Dim dTax As Double
             Dim intTax As Long
 
-            ' Rate by completion date. Strictly after 2014/4/1 gives 108, strictly after 1997/4/1
-            ' gives 105, anything earlier gives 103, and each boundary day itself takes the lower
-            ' rate. Parsing and reformatting to yyyy/MM/dd drops any time of day. strKanseiDate
-            ' must be a parsable date on this path, because DateTime.Parse throws on Nothing.
-            If DateTime.Compare(CDate(DateTime.Parse(strKanseiDate).ToString("yyyy/MM/dd")), #4/1/2014#) = 1 Then
+            ' Rate by completion date. On or after 2014/4/1 gives 108, on or after 1997/4/1
+            ' gives 105, and anything earlier gives 103. Parsing and reformatting to yyyy/MM/dd
+            ' drops any time of day. strKanseiDate must be a parsable date on this path, because
+            ' DateTime.Parse throws on Nothing.
+            If DateTime.Compare(CDate(DateTime.Parse(strKanseiDate).ToString("yyyy/MM/dd")), #4/1/2014#) >= 0 Then
                 intTax = 108
-            ElseIf DateTime.Compare(CDate(DateTime.Parse(strKanseiDate).ToString("yyyy/MM/dd")), #4/1/1997#) = 1 Then
+            ElseIf DateTime.Compare(CDate(DateTime.Parse(strKanseiDate).ToString("yyyy/MM/dd")), #4/1/1997#) >= 0 Then
                 intTax = 105
             Else
                 intTax = 103
