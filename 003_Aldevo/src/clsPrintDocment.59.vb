@@ -207,8 +207,8 @@ Partial Public Class clsPrintDocment
 
         '年平均完成工事高（円単位からthousand単位）
         If opBoolean = True Then                             '小数点第一？四捨五入を対象とする場合
-            ' Math.Round on a Decimal rounds half to even, so 12.25 becomes 12.2, not 12.3.
-            retAFS = Math.Round(retLF, 1)                  '第２位四捨五？ 
+            ' Math.Round with AwayFromZero rounds half up, so 12.25 becomes 12.3.
+            retAFS = Math.Round(retLF, 1, MidpointRounding.AwayFromZero)                  '第２位四捨五？ 
         Else                                                 '小数点以下切捨ての場合
             ' Fix drops the fraction toward zero, so 300.9 becomes 300.
             retAFS = Fix(retLF)                            '小数点以下切り捨て（Thousand単位
@@ -539,7 +539,7 @@ Partial Public Class clsPrintDocment
         Dim ChkVal As String
         ChkVal = mclsCP.gvarNullToEmpty(RecData)
         Dim Minus_Symbol As String = String.Empty
-        Dim num As Integer
+        Dim num As Long
 
         If lngFlgJikoShihonMinusSign <> 0 Then
 
