@@ -476,13 +476,13 @@ Partial Public Class clsPrintDocment
                             XlsReport1.Cell("**令生日").Value = datBirthday.Day.ToString
                         End If
                         '外国人登録済証明書又は外生カード
-                        SetCheckBox("G32", mclsCP.gvarNullToEmpty(DV(0)("ResidentCardFlg")))
+                        SetCheckBox("G32", mclsCP.gvarNullToZero(DV(0)("ResidentCardFlg")))
                         XlsReport1.Cell("**住資料令").Value = mclsCP.gvarNullToEmpty(DV(0)("ResidentCard"))
                         '健康保険被保険者
-                        SetCheckBox("G33", mclsCP.gvarNullToEmpty(DV(0)("HealthCardFlg")))
+                        SetCheckBox("G33", mclsCP.gvarNullToZero(DV(0)("HealthCardFlg")))
                         XlsReport1.Cell("**健証明令").Value = mclsCP.gvarNullToEmpty(DV(0)("HealthCard"))
                         '在籍確認申請・届出 または 暴力団員といった欄に対する誓約
-                        SetCheckBox("G34", mclsCP.gvarNullToEmpty(DV(0)("LetterAttoFlg")))
+                        SetCheckBox("G34", mclsCP.gvarNullToZero(DV(0)("LetterAttoFlg")))
                     Else
                         SetCheckBox("G32", False)
                         SetCheckBox("G33", False)
