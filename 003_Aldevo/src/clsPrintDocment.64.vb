@@ -141,10 +141,10 @@ Partial Public Class clsPrintDocment
 
                     '般特区分による「許可」名称の設定
                     Dim strHt As String = String.Empty
-                    ' The kind code is read as a string but compared with integers, which Option
-                    ' Strict Off allows. 1, 2 and 3 map to 般, 特 and 般特; any other value leaves the
+                    ' The kind code is read as a string and turned into a number with Val, which
+                    ' gives 0 for an empty or non-numeric code. 1, 2 and 3 map to 般, 特 and 般特; any other value leaves the
                     ' label empty.
-                    Select Case mclsCP.gvarNullToEmpty(dtb11(cnt)("Hantoku"))
+                    Select Case Val(mclsCP.gvarNullToEmpty(dtb11(cnt)("Hantoku")))
                         ' The half-width spaces around a single full-width character make it as
                         ' wide as the two-character 般特 label.
                         Case 1 : strHt = " 般 "
