@@ -153,6 +153,8 @@ Partial Public Class clsPrintDocment
         Dim strSQL As String = "SELECT * FROM T_CorporateType WHERE CorporateCD = " & kind.ToString & ";"
         oleAdp.SelectCommand = New OleDb.OleDbCommand(strSQL, oleCnn)
         oleAdp.Fill(dtm0709)
+        oleCnn.Dispose()
+        oleAdp.Dispose()
 
         Dim CorporateTypeStr As String = mclsCP.gvarNullToEmpty(dtm0709(0).Item("CorporateType"))
         Select Case locate
@@ -383,8 +385,8 @@ Partial Public Class clsPrintDocment
                     lngKanaDelIndex = StrConv(strPrefKana, vbNarrow).IndexOf(strDelete)
                     If lngKanaDelIndex = 0 Then
                         ' The first matching prefecture ends the search. Replace runs on the
-                        ' original string, not the narrowed copy.
-                        Return strPrefKana.Replace(strDelete, "")
+                        ' narrowed copy.
+                        Return StrConv(strPrefKana, vbNarrow).Replace(strDelete, "")
                     End If
 
                 Next
