@@ -127,7 +127,7 @@ Partial Public Class clsPrintDocment
                                 ' or none, falls through to the year test below.
                                 Case "平成" : Nengo1 = "H"
                                 Case Else
-                                    If Not objWork(i)("PeriodYear1") = "" Then
+                                    If Not Nz(objWork(i)("PeriodYear1"), "") = "" Then
                                         ' The string year is compared as a number. A year of 21 to
                                         ' 31 is taken as H and any other year as R. Example: "30"
                                         ' gives "H30年" and "2" gives "R2年". An empty year gets no
@@ -144,7 +144,7 @@ Partial Public Class clsPrintDocment
                             Select Case Nz(objWork(i)("PeriodNengo2"), "")
                                 Case "平成" : Nengo2 = "H"
                                 Case Else
-                                    If Not objWork(i)("PeriodYear2") = "" Then
+                                    If Not Nz(objWork(i)("PeriodYear2"), "") = "" Then
                                         If Nz(objWork(i)("PeriodYear2"), "") >= 21 AndAlso Nz(objWork(i)("PeriodYear2"), "") <= 31 Then
                                             Nengo2 = "H"
                                         Else
@@ -250,7 +250,7 @@ Partial Public Class clsPrintDocment
                         Select Case Nz(objWork(intStart)("PeriodNengo1"), "")
                             Case "平成" : Nengo1 = "H"
                             Case Else
-                                If Not objWork(intStart)("PeriodYear1") = "" Then
+                                If Not Nz(objWork(intStart)("PeriodYear1"), "") = "" Then
                                     If Nz(objWork(intStart)("PeriodYear1"), "") >= 21 AndAlso Nz(objWork(intStart)("PeriodYear1"), "") <= 31 Then
                                         Nengo1 = "H"
                                     Else
@@ -263,7 +263,7 @@ Partial Public Class clsPrintDocment
                         Select Case Nz(objWork(intStart)("PeriodNengo2"), "")
                             Case "平成" : Nengo2 = "H"
                             Case Else
-                                If Not objWork(intStart)("PeriodYear2") = "" Then
+                                If Not Nz(objWork(intStart)("PeriodYear2"), "") = "" Then
                                     If Nz(objWork(intStart)("PeriodYear2"), "") >= 21 AndAlso Nz(objWork(intStart)("PeriodYear2"), "") <= 31 Then
                                         Nengo2 = "H"
                                     Else

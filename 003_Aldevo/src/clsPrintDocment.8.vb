@@ -195,7 +195,7 @@ Partial Public Class clsPrintDocment
 
                         ' An empty year leaves the era letter empty, so the cell starts directly
                         ' with "年".
-                        If objJoutai.Item(y)("PeriodYear1") <> "" Then
+                        If Nz(objJoutai.Item(y)("PeriodYear1"), "") <> "" Then
                             ' With no usable era, a year from 21 to 31 is printed as "H" and any
                             ' other year as "R". For example, 25 gives "H25年4月1日" and 3 gives
                             ' "R3年…". The year is compared as a number, so a year that is not
@@ -219,7 +219,7 @@ Period1:
                             Case Else
                         End Select
 
-                        If objJoutai.Item(y)("PeriodYear2") <> "" Then
+                        If Nz(objJoutai.Item(y)("PeriodYear2"), "") <> "" Then
                             If Nz(objJoutai.Item(y)("PeriodYear2"), "") >= 21 AndAlso Nz(objJoutai.Item(y)("PeriodYear2"), "") <= 31 Then
                                 strPeriodNengo2 = "H"
                             Else
@@ -338,7 +338,7 @@ Period2:
                             Case Else
                         End Select
 
-                        If objJoutai.Item(y)("PeriodYear1") <> "" Then
+                        If Nz(objJoutai.Item(y)("PeriodYear1"), "") <> "" Then
                             If Nz(objJoutai.Item(y)("PeriodYear1"), "") >= 21 AndAlso Nz(objJoutai.Item(y)("PeriodYear1"), "") <= 31 Then
                                 strPeriodNengo1 = "H"
                             Else
@@ -356,7 +356,7 @@ Period3:
                             Case Else
                         End Select
 
-                        If objJoutai.Item(y)("PeriodYear2") <> "" Then
+                        If Nz(objJoutai.Item(y)("PeriodYear2"), "") <> "" Then
                             If Nz(objJoutai.Item(y)("PeriodYear2"), "") >= 21 AndAlso Nz(objJoutai.Item(y)("PeriodYear2"), "") <= 31 Then
                                 strPeriodNengo2 = "H"
                             Else
