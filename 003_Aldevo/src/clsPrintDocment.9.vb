@@ -105,6 +105,8 @@ Partial Public Class clsPrintDocment
                 ' A cancellation raised while the data was loading ends here with False, before
                 ' any cell is written.
                 If gPrintCancel = True Then
+                    XlsReport1.Page.End()
+                    XlsReport1.Report.End()
                     Return False
                 End If
 
@@ -118,7 +120,7 @@ Partial Public Class clsPrintDocment
                 Dim strTRN As String = String.Empty
                 ' Only a CorporatePrivate value equal to 1 builds the name through
                 ' TrnEditAldevo. Any other value prints TRN as stored.
-                If Nz(datComp(0)("CorporatePrivate"), "") = 1 Then    '個人会社の場合
+                If Nz(datComp(0)("CorporatePrivate"), 0) = 1 Then    '個人会社の場合
                     ' datComp(0), datApp(0) and datLic(0) expect at least one row for the company.
                     strTRN = TrnEditAldevo(Nz(datComp(0)("TRN"), Nothing), Nz(datComp(0)("CorporateType"), 0), Nz(datComp(0)("CorporateTypePos"), 1), 1)
                 Else
@@ -302,6 +304,8 @@ Partial Public Class clsPrintDocment
                 datApp = dbAcc.GetApplicantData(lngCompanyCD, True)
 
                 If gPrintCancel = True Then
+                    XlsReport1.Page.End()
+                    XlsReport1.Report.End()
                     Return False
                 End If
 
@@ -313,7 +317,7 @@ Partial Public Class clsPrintDocment
                 End If
 
                 Dim strTRN As String = String.Empty
-                If Nz(datComp(0)("CorporatePrivate"), "") = 1 Then    '個人会社の場合
+                If Nz(datComp(0)("CorporatePrivate"), 0) = 1 Then    '個人会社の場合
                     strTRN = TrnEditAldevo(Nz(datComp(0)("TRN"), Nothing), Nz(datComp(0)("CorporateType"), 0), Nz(datComp(0)("CorporateTypePos"), 1), 1)
                 Else
                     strTRN = Nz(datComp(0)("TRN"), "")
