@@ -195,6 +195,9 @@ Public Class frm502
 
             End If
 
+        Catch ex As frm502Exception
+            Throw
+
         Catch ex As Exception
             Call gErrMsg("frm502 - Set_SubData", ex.StackTrace, enmErrMsg.errStop)
             Throw New frm502Exception
@@ -235,7 +238,7 @@ Public Class frm502
                     MsgBox("この事務所に従業員が存在しません。" _
                             & vbCrLf & "事務所マスタの職員データを確認してください。" _
                             , MsgBoxStyle.Question, "確認")
-                    Me.Dispose()
+                    Throw New frm502Exception
                 End If
 
                 ' A blank row at index 0 lets the combo show no staff; its StaffCD of 0 is what
@@ -269,6 +272,9 @@ Public Class frm502
                 End If
             End With
 
+        Catch ex As frm502Exception
+            Throw
+
         Catch ex As Exception
             Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - Set_ComboBox_Staff", ex.StackTrace, enmErrMsg.errStop)
             Throw New frm502Exception
@@ -288,9 +294,8 @@ Public Class frm502
     ''' <remarks></remarks>
     Private Sub Set_AllData()
 
-        ' The outer handler also catches the frm502Exception thrown by the inner one. A failed
-        ' read is therefore reported and loading goes on without the record; Set_ComboBox_Staff
-        ' then fails when it reads ds502, and the form closes.
+        ' The outer handler passes on the frm502Exception thrown by the inner one, so a failed
+        ' read is reported once and the form closes.
         Try
             Dim objConnection As OleDbConnection = New OleDbConnection()
             Dim objAdapter As OleDbDataAdapter = New OleDbDataAdapter()
@@ -313,6 +318,9 @@ Public Class frm502
                 objAdapter.Dispose()
 
             End Try
+
+        Catch ex As frm502Exception
+            Throw
 
         Catch ex As Exception
             Call gErrMsg("frm502 - Set_AllData", ex.StackTrace, enmErrMsg.errResumeNext)
@@ -482,11 +490,13 @@ Public Class frm502
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdSaveClose_Click(sender As Object, e As EventArgs) Handles cmdSaveClose.Click
-        ' updateExec shows its own error messages and does not rethrow, so the form closes here
-        ' whether or not the record was written.
+        ' updateExec shows its own error messages and throws frm502Exception on failure, so the
+        ' form closes here only when the record was written.
         Try
             Call updateExec()
             Me.Close()
+
+        Catch ex As frm502Exception
 
         Catch ex As Exception
             Call gErrMsg("frm502 - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext)
@@ -618,11 +628,16 @@ Public Class frm502
 
             Catch ex As DBConcurrencyException
                 Call gErrMsg("frm502 - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop)
+                Throw New frm502Exception
 
             Catch ex As Exception
                 Call gErrMsg("frm502 - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop)
+                Throw New frm502Exception
 
             End Try
+
+        Catch ex As frm502Exception
+            Throw
 
         Catch ex As Exception
             Call gErrMsg("frm502 - entryExec", ex.StackTrace, enmErrMsg.errResumeNext)
