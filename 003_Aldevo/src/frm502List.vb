@@ -126,15 +126,21 @@ Public Class frm502List
     ''' </summary>
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
 
-        If dgvList.RowCount > 0 Then
-            If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
-                ' The row is deleted by its hidden ID, and the list is then reloaded from the
-                ' database.
-                Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_502")
-                '再表示
-                Call Set_AllData_502()
+        Try
+            If dgvList.RowCount > 0 Then
+                If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
+                    ' The row is deleted by its hidden ID, and the list is then reloaded from the
+                    ' database.
+                    Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_502")
+                    '再表示
+                    Call Set_AllData_502()
+                End If
             End If
-        End If
+        Catch pEx As frm502ListException
+            ' The error message has already been shown.
+        Catch ex As Exception
+            Call gErrMsg("frm502List - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
     End Sub
 
     ''' <summary>
@@ -200,7 +206,7 @@ Public Class frm502List
             Dim lngSelID As Long
 
             'ダイアログの呼び先で閉じれなかったときの選択位置を設定
-            lngSelID = dgvList.RowCount
+            lngSelID = 0
 
             '編集時は選択位置IDを設定
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
@@ -219,7 +225,7 @@ Public Class frm502List
             'データセットを再取得
             Call Set_AllData_502()
 
-            ' A value of zero, as when adding to an empty list, skips restoring the selection.
+            ' A value of zero, as when adding, skips restoring the selection.
             If lngSelID > 0 Then
                 '選択位置を復元
                 Call Set_SelectDataGridView(lngSelID)
