@@ -15,8 +15,8 @@ Public Class frmAddAgentPerformance
     Private mrmds As New DataSet
 
     ''' <summary>
-    ''' Snapshot of the stored rows at load. It is never bound to the grid and is only compared
-    ''' against on save.
+    ''' Snapshot of the stored rows, taken at load and extended by each row inserted on save. It is
+    ''' never bound to the grid and is only compared against on save.
     ''' </summary>
     Private cntmds As New DataSet
 
@@ -63,7 +63,7 @@ Public Class frmAddAgentPerformance
 
     ''' <summary>
     ''' Fills two datasets from the same query. mrmds is bound to the grid and takes the edits,
-    ''' while cntmds keeps the rows as stored at load so the save can tell inserts, updates and
+    ''' while cntmds keeps the stored rows (as loaded, plus rows inserted since) so the save can tell inserts, updates and
     ''' deletes apart. Failures are reported here and rethrown as AddAgentPerformanceException.
     ''' </summary>
     Private Sub Set_AllData()
@@ -108,7 +108,7 @@ Public Class frmAddAgentPerformance
 
     ''' <summary>
     ''' Asks for confirmation only when rows are selected. Answering no cancels the delete.
-    ''' Otherwise the row leaves the grid, and if it was stored at load, the save deletes it from
+    ''' Otherwise the row leaves the grid, and if it was stored, the save deletes it from
     ''' the table.
     ''' </summary>
     Private Sub mrowAddAgentPerformance_UserDeletingRow(sender As Object, e As RowCancelEventArgs) Handles mrowAddAgentPerformance.UserDeletingRow
@@ -247,9 +247,10 @@ Public Class frmAddAgentPerformance
                     List.AddSqlParameter(New SqlClient.SqlParameter("@LandBuildFeeLendBorrow", SqlDbType.Money)).Value = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("LandBuildFeeLendBorrow").Value
                     List.AddSqlParameter(New SqlClient.SqlParameter("@Order", SqlDbType.Int)).Value = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("Order").Value
                     dba.ExecuteScalar(strAddSQL, List)
+                    cntmds.Tables(0).Rows.Add().Item("ID") = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("ID").Value
                 Next
             Else
-                ' Mixed case: rows whose ID was stored at load are updated and the rest inserted,
+                ' Mixed case: rows whose ID was stored are updated and the rest inserted,
                 ' then stored IDs that no longer appear in the grid are deleted. An empty grid
                 ' with nothing stored also ends up here, and both loops run zero times.
                 For i As Integer = 0 To mrowAddAgentPerformance.Rows.Count - 2
@@ -258,8 +259,8 @@ Public Class frmAddAgentPerformance
                     If IsDBNull(CType(mrowAddAgentPerformance.Rows(i), Section).Cells("ID").Value) Then
                         CType(mrowAddAgentPerformance.Rows(i), Section).Cells("ID").Value = GetMediationInfoID()
                     End If
-                    ' Update or insert is decided against cntmds as it was filled at load, not
-                    ' against the current table.
+                    ' Update or insert is decided against cntmds (the load plus rows inserted since),
+                    ' not against the current table.
                     If cntmds.Tables(0).Select("ID = '" & CType(mrowAddAgentPerformance.Rows(i), Section).Cells("ID").Value & "'").Length > 0 Then
                         Dim List As New List(Of SqlClient.SqlParameter)
                         List.AddSqlParameter(New SqlClient.SqlParameter("@ID", SqlDbType.Int)).Value = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("ID").Value
@@ -318,10 +319,11 @@ Public Class frmAddAgentPerformance
                         List.AddSqlParameter(New SqlClient.SqlParameter("@LandBuildFeeLendBorrow", SqlDbType.Money)).Value = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("LandBuildFeeLendBorrow").Value
                         List.AddSqlParameter(New SqlClient.SqlParameter("@Order", SqlDbType.Int)).Value = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("Order").Value
                         dba.ExecuteScalar(strAddSQL, List)
+                        cntmds.Tables(0).Rows.Add().Item("ID") = CType(mrowAddAgentPerformance.Rows(i), Section).Cells("ID").Value
                     End If
                 Next
 
-                ' Deletes each row stored at load whose ID matches no saved grid row. A match
+                ' Deletes each stored row whose ID matches no saved grid row. A match
                 ' exits the scan early, and the delete fires only when the scan reaches the last
                 ' saved row without a match.
                 For i As Integer = 0 To cntmds.Tables(0).Rows.Count - 1

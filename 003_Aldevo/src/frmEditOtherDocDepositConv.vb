@@ -13,7 +13,7 @@ Public Class frmEditOtherDocDepositConv
     Private mrmds As New DataSet
     ''' <summary>
     ''' Second copy of the loaded rows. mrmds is bound to the grid and changes with edits, so save
-    ''' compares the grid against this untouched snapshot.
+    ''' compares the grid against this snapshot, to which save adds the ID of each row it inserts.
     ''' </summary>
     Private cntmds As New DataSet
 
@@ -248,6 +248,7 @@ Public Class frmEditOtherDocDepositConv
 
                     ' An unparsable year or date is stored as NULL rather than rejected.
                     mclsDB.ExecuteScalar(strInsertSQL, updateParams)
+                    cntmds.Tables(0).Rows.Add().Item("ID") = dgvDepositOffice.Rows(j).Cells("txtID").Value
                 Next
 
             Else
@@ -277,6 +278,7 @@ Public Class frmEditOtherDocDepositConv
                         insertParams.AddSqlParameter(New SqlParameter("@DepositDate", SqlDbType.DateTime)).Value = IIf(IsDate(dgvDepositOffice.Rows(k).Cells("txtDepositDate").Value), dgvDepositOffice.Rows(k).Cells("txtDepositDate").Value, DBNull.Value)
 
                         mclsDB.ExecuteScalar(strInsertSQL, insertParams)
+                        cntmds.Tables(0).Rows.Add().Item("ID") = dgvDepositOffice.Rows(k).Cells("txtID").Value
                     End If
                 Next
 
