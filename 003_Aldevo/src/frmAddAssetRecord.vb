@@ -243,10 +243,10 @@ Public Class frmAddAssetRecord
             Dim prmList As List(Of SqlParameter)
             prmList = New List(Of SqlParameter)
 
-            ' GetFORTUNEID(False) already returns MAX(ID)+1, and this adds 1 more. With a highest
-            ' ID of 7 the query returns 8 and the row is inserted with ID 9. With an empty table
-            ' it returns 1 and the row gets ID 2.
-            prmList.AddSqlParameter(New SqlParameter("@ID", SqlDbType.Int)).Value = lngFornuneID + 1
+            ' GetFORTUNEID(False) already returns MAX(ID)+1, which is used as the new ID. With a
+            ' highest ID of 7 the query returns 8 and the row is inserted with ID 8. With an empty
+            ' table it returns 1 and the row gets ID 1.
+            prmList.AddSqlParameter(New SqlParameter("@ID", SqlDbType.Int)).Value = lngFornuneID
             prmList.AddSqlParameter(New SqlParameter("@BelongCompanyCD", SqlDbType.Int)).Value = mlngCompanyCD
             ' A new record starts with every amount at 0 and every note empty.
             prmList.AddSqlParameter(New SqlParameter("@CashDepositPrice", SqlDbType.Money)).Value = 0
@@ -276,13 +276,15 @@ Public Class frmAddAssetRecord
             prmList.AddSqlParameter(New SqlParameter("@OtherPrice2", SqlDbType.Money)).Value = 0
             prmList.AddSqlParameter(New SqlParameter("@OtherSummary2", SqlDbType.NVarChar)).Value = ""
 
-            ' Errors here are reported and not rethrown, so Load still goes on to read the table
-            ' whether or not the insert succeeded.
+            ' Errors here are reported and rethrown as AddAssetRecordException, so Load closes the
+            ' form when the insert fails.
             _db.ExecuteScalar(_sql, prmList)
         Catch ex As DBConcurrencyException
             Call gErrMsg("frmAddAssetRecord - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace)
+            Throw New AddAssetRecordException
         Catch ex As Exception
             Call gErrMsg("frmAddAssetRecord - cmdSaveClose_Click", ex.StackTrace)
+            Throw New AddAssetRecordException
         End Try
     End Sub
 

@@ -21,9 +21,9 @@ Partial Public Class frmCompanyInfo
                                           @AdvancePaymentSummary,@OtherPrice2,@OtherSummary2)"
             FORTUNEID = GetFORTUNEID(False)
             param = New List(Of SqlParameter)
-            ' The new ID is one above the value from GetFORTUNEID, so 41 gives 42. The parameter
+            ' GetFORTUNEID(False) already returns MAX(ID)+1, which is the new ID. The parameter
             ' is Int, so a value outside the Int32 range fails when the command runs.
-            param.AddSqlParameter(New SqlParameter("@ID", SqlDbType.Int)).Value = FORTUNEID + 1
+            param.AddSqlParameter(New SqlParameter("@ID", SqlDbType.Int)).Value = FORTUNEID
             param.AddSqlParameter(New SqlParameter("@BelongCompanyCD", SqlDbType.Int)).Value = mlngCompanyCD
             ' Every price is 0 and every summary is empty, so the company gets a blank asset
             ' record to fill in later.
