@@ -162,7 +162,7 @@ Public Class frmAddDocForm
                         ' row without a matching ID. With 3 real rows, i runs 0 to 2 and the
                         ' delete fires at i = 2.
                         For i As Integer = 0 To dgvDoc.Rows.Count - 2
-                            If mdbs.Tables(0).Rows(j).Item("ID") = dgvDoc.Rows(i).Cells("ID").Value Then
+                            If mdbs.Tables(0).Rows(j).Item("ID") = mclsCP.gvarNullToZero(dgvDoc.Rows(i).Cells("ID").Value) Then
                                 Exit For
                             ElseIf i = dgvDoc.Rows.Count - 2 Then
                                 cmdParams = New List(Of SqlClient.SqlParameter)
@@ -279,7 +279,7 @@ Public Class frmAddDocForm
             '選択行分のみDataRow単位で印刷する
             For i = 0 To dgvDoc.SelectedRows.Count - 1
                 'DataGridを並び替えている場合でも、正常に選択行を取得出来るようにした
-                dr(i) = CType(dgvDoc.DataSource, DataTable).Rows(aryIndex(i))
+                dr(i) = CType(dgvDoc.Rows(aryIndex(i)).DataBoundItem, DataRowView).Row
 
                 Call mclsCP.ExecPrint(dr(i), 0, "", False, Nothing, 0)
             Next i
