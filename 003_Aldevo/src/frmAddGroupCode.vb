@@ -105,7 +105,7 @@ Public Class frmAddGroupCode
             ElseIf mdbs.Tables(0).Rows.Count = 0 And dgvGroupCode.Rows.Count > 1 Then
                 ' The loop stops at Count - 2 so the grid's trailing new-entry row is skipped.
                 For row As Integer = 0 To dgvGroupCode.Rows.Count - 2
-                    If IsNothing(dgvGroupCode.Rows(row).Cells("Code").Value) Then
+                    If IsNothing(dgvGroupCode.Rows(row).Cells("Code").Value) OrElse IsDBNull(dgvGroupCode.Rows(row).Cells("Code").Value) Then
                         dgvGroupCode.Rows(row).Cells("Code").Value = GetGroupID("Code")
                     End If
                     Dim Param As New List(Of SqlParameter)
@@ -118,7 +118,7 @@ Public Class frmAddGroupCode
                     If IsDBNull(dgvGroupCode.Rows(row).Cells("ID").Value) Then
                         dgvGroupCode.Rows(row).Cells("ID").Value = GetGroupID("ID")
                     End If
-                    If IsNothing(dgvGroupCode.Rows(row).Cells("Code").Value) Then
+                    If IsNothing(dgvGroupCode.Rows(row).Cells("Code").Value) OrElse IsDBNull(dgvGroupCode.Rows(row).Cells("Code").Value) Then
                         dgvGroupCode.Rows(row).Cells("Code").Value = GetGroupID("Code")
                     End If
                     ' The ID is looked up in the snapshot taken at load. If found, the row is
@@ -231,7 +231,7 @@ Public Class frmAddGroupCode
                                   e As DataGridViewCellEventArgs)
         Try
             Dim objSender As DataGridView = CType(sender, DataGridView)
-            Dim strHiraganaColumns As String() = {"Name"}
+            Dim strHiraganaColumns As String() = {"GroupName"}
 
             'ヘッダーとかの上で押された時は何もいない
             If e.ColumnIndex > -1 And e.RowIndex > -1 Then
