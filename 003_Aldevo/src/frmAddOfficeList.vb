@@ -327,6 +327,9 @@ Public Class frmAddOfficeList
             '一覧再表示
             Call Set_AllData()
 
+        Catch ex As OfficeMstListException
+            'メッセージは表示済み（Set_AllData メソッド）
+            Exit Sub
         Catch ex As Exception
             Call gErrMsg("frmAddOfficeList - Delete_List", ex.StackTrace, enmErrMsg.errResumeNext)
             Exit Sub
