@@ -445,14 +445,17 @@ Public Class frm502
             ' Space in a date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And Me.txtAddDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum._DateYMD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Space And Me.txtBusinessStartDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtBusinessStartDate, clsCommon.DateBuilderModeEnum._DateYMD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Space And Me.txtBusinessEndDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtBusinessEndDate, clsCommon.DateBuilderModeEnum._DateYMD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
 

@@ -231,6 +231,7 @@ Public Class frmAddEmployeeChangeNoticeEmployee
             ' turned into Tab to move to the next field.
             If e.KeyCode = Keys.Space And txtModDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.kara,
                                             clsCommon.enmObjectType.txt)
             End If

@@ -176,6 +176,7 @@ Public Class frmAddOfficeDetail
             ' Space opens the date picker on the focused date box instead of typing a space.
             If e.KeyCode = Keys.Space And (txtContractDate.Focused Or txtContractFrom.Focused Or txtContractTo.Focused) Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 If txtContractDate.Focused = True Then
                     mclsCP.Set_DateBuilder(txtContractDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
                 End If

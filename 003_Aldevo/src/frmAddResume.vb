@@ -187,10 +187,11 @@ Public Class frmAddResume
 
         Try
 
-            ' Space on a date cell opens the date builder, and Handled keeps the space from being
+            ' Space on a date cell opens the date builder, and SuppressKeyPress keeps the space from being
             ' typed into the cell.
             If e.KeyCode = Keys.Space And mrowAddResume.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
 
                 Dim strDateColumn As String() = {"PeriodFrom", "PeriodTo"}
 

@@ -234,8 +234,9 @@ Partial Public Class frmAddStaff
     'フルタイム、定職用
     Private Sub setFullTime()
         Try
-            ' A null or unlisted flag leaves both radio buttons as they were, so they can still
-            ' show the previously viewed row's choice.
+            ' A null or unlisted flag leaves both radio buttons unchecked.
+            radFullTime.Checked = False
+            radNotFullTime.Checked = False
             If Not IsDBNull(mdrv("FullTimeFlg")) Then
                 If mdrv("FullTimeFlg") = enmFullTimeFlg._FullTime Then
                     radFullTime.Checked = True
@@ -261,9 +262,9 @@ Partial Public Class frmAddStaff
                     mdrv("ExecutiveNM") = cmbExecutiveNM.Text
                 End If
             End If
-            ' A null FullTimeFlg is never set from the radios, and if neither radio is checked the
+            ' The flag is set from the checked radio; if neither radio is checked the
             ' stored flag is kept.
-            If Not IsDBNull(mdrv("FullTimeFlg")) Then
+            If radFullTime.Checked Or radNotFullTime.Checked Then
                 If radFullTime.Checked Then mdrv("FullTimeFlg") = enmFullTimeFlg._FullTime
                 If radNotFullTime.Checked Then mdrv("FullTimeFlg") = enmFullTimeFlg._NotFulltime
             End If
@@ -335,6 +336,7 @@ Partial Public Class frmAddStaff
             ' decides which one gets the date picker.
             If e.KeyCode = Keys.Space And (txtBirthday.Focused Or txtRegistDate.Focused Or txtJoinedDate.Focused Or txtExpirationDate.Focused Or txtShootingDate.Focused) Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 If txtBirthday.Focused Then
                     mclsCP.Set_DateBuilder(txtBirthday, DateBuilderModeEnum.DateOnly, enmObjectType._TextBox, False, enmCalendarType._JpDateStr)
                 End If

@@ -224,6 +224,7 @@ Public Class frmAddStaffSearch
         Try
             If e.KeyCode = Keys.Space Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(sender, clsCommon.DateBuilderModeEnum.MonthYearMode, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
         Catch ex As Exception

@@ -393,6 +393,7 @@ Public Class frmAddStockholder
             If e.KeyCode = Keys.Space And txtBirthday.Focused Then
 
                 e.Handled = True
+                e.SuppressKeyPress = True
                 If Me.txtBirthday.Focused Then
                     Call mclsCP.Set_DateBuilder(txtBirthday)
                 End If

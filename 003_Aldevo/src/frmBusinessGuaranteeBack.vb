@@ -295,17 +295,20 @@ Public Class frmBusinessGuaranteeBack
 
     Private Sub frmEditOtherDocDeath_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
         Try
-            ' e.Handled keeps the space out of the date box when the date builder opens.
+            ' e.SuppressKeyPress keeps the space out of the date box when the date builder opens.
             If e.KeyCode = Keys.Space And txtBackDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtBackDate, clsCommon.DateBuilderModeEnum.GeneralMode, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Space And txtAddDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum.GeneralMode, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Space And txtAbolitionDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtAbolitionDate, clsCommon.DateBuilderModeEnum.GeneralMode, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             ' Enter acts like Tab and moves focus to the next control in tab order.

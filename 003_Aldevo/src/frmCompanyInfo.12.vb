@@ -45,6 +45,7 @@ Partial Public Class frmCompanyInfo
                 ' The key is marked handled whenever this grid has focus, even when the current
                 ' cell is not one of the date cells.
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Dim targetNames As String() = {"txtDate1", "txtDate2", "txtDate3", "txtDate4", "txtDate5", "txtDate6", "txtDate7"}
                 If targetNames.Contains(MrowBusinessHistory.CurrentCell.Name) Then
                     Dim bolCancel As Boolean = False
@@ -65,6 +66,7 @@ Partial Public Class frmCompanyInfo
             'スペースキー押下時カレンダー表示
             If e.KeyCode = Keys.Space And (mrowAddTradePerformance.Focused) Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Dim targetNames As String() = {"PeriodFrom", "PeriodTo"}
                 If targetNames.Contains(mrowAddTradePerformance.CurrentCell.Name) Then
                     Dim bolCancel As Boolean = False
@@ -80,6 +82,7 @@ Partial Public Class frmCompanyInfo
             'スペースキー押下時カレンダー表示
             If e.KeyCode = Keys.Space And (mrowAddAgentPerformance.Focused) Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Dim targetNames As String() = {"PeriodFrom", "PeriodTo"}
                 If targetNames.Contains(mrowAddAgentPerformance.CurrentCell.Name) Then
                     Dim bolCancel As Boolean = False
@@ -95,6 +98,7 @@ Partial Public Class frmCompanyInfo
             'スペースキー押下時カレンダー表示
             If e.KeyCode = Keys.Space And (mrowGroup.Focused) Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Dim targetNames As String() = {"txtSubscribeDate", "txtSubscribeDate"}
                 If targetNames.Contains(mrowGroup.CurrentCell.Name) Then
                     Dim bolCancel As Boolean = False

@@ -390,9 +390,10 @@ Partial Public Class frmCompanyInfo
             ' While txtTRN has focus, Space and Enter get no special handling from this form.
             If txtTRN.Focused Then Exit Sub
             If e.KeyCode = Keys.Space And (txtExpirationDate.Focused Or txtFormationDate.Focused Or txtInitiationDate.Focused Or txtKessanDate.Focused) Then
-                ' Handled stops the space from being typed into the date box that opens the
+                ' SuppressKeyPress stops the space from being typed into the date box that opens the
                 ' picker.
                 e.Handled = True
+                e.SuppressKeyPress = True
                 If txtExpirationDate.Focused Then mclsCP.Set_DateBuilder(txtExpirationDate, clsCommon.DateBuilderModeEnum._Today, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
                 If txtFormationDate.Focused Then mclsCP.Set_DateBuilder(txtFormationDate, clsCommon.DateBuilderModeEnum._Today, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
                 If txtInitiationDate.Focused Then mclsCP.Set_DateBuilder(txtInitiationDate, clsCommon.DateBuilderModeEnum._Today, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)

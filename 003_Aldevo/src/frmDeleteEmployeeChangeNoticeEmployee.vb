@@ -271,6 +271,7 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
             ' Space in the date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtModDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtModDate, DateBuilderModeEnum.Empty, enmObjectType.Date_, False, enmCalendarType._JpDateStr)
             End If
             ' EnterキーでTab

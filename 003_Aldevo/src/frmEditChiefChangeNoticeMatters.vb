@@ -219,10 +219,11 @@ Public Class frmEditChiefChangeNoticeMatters
 
         Try
 
-            ' Space on either date box opens the date builder. Handled is set so the space is not
+            ' Space on either date box opens the date builder. SuppressKeyPress is set so the space is not
             ' typed into the box.
             If e.KeyCode = Keys.Space And (txtModDate.Focused = True Or txtModDateBef.Focused = True) Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Dim txtTarget As TextBox = txtModDate
                 If txtModDateBef.Focused = True Then txtTarget = txtModDateBef
                 Call mclsCP.Set_DateBuilder(txtTarget, clsCommon.DateBuilderModeEnum._BirthDate, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)

@@ -54,6 +54,7 @@ Public Class frmEditDocBase
     Private Sub frmEditDocBase_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Space AndAlso Array.IndexOf(mtxtDates, ActiveControl) >= 0 Then
             e.Handled = True
+            e.SuppressKeyPress = True
             Call txtDate_Click(ActiveControl, e)
         ElseIf e.KeyCode = Keys.Return AndAlso Not (TypeOf ActiveControl Is TextBox AndAlso DirectCast(ActiveControl, TextBox).Multiline) Then
             e.Handled = True

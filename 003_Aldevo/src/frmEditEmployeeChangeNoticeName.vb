@@ -277,6 +277,7 @@ Public Class frmEditEmployeeChangeNoticeName
             ' In the date box, Space opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtModDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder( _
                                 txtModDate _
                             , clsCommon.DateBuilderModeEnum._DateBuilderMode _

@@ -240,6 +240,7 @@ Public Class frmEditEmployeeChangeNoticeRelocation
             ' Space in the date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtModDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum._Text, clsCommon.enmObjectType._TextBox, , clsCommon.enmCalendarType._JpDateStr)
             End If
             ' Enter moves focus to the next control, as Tab does.

@@ -216,6 +216,7 @@ Public Class frmEditOtherDocCommit
             'スペースキー押下
             If e.KeyCode = Keys.Space And txtDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
             ElseIf e.KeyCode = Keys.Space And txtAddDate.Focused Then
                 e.Handled = True

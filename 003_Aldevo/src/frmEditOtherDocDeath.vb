@@ -303,14 +303,17 @@ Public Class frmEditOtherDocDeath
         Try
             If e.KeyCode = Keys.Space And txtNotificationDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtNotificationDate, clsCommon.DateBuilderModeEnum._Normal, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Space And txtAddDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum._Normal, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Space And txtRegistDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtRegistDate, clsCommon.DateBuilderModeEnum._Normal, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Enter Then

@@ -311,9 +311,10 @@ Public Class frmEditOtherDocDeposit
         Try
 
             If e.KeyCode = Keys.Space And txtDepositDate.Focused Then
-                ' Marking the key handled keeps the space out of the box while the date builder
+                ' Suppressing the key press keeps the space out of the box while the date builder
                 ' fills it.
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtDepositDate, clsCommon.DateBuilderModeEnum._Now, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             ElseIf e.KeyCode = Keys.Space And txtNotificationDate.Focused Then
                 e.Handled = True

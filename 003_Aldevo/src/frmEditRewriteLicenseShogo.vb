@@ -256,6 +256,7 @@ Public Class frmEditRewriteLicenseShogo
             ' Space in the date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtModDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.Selection, clsCommon.enmObjectType._msTextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             ' Enter is swallowed and replaced by Tab, so it moves to the next control.

@@ -117,7 +117,8 @@ Public Class frmNewModDocNM
             'Spaceキーでカレンダー表示
             If e.KeyCode = Keys.Space And txtModDate.Focused Then
                 e.Handled = True
-                ' Handled stops the space from being typed into the date box while the calendar
+                e.SuppressKeyPress = True
+                ' SuppressKeyPress stops the space from being typed into the date box while the calendar
                 ' opens.
                 mclsCP.Set_DateBuilder(txtModDate, CType(0, clsCommon.DateBuilderModeEnum), CType(1, clsCommon.enmObjectType), False, clsCommon.enmCalendarType._JpDateStr)
             End If

@@ -101,6 +101,7 @@ Public Class frmNewModDocSubDaihyou
 
             If e.KeyCode = Keys.Space And TxtModDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(TxtModDate)
             ElseIf e.KeyCode = Keys.Space And TxtBefDate.Focused = True Then
                 e.Handled = True

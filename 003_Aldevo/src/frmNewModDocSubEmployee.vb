@@ -400,6 +400,7 @@ Public Class frmNewModDocSubEmployee
             ' Space on either date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtModDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.CurrentDate, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             ElseIf e.KeyCode = Keys.Space And TxtBefDate.Focused = True Then
                 e.Handled = True

@@ -119,10 +119,11 @@ Public Class frmNewModDocSubExecutive
                 Exit Sub
             End If
             
-            ' KeyPreview lets the form see Space before the text box does. Handled stops the space
+            ' KeyPreview lets the form see Space before the text box does. SuppressKeyPress stops the space
             ' from being typed, and the date builder opens instead.
             If e.KeyCode = Keys.Space And txtModDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.FormEntry, _
                                                         clsCommon.enmObjectType.TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             ElseIf e.KeyCode = Keys.Space And TxtBefDate.Focused = True Then

@@ -130,6 +130,7 @@ Public Class frmNewModDocSubOfficeNM
             ' Space in a date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtModDate.Focused = True Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtModDate)
             ElseIf e.KeyCode = Keys.Space And TxtBefDate.Focused = True Then
                 e.Handled = True

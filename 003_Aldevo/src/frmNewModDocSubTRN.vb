@@ -217,6 +217,7 @@ Public Class frmNewModDocSubTRN
             If e.KeyCode = Keys.Space And txtModDate.Focused = True Then
                 ' e.Handledプロパティに trueを設定します。
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(txtModDate)
             End If
             ' Enter moves focus to the next control, as Tab does.

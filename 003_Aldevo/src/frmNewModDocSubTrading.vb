@@ -375,6 +375,7 @@ Public Class frmNewModDocSubTrading
             ' KeyPreview is set in Load so that the form sees these keys first.
             If e.KeyCode = Keys.Space And txtModDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.AllDateMode, clsCommon.enmObjectType.TextBoxType, False, clsCommon.enmCalendarType._JpDateStr)
             ElseIf e.KeyCode = Keys.Space And TxtBefDate.Focused Then
                 e.Handled = True

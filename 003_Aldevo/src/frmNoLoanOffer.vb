@@ -287,6 +287,7 @@ Public Class frmNoLoanOffer
             ' Space in the date box opens the date builder instead of typing a space.
             If e.KeyCode = Keys.Space And txtAddDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtAddDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
             End If
 

@@ -119,6 +119,7 @@ Public Class frmPrintOption
         Try
             If e.KeyCode = Keys.Space Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 Call mclsCP.Set_DateBuilder(sender, clsCommon.DateBuilderModeEnum.Normal, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
         Catch ex As Exception

@@ -214,6 +214,7 @@ Public Class frmProxy
             ' Space opens the date picker for whichever date box raised the event.
             If e.KeyCode = Keys.Space Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(sender)
             End If
 

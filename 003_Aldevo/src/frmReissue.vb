@@ -336,6 +336,7 @@ Public Class frmReissue
             ' Space in the date box opens the date builder instead of typing a character.
             If e.KeyCode = Keys.Space And txtAddDate.Focused Then
                 e.Handled = True
+                e.SuppressKeyPress = True
                 mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum.mPulldown, clsCommon.enmObjectType.mTextBox)
             End If
 
