@@ -214,7 +214,7 @@ Public Class frmAddStaffDomicile
                                              Domicile=@Domicile WHERE StaffCD=@StaffCD"
             Dim sqlPrams As New List(Of SqlParameter)
             sqlPrams.AddSqlParameter(New SqlParameter("@DomicileZipCode", SqlDbType.NVarChar)).Value = txtZipCD.Text
-            sqlPrams.AddSqlParameter(New SqlParameter("@DomicileCityCode", SqlDbType.Int)).Value = txtCityCD.Text
+            sqlPrams.AddSqlParameter(New SqlParameter("@DomicileCityCode", SqlDbType.Int)).Value = If(txtCityCD.Text = String.Empty, "0", txtCityCD.Text)
             sqlPrams.AddSqlParameter(New SqlParameter("@Domicile", SqlDbType.NVarChar)).Value = txtAddress.Text
             sqlPrams.AddSqlParameter(New SqlParameter("@StaffCD", SqlDbType.NVarChar)).Value = mlngStaffCD
             db.ExecuteScalar(strSql, sqlPrams)
