@@ -154,6 +154,8 @@ Public Class frmAddStaffList
                 End If
             End If
 
+        Catch ex As StaffMstListException
+
         Catch ex As Exception
             Call gErrMsg("frmAddStaffList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
