@@ -344,7 +344,7 @@ Public Class frmAddStaffSearch
             Con.ConnectionString = gstrCon
             da.SelectCommand = New OleDb.OleDbCommand(mstrSQL, Con)
             ' パラメータ設定
-            param = New OleDb.OleDbParameter("@BelongCompanyCD", gCompanyInfo.lngCompanyCD)
+            param = New OleDb.OleDbParameter("@BelongCompanyCD", Me.mlngCompanyCD)
             da.SelectCommand.Parameters.Add(param)
             ' 単項目 - START
             mclsCP.Set_SearchWhereTextParameter_UseTag(panSearch, da, "")
