@@ -258,7 +258,7 @@ Public Class frmAddStockholder
             ' no TB_STOCKHOLDER row yet.
             txtPersonKana.Text = mclsCP.gvarNullToEmpty(bindmds.Tables(0).Rows(0).Item("StaffKana"))
             txtPersonName.Text = mclsCP.gvarNullToEmpty(bindmds.Tables(0).Rows(0).Item("NM"))
-            txtBirthday.Text = mclsCP.gvarNullToEmpty(bindmds.Tables(0).Rows(0).Item("Birthday").ToLongDateString)
+            txtBirthday.Text = mclsCP.gvarNullToEmpty(If(IsDBNull(bindmds.Tables(0).Rows(0).Item("Birthday")), String.Empty, bindmds.Tables(0).Rows(0).Item("Birthday").ToLongDateString))
             txtZipCD.Text = mclsCP.gvarNullToEmpty(bindmds.Tables(0).Rows(0).Item("ZipCD"))
             txtCityCD.Text = mclsCP.gvarNullToEmpty(bindmds.Tables(0).Rows(0).Item("CityCD"))
             txtAddress.Text = mclsCP.gvarNullToEmpty(bindmds.Tables(0).Rows(0).Item("Address1"))
@@ -453,7 +453,13 @@ Public Class frmAddStockholder
             If idxCreditCard > 10 Then
                 strOutBuff = strOutBuff.Substring(0, 10)
             End If
-            Dim lngValueChange As Long = CLng((strOutBuff))
+            Dim lngValueChange As Long
+            Try
+                lngValueChange = CLng((strOutBuff))
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                ' Text that is not a number is treated like an empty amount.
+                lngValueChange = 0
+            End Try
             sender.Text = lngValueChange.ToString("#,0")
         End If
     End Sub
