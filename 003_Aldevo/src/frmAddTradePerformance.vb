@@ -20,7 +20,7 @@ Public Class frmAddTradePerformance
     ''' <summary>
     ''' Copy of the rows as loaded, filled separately from mrmds, which the grid edits. Save
     ''' compares the grid against it to choose update, insert or delete, so it must not be bound to
-    ''' the grid or changed.
+    ''' the grid or changed, except that save adds the ID of each row it inserts.
     ''' </summary>
     Private cntmds As New DataSet
     ''' <summary>
@@ -303,6 +303,7 @@ Public Class frmAddTradePerformance
                     paramList.AddSqlParameter(New SqlParameter("@ExchangeLandBuildPrice", SqlDbType.Money)).Value = CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("ExchangeLandBuildPrice").Value
                     paramList.AddSqlParameter(New SqlParameter("@Order", SqlDbType.Int)).Value = CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("Order").Value
                     clsDB.ExecuteScalar(InsertSQL, paramList)
+                    cntmds.Tables(0).Rows.Add().Item("ID") = CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("ID").Value
                 Next
             Else
                 For i = 0 To Me.mrowAddTradePerformance.Rows.Count - 2
@@ -310,7 +311,7 @@ Public Class frmAddTradePerformance
                         CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("ID").Value = GetTradeInfoID()
                     End If
 
-                    ' An ID found in the load snapshot is an existing row and is updated. An ID
+                    ' An ID found in the snapshot is a stored row and is updated. An ID
                     ' just assigned above cannot be in the snapshot, so that row is inserted.
                     If cntmds.Tables(0).Select("ID = '" & CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("ID").Value & "'").Length > 0 Then
                         Dim paramList = New List(Of SqlParameter)
@@ -364,9 +365,10 @@ Public Class frmAddTradePerformance
                         paramList.AddSqlParameter(New SqlParameter("@ExchangeLandBuildPrice", SqlDbType.Money)).Value = CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("ExchangeLandBuildPrice").Value
                         paramList.AddSqlParameter(New SqlParameter("@Order", SqlDbType.Int)).Value = CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("Order").Value
                         clsDB.ExecuteScalar(InsertSQL, paramList)
+                        cntmds.Tables(0).Rows.Add().Item("ID") = CType(Me.mrowAddTradePerformance.Rows(i), Section).Cells("ID").Value
                     End If
                 Next
-                ' Removes loaded rows whose ID no longer appears in any grid data row. This is how
+                ' Removes snapshot rows whose ID no longer appears in any grid data row. This is how
                 ' rows the user deleted reach the database. The case with no data rows left is
                 ' handled by the first branch.
                 For j = 0 To cntmds.Tables(0).Rows.Count - 1
