@@ -31,8 +31,15 @@ Partial Public Class frmApplyNetConvert
                     '事業所情報
                     dvOffice = clsApp.GetOfficeInfoData(CInt(dr(0)("CompanyCD")))
 
+                    Me.txtZipCD.Text = String.Empty
+                    Me.txtAddress1.Text = String.Empty
+                    Me.txtAddress2.Text = String.Empty
+                    Me.txtTEL.Text = String.Empty
+                    Me.txtFAX.Text = String.Empty
+                    Me.txtDaihyouNM.Text = String.Empty
+
                     ' Only the first office row is checked, and when it does not carry
-                    ' CentralOfficeFlg no address field is written. A DBNull flag makes CBool
+                    ' CentralOfficeFlg the address fields stay empty. A DBNull flag makes CBool
                     ' throw.
                     If dvOffice.Count <> 0 AndAlso CBool(dvOffice(0)("CentralOfficeFlg")) = True Then
                         If IsDBNull(dvOffice(0)("ZipCD")) = False Then
@@ -466,7 +473,7 @@ Partial Public Class frmApplyNetConvert
                 ' Answering Yes opens the company without changing the stored row, so PCNameinUse
                 ' keeps naming the earlier machine.
                 If MsgBox("「" & strPCNameinUse & "」で使用中の顧客が選択されています。" & vbCrLf & _
-                           "強制的に起動しますか？", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, _
+                           "強制的に起動しますか？", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, _
                            "選択顧客重複チェック") = MsgBoxResult.Yes Then
                     blnError = False
                 Else
