@@ -135,7 +135,7 @@ Partial Public Class frmApplyNetConvert
                     lstParameters.AddSqlParameter(New SqlParameter("@TRNKana", SqlDbType.VarChar)).Value = mclsCP.gvarNullToEmpty(dvApply(0).Item("TRNKana"))
                     lstParameters.AddSqlParameter(New SqlParameter("@Tel", SqlDbType.VarChar)).Value = mclsCP.gvarNullToEmpty(dvApply(0).Item("Tel"))
                     lstParameters.AddSqlParameter(New SqlParameter("@Fax", SqlDbType.VarChar)).Value = mclsCP.gvarNullToEmpty(dvApply(0).Item("Fax"))
-                    lstParameters.AddSqlParameter(New SqlParameter("@ClosedFlg", SqlDbType.Bit)).Value = mclsCP.gvarNullToEmpty(dvApply(0).Item("ClosedFlg"))
+                    lstParameters.AddSqlParameter(New SqlParameter("@ClosedFlg", SqlDbType.Bit)).Value = mclsCP.gvarNullToZero(dvApply(0).Item("ClosedFlg"))
                     ' The owner is the signed-in user, not the value in the source row.
                     lstParameters.AddSqlParameter(New SqlParameter("@UserStaffCD", SqlDbType.VarChar)).Value = glngUserStaffID
                     ' CurUnit and both license holder codes are always written as fixed values,
