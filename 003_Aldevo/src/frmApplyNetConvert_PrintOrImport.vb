@@ -194,7 +194,7 @@ Partial Public Class frmApplyNetConvert
         p.WaitForExit()
 
         strSourceFolder = "C:\Aldevo"
-        strDestFolder = "C:\Aldevo\DBBackup"
+        strDestFolder = AppPath & "\DBBackup"
 
         Registry.SetValue(gRegKeyBase & "\Config\", "BackUpPath", strDestFolder)
 

@@ -406,7 +406,7 @@ Partial Public Class frmMdbConv
             process.WaitForExit()
 
             'レジストリに書き込む値を作成
-            Registry.SetValue(gRegKeyBase + "\Config\", "BackUpPath", "C:\Aldevo\DBBackup")
+            Registry.SetValue(gRegKeyBase + "\Config\", "BackUpPath", AppPath & "\DBBackup")
         Catch ex As Exception
             gErrMsg("frmMdbConv - backUp", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try

@@ -166,8 +166,7 @@ Public Class frmMenuImport
             ' WaitForExit holds the repair until the backup process has finished writing.
             Dim proc As Process = Process.Start(IO.Path.Combine(AppPath, "DBBackUp.exe"), "/bg")
             proc.WaitForExit()
-            ' The registry path is fixed and does not follow AppPath.
-            Microsoft.Win32.Registry.SetValue(gRegKeyBase & "\Config\", "BackUpPath", "C:\Aldevo\DBBackup")
+            Microsoft.Win32.Registry.SetValue(gRegKeyBase & "\Config\", "BackUpPath", AppPath & "\DBBackup")
         Catch ex As Exception
             gErrMsg("frmMdbConv - backUp", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
