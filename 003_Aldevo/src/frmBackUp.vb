@@ -73,9 +73,9 @@ Public Class frmBackUp
             RemoveHandler optBakuUpTimingA.CheckedChanged, AddressOf optBakuUpTimingA_CheckedChanged
             RemoveHandler optBakuUpTimingB.CheckedChanged, AddressOf optBakuUpTimingB_CheckedChanged
             RemoveHandler optBakuUpTimingC.CheckedChanged, AddressOf optBakuUpTimingC_CheckedChanged
-            RemoveHandler optStrageTermA.CheckedChanged, AddressOf optBakuUpTimingA_CheckedChanged
-            RemoveHandler optStrageTermB.CheckedChanged, AddressOf optBakuUpTimingB_CheckedChanged
-            RemoveHandler optStrageTermC.CheckedChanged, AddressOf optBakuUpTimingC_CheckedChanged
+            RemoveHandler optStrageTermA.CheckedChanged, AddressOf optStrageTermA_CheckedChanged
+            RemoveHandler optStrageTermB.CheckedChanged, AddressOf optStrageTermB_CheckedChanged
+            RemoveHandler optStrageTermC.CheckedChanged, AddressOf optStrageTermC_CheckedChanged
 
             If intBackUp = 1 Then
                 optBackUpNo.Checked = True
@@ -108,9 +108,9 @@ Public Class frmBackUp
             AddHandler optBakuUpTimingA.CheckedChanged, AddressOf optBakuUpTimingA_CheckedChanged
             AddHandler optBakuUpTimingB.CheckedChanged, AddressOf optBakuUpTimingB_CheckedChanged
             AddHandler optBakuUpTimingC.CheckedChanged, AddressOf optBakuUpTimingC_CheckedChanged
-            AddHandler optStrageTermA.CheckedChanged, AddressOf optBakuUpTimingA_CheckedChanged
-            AddHandler optStrageTermB.CheckedChanged, AddressOf optBakuUpTimingB_CheckedChanged
-            AddHandler optStrageTermC.CheckedChanged, AddressOf optBakuUpTimingC_CheckedChanged
+            AddHandler optStrageTermA.CheckedChanged, AddressOf optStrageTermA_CheckedChanged
+            AddHandler optStrageTermB.CheckedChanged, AddressOf optStrageTermB_CheckedChanged
+            AddHandler optStrageTermC.CheckedChanged, AddressOf optStrageTermC_CheckedChanged
         End Try
     End Sub
 
