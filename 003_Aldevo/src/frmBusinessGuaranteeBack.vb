@@ -99,6 +99,8 @@ Public Class frmBusinessGuaranteeBack
             Else
 
             End If
+        Catch ex As BussinessGuaranteeBackException
+            Throw
         Catch ex As Exception
             gErrMsg("frmBusinessGuaranteeBack - Set_SubData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New BussinessGuaranteeBackException()
@@ -195,6 +197,8 @@ Public Class frmBusinessGuaranteeBack
                 cn.Dispose()
                 da.Dispose()
             End Try
+        Catch ex As BussinessGuaranteeBackException
+            Throw
         Catch ex As Exception
             gErrMsg("frmBusinessGuaranteeBack - Set_AllData", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -341,6 +345,7 @@ Public Class frmBusinessGuaranteeBack
             Call updateExec()
 
             Call Me.Close()
+        Catch ex As BussinessGuaranteeBackException
         Catch ex As Exception
             gErrMsg("frmBusinessGuaranteeBack - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -424,9 +429,13 @@ Public Class frmBusinessGuaranteeBack
             Catch ex As BussinessGuaranteeBackException
             Catch ex As DBConcurrencyException
                 gErrMsg("frmBusinessGuaranteeBack - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New BussinessGuaranteeBackException()
             Catch ex As Exception
                 gErrMsg("frmBusinessGuaranteeBack - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New BussinessGuaranteeBackException()
             End Try
+        Catch ex As BussinessGuaranteeBackException
+            Throw
         Catch ex As Exception
             gErrMsg("frmBusinessGuaranteeBack - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
