@@ -118,12 +118,18 @@ Public Class frmBusinessGuaranteeBackList
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
-        If dgvList.RowCount > 0 Then
-            If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
-                mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_BusinessGuaranteeBack")   '条件に一致するデータを削除
-                Set_AllData()   '全表示
+        Try
+            If dgvList.RowCount > 0 Then
+                If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
+                    mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_BusinessGuaranteeBack")   '条件に一致するデータを削除
+                    Set_AllData()   '全表示
+                End If
             End If
-        End If
+        Catch ex As BusinessGuaranteeBackListException
+            ' The error was already shown where it was raised.
+        Catch ex As Exception
+            gErrMsg("frmBusinessGuaranteeBackList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
     End Sub
 
     ''' <summary>
@@ -169,7 +175,7 @@ Public Class frmBusinessGuaranteeBackList
 
         Try
             Dim clsChild As New frmBusinessGuaranteeBack
-            Dim lngSelectID As Long = dgvList.RowCount
+            Dim lngSelectID As Long = 0
 
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 ' 選択されている行のリストの項目ID
@@ -186,7 +192,7 @@ Public Class frmBusinessGuaranteeBackList
             '全表示
             Set_AllData()
 
-            ' Zero means there is no row to reselect, as with an add on an empty list.
+            ' Zero means there is no row to reselect, as with an add.
             If lngSelectID > 0 Then
                 'データグリッドに選択を設定
                 Set_SelectDataGridView(lngSelectID)
