@@ -193,8 +193,8 @@ Public Class frmBusinessHistory
 
     ''' <summary>
     ''' Inserts one record with all seven date and history pairs NULL. Its ID is taken from the next
-    ''' table-wide value. Failures are reported here but not rethrown, so Load goes on to
-    ''' Set_AllData.
+    ''' table-wide value. Failures are reported here and rethrown as BusinessHistoryException, so
+    ''' Load closes the form.
     ''' </summary>
     Private Sub InsertBusinessHistory()
         Try
@@ -226,10 +226,14 @@ Public Class frmBusinessHistory
             paramList.AddSqlParameter(New SqlClient.SqlParameter("@History7", SqlDbType.NVarChar)).Value = DBNull.Value
             db.ExecuteScalar(strInsertSQL, paramList)
 
+        Catch ex As BusinessHistoryException
+            Throw
         Catch ex As DBConcurrencyException
             gErrMsg("frmBusinessHistory - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop)
+            Throw New BusinessHistoryException
         Catch ex As Exception
             gErrMsg("frmBusinessHistory - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop)
+            Throw New BusinessHistoryException
         End Try
     End Sub
 
