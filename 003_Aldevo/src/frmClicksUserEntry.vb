@@ -79,16 +79,16 @@ Public Class frmClicksUserEntry
 
     <StructLayout(LayoutKind.Sequential)> _
     Private Structure SYSTEM_INFO
-        Dim wProcessorArchitecture As Long
-        Dim wReserved As Long
-        Dim dwPageSize As Long
-        Dim lpMinimumApplicationAddress As Long
-        Dim lpMaximumApplicationAddress As Long
-        Dim dwActiveProcessorMask As Long
-        Dim dwNumberOrfProcessors As Long
-        Dim dwProcessorType As Long
-        Dim dwAllocationGranularity As Long
-        Dim dwReserved As Long
+        Dim wProcessorArchitecture As Short
+        Dim wReserved As Short
+        Dim dwPageSize As Integer
+        Dim lpMinimumApplicationAddress As IntPtr
+        Dim lpMaximumApplicationAddress As IntPtr
+        Dim dwActiveProcessorMask As IntPtr
+        Dim dwNumberOrfProcessors As Integer
+        Dim dwProcessorType As Integer
+        Dim dwAllocationGranularity As Integer
+        Dim dwReserved As Integer
     End Structure
 
     Public Sub New(Optional ByVal flg As Integer = 0)
@@ -261,7 +261,7 @@ Public Class frmClicksUserEntry
                            & "また、登録した内容を［ユーザー情報］に保存しました。メインメニュー［ユーザー情報登録］から確認してください。", vbOKOnly + vbInformation, "受付完了")
                 Else
                     MsgBox("登録を受け付けました。" & vbNewLine _
-                           & "また、登録した内容を［ユーザー情報］に保存しました。メインメニュー［ユーザー情報登録］から確認してください。", vbOKOnly + vbInformation, "受付完了")
+                           & "ただし、登録した内容を［ユーザー情報］に保存できませんでした。", vbOKOnly + vbExclamation, "受付完了")
                 End If
                 ' The registry value and the in-memory gConfigOption are both updated so the
                 ' running session sees the registration without rereading the registry.
@@ -329,9 +329,9 @@ Public Class frmClicksUserEntry
                 mclsCP.ExecPrint(drReportCFG, 0, "", False, Nothing, 0)
                 MsgBox("申込用紙の印刷を行いました。" & vbNewLine _
                        & "また、登録した内容を［ユーザー情報］に保存しました。メインメニュー［ユーザー情報登録］から確認してください。", vbOKOnly + vbInformation, "受付完了")
+                Registry.SetValue(gRegKeyBase & "\Config\", "ClicksUserEntry", True)
+                gConfigOption.blnClicksUserEntry = True
             End If
-            Registry.SetValue(gRegKeyBase & "\Config\", "ClicksUserEntry", True)
-            gConfigOption.blnClicksUserEntry = True
 
 
             If mintKidouFlg = 1 Then
