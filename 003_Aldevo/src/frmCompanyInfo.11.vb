@@ -553,6 +553,7 @@ Partial Public Class frmCompanyInfo
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 ' With no current row, Edit returns without opening the dialog.
                 If IsNothing(dgvStockHolder.CurrentRow) Then
+                    frmAddStockholder.Dispose()
                     Exit Sub
                 End If
                 lngCD = Me.dgvStockHolder.CurrentRow.Cells("StockID").Value
