@@ -165,9 +165,10 @@ Partial Public Class frmCompanyInfo
 #End Region
 #Region "法人か個人事業を選択"
     ''' <summary>
-    ''' The handler does not read Checked, so it also runs when this button is cleared.
+    ''' The handler also runs when this button is cleared, and then changes nothing.
     ''' </summary>
     Private Sub radPrivate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radPrivate.CheckedChanged
+        If radPrivate.Checked = False Then Exit Sub
         '個人事業の場合の処理
         mcmbCorporateType.SelectedIndex = 7
         mcmbCorporateType.Enabled = False
@@ -370,7 +371,12 @@ Partial Public Class frmCompanyInfo
         frmStaff.CompanyCDInfo = lngCD   'フォーム移動時に企業コードを渡す
         frmStaff.btnEvent = clsCommon.enmBtnEvent._Applicant
         ' The current applicant's staff code is passed, or 0 when none is flagged.
-        frmStaff.StaffCDInfo = GetStaffCDByAppFlag()
+        Try
+            frmStaff.StaffCDInfo = GetStaffCDByAppFlag()
+        Catch ex As frmCompanyInfoException
+            frmStaff.Dispose()
+            Exit Sub
+        End Try
         frmStaff.CompanyCDInfo = mlngCompanyCD
         frmStaff.ShowDialog()
         lngCD = frmStaff.StaffCDInfo
@@ -446,7 +452,11 @@ Partial Public Class frmCompanyInfo
 #End Region
 #Region "職員名簿　印刷-免許一覧用"
     Private Sub cmdPrintStaffList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintStaffList.Click
-        Set_PrintData()
+        Try
+            Set_PrintData()
+        Catch ex As Exception
+            Exit Sub
+        End Try
     End Sub
     ''' <summary>
     ''' 職員名簿　印刷

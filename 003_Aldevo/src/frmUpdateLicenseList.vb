@@ -355,7 +355,10 @@ Public Class frmUpdateLicenseList
     ''' <remarks></remarks>
     Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
 
-        Set_PrintData()
+        Try
+            Set_PrintData()
+        Catch ex As UpdateLicenseListException
+        End Try
 
     End Sub
 
