@@ -86,6 +86,7 @@ Partial Public Class frmCompanyInfo
     Private mstrOfficeMstSQL As String = "" & "SELECT TB_OfficeMst.*, TB_StaffMst.NM " & _
         "FROM TB_OfficeMst LEFT JOIN TB_StaffMst " & _
         "ON TB_OfficeMst.DirectorCD = TB_StaffMst.StaffCD " & _
+        "AND TB_OfficeMst.BelongCompanyCD = TB_StaffMst.BelongCompanyCD " & _
         "WHERE TB_OfficeMst.OfficeCD > 0 " & _
         "AND TB_OfficeMst.BelongCompanyCD = ?"
     ''' <summary>
