@@ -77,6 +77,7 @@ Partial Public Class frmCompanyInfo
             Set_OfficeMstPage()
             Set_TemplateControl()
             Me.mrowAddTradePerformance.ShortcutKeyManager.Unregister(Keys.Escape)
+            Me.mrowAddTradePerformance.ShortcutKeyManager.Register(New CustomCancelAction(), Keys.Escape)
             Me.mrowAddAgentPerformance.ShortcutKeyManager.Register(New CustomCancelAction(), Keys.Escape)
             KeyPreview = True
             MrowBusinessHistory.ShortcutKeyManager.Unregister(Keys.Escape)
