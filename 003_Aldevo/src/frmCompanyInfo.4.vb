@@ -48,25 +48,25 @@ Partial Public Class frmCompanyInfo
                 ' again leaves rows that already hold a date untouched.
                 If IsDBNull(dv.Item(i).Item("PeriodFrom")) = True Then
                     If IsDBNull(dv.Item(i).Item("PeriodYear1")) = True Then
-                        ' Exit For ends the whole loop, not just this row. After the first row
-                        ' with a missing or non-numeric part, no later rows are converted in this
-                        ' pass, and that row's PeriodTo is skipped too.
-                        Exit For
+                        ' Continue For skips only this row. A row with a missing or non-numeric
+                        ' part is left unconverted and later rows still are, but that row's
+                        ' PeriodTo is skipped too.
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodMonth1")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodDay1")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodYear1")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodMonth1")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodDay1")) Then
-                        Exit For
+                        Continue For
                     End If
                     ' A one-digit part gets a leading zero so that every part has two digits.
                     If dv.Item(i).Item("PeriodYear1").Length = 2 Then
@@ -105,22 +105,22 @@ Partial Public Class frmCompanyInfo
                 ' still get its PeriodTo filled here.
                 If IsDBNull(dv.Item(i).Item("PeriodTo")) = True Then
                     If IsDBNull(dv.Item(i).Item("PeriodYear2")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodMonth2")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodDay2")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodYear2")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodMonth2")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodDay2")) Then
-                        Exit For
+                        Continue For
                     End If
                     If dv.Item(i).Item("PeriodYear2").Length = 2 Then
                         strTempValue = dv.Item(i).Item("PeriodYear2")
@@ -192,24 +192,24 @@ Partial Public Class frmCompanyInfo
                 strTempValue = ""
                 If IsDBNull(dv.Item(i).Item("PeriodFrom")) = True Then
                     If IsDBNull(dv.Item(i).Item("PeriodYear1")) = True Then
-                        ' As in the mediation conversion, the first missing or non-numeric part
-                        ' stops every remaining row.
-                        Exit For
+                        ' As in the mediation conversion, a missing or non-numeric part skips
+                        ' only this row.
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodMonth1")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodDay1")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodYear1")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodMonth1")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodDay1")) Then
-                        Exit For
+                        Continue For
                     End If
                     If dv.Item(i).Item("PeriodYear1").Length = 2 Then
                         strTempValue = dv.Item(i).Item("PeriodYear1")
@@ -242,22 +242,22 @@ Partial Public Class frmCompanyInfo
 
                 If IsDBNull(dv.Item(i).Item("PeriodTo")) = True Then
                     If IsDBNull(dv.Item(i).Item("PeriodYear2")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodMonth2")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If IsDBNull(dv.Item(i).Item("PeriodDay2")) = True Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodYear2")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodMonth2")) Then
-                        Exit For
+                        Continue For
                     End If
                     If Not IsNumeric(dv.Item(i).Item("PeriodDay2")) Then
-                        Exit For
+                        Continue For
                     End If
                     If dv.Item(i).Item("PeriodYear2").Length = 2 Then
                         strTempValue = dv.Item(i).Item("PeriodYear2")
@@ -322,7 +322,7 @@ Partial Public Class frmCompanyInfo
 
             Me.mcmbCorporateType.ColumnData = objComboBoxColumnData
             For i = 0 To dv.Count - 1
-                Me.mcmbCorporateType.Items.Add(New MultiColumnCC.Extentions.IDName(dv.Item(i).Item("CorporateCD"), dv.Item(i).Item("CorporateType")))
+                Me.mcmbCorporateType.Items.Add(New MultiColumnCC.Extentions.IDName(dv.Item(i).Item("Code"), dv.Item(i).Item("Name")))
             Next
 
             'コンボボックス表示設定
