@@ -288,7 +288,7 @@ DoEdit:
                     End If
                     ' A grid row whose txtID matches a loaded ID is updated in place. Any other
                     ' row, including one with a new ID, is inserted.
-                    If cntmds.Tables(0).Select("ID = '" & mrowBusiness.Rows(i).Cells("txtID").Value & "'").Length > 0 Then
+                    If Convert.ToString(mrowBusiness.Rows(i).Cells("txtID").Value) <> "" AndAlso cntmds.Tables(0).Select("ID = '" & mrowBusiness.Rows(i).Cells("txtID").Value & "'").Length > 0 Then
                         Dim SQLParams As New List(Of SqlClient.SqlParameter)
                         SQLParams.AddSqlParameter(New SqlClient.SqlParameter("@ID", SqlDbType.Int)).Value = mrowBusiness.Rows(i).Cells("txtID").Value
                         SQLParams.AddSqlParameter(New SqlClient.SqlParameter("@BelongCompanyCD", SqlDbType.Int)).Value = mlngCompanyCD

@@ -154,7 +154,7 @@ Partial Public Class frmCompanyInfo
                     If IsDBNull(mrowGroup.Rows(i).Cells("cmbGroup").Value) Then Continue For
                     ' A grid row whose ID matches a loaded row is updated. Any other row,
                     ' including one with an empty ID, is inserted as new.
-                    If cntmdsGroup.Tables(0).Select("ID = '" & mrowGroup.Rows(i).Cells("txtID").Value & "'").Length > 0 Then
+                    If Convert.ToString(mrowGroup.Rows(i).Cells("txtID").Value) <> "" AndAlso cntmdsGroup.Tables(0).Select("ID = '" & mrowGroup.Rows(i).Cells("txtID").Value & "'").Length > 0 Then
                         Dim prmData_Update As New List(Of SqlParameter)
                         prmData_Update.AddSqlParameter(New SqlParameter("@ID", SqlDbType.Int)).Value = mrowGroup.Rows(i).Cells("txtID").Value
                         prmData_Update.AddSqlParameter(New SqlParameter("@BelongCompanyCD", SqlDbType.Int)).Value = mlngCompanyCD
