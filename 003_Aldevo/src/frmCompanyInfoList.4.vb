@@ -197,7 +197,7 @@ Partial Public Class frmCompanyInfoList
             End If
 
         Catch ex As Exception
-
+            gErrMsg("frmCompanyInfoList - mDelStaffMst0", ex.StackTrace, enmErrMsg.errResumeNext, "")
         Finally
 
             cn.Close()
@@ -332,7 +332,7 @@ Partial Public Class frmCompanyInfoList
             End If
 
         Catch ex As Exception
-
+            gErrMsg("frmCompanyInfoList - mCorWorkTypeKankoudk", ex.StackTrace, enmErrMsg.errResumeNext, "")
         Finally
 
             cn.Close()
@@ -376,7 +376,7 @@ Partial Public Class frmCompanyInfoList
             If ID <> 0 Then
                 ' Answering Yes returns False, so the caller goes ahead anyway. The query filters
                 ' only by client code, so a row left by this same PC also triggers the prompt.
-                If MsgBox("「" & UsingPC & "」で使用中の顧客が選択されています。" & vbCrLf & "強制的に起動しますか？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "選択顧客重複チェック") = MsgBoxResult.Yes Then
+                If MsgBox("「" & UsingPC & "」で使用中の顧客が選択されています。" & vbCrLf & "強制的に起動しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "選択顧客重複チェック") = MsgBoxResult.Yes Then
                     lngGetCD = False
                 Else
                     lngGetCD = True
