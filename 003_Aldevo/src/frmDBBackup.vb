@@ -53,10 +53,11 @@ Public Class frmDBBackup
 
     Private Sub cmdBackup_Click(sender As System.Object, e As System.EventArgs) Handles cmdBackup.Click
         Cursor.Current = Cursors.WaitCursor
+        Dim cnsv As Microsoft.SqlServer.Management.Smo.Server = Nothing
         Try
             ' When the VPN value is set, the batch file must finish before the server or share is
             ' reached, so the code waits for it to exit.
-            If Registry.GetValue(gRegKeyBaseApplyNet + REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty Then
+            If Not String.IsNullOrEmpty(CStr(Registry.GetValue(gRegKeyBaseApplyNet + REG_KEY_CONFIG, "VPN", String.Empty))) Then
                 Dim ps As New Process
                 ps.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 ps.StartInfo.FileName = Application.StartupPath & "\VPNConnect.bat"
@@ -66,7 +67,7 @@ Public Class frmDBBackup
                 ps.Dispose()
             End If
 
-            Dim cnsv As New Microsoft.SqlServer.Management.Smo.Server
+            cnsv = New Microsoft.SqlServer.Management.Smo.Server
             Dim strLocalIpAddress As String = ""
             ' With no DBConStr value, or a blank DBConServer, the local Apply10 instance is used.
             If IsNothing(Registry.GetValue(mRegKeyBase + REG_KEY_CONFIG, "DBConStr", Nothing)) Then
@@ -113,7 +114,7 @@ Public Class frmDBBackup
             ' The year comes first and is followed by month, day and time. As a result,
             ' Substring(0, 8) is the year, month and day, and all backups made on one day share a
             ' folder prefix.
-            strFilename = (Now.Year.ToString & Now.ToString("MMddhhmmss"))
+            strFilename = (Now.Year.ToString & Now.ToString("MMddHHmmss"))
             ' With AppVersion 0.053, the name ends in "_Aldevo_0_053.bak". The dot is replaced so
             ' that the version adds no extra extension.
             Dim strBackupName As String = (strFilename & "_" & "Aldevo_" & AppVersion.ToString.Replace(".", "_") & ".bak")
@@ -177,11 +178,15 @@ Public Class frmDBBackup
         Catch ex As Exception
             gErrMsg("frmDBBackup - cmdBackup_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         Finally
+            If cnsv IsNot Nothing AndAlso cnsv.ConnectionContext.IsOpen Then
+                cnsv.ConnectionContext.Disconnect()
+            End If
             Cursor.Current = Cursors.Default
         End Try
     End Sub
 
     Private Sub cmdImport_Click(sender As System.Object, e As System.EventArgs) Handles cmdImport.Click
+        Dim cnsv As Microsoft.SqlServer.Management.Smo.Server = Nothing
         Try
             If gMsgbox(enmMsgbox.msgQuestion, "【建設業】.NETがインストールされている環境では【宅建業】.NETでバックアップを作成した時点のデータに【建設業】.NETのデータも復元されます。" & vbCrLf & "復元を行いますか？", "データの復元") Then
             Else
@@ -190,7 +195,7 @@ Public Class frmDBBackup
             Dim strPurchaseBackupPath As String = String.Empty
             Dim strBackupFileName As String
             Dim strSaveFile As String
-            If Registry.GetValue(gRegKeyBaseApplyNet + REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty Then
+            If Not String.IsNullOrEmpty(CStr(Registry.GetValue(gRegKeyBaseApplyNet + REG_KEY_CONFIG, "VPN", String.Empty))) Then
                 Dim ps As New Process
                 ps.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                 ps.StartInfo.FileName = Application.StartupPath & "\VPNConnect.bat"
@@ -245,7 +250,7 @@ Public Class frmDBBackup
 
             Cursor.Current = Cursors.WaitCursor
 
-            Dim cnsv As New Microsoft.SqlServer.Management.Smo.Server
+            cnsv = New Microsoft.SqlServer.Management.Smo.Server
             Dim strLocalIpAddress As String = ""
             If IsNothing(Registry.GetValue(mRegKeyBase + REG_KEY_CONFIG, "DBConStr", Nothing)) Then
                 cnsv.ConnectionContext.ServerInstance = "localhost\Apply10"
@@ -297,6 +302,9 @@ Public Class frmDBBackup
         Catch ex As Exception
             gErrMsg("frmDBBackup - cmdImport_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         Finally
+            If cnsv IsNot Nothing AndAlso cnsv.ConnectionContext.IsOpen Then
+                cnsv.ConnectionContext.Disconnect()
+            End If
             Cursor.Current = Cursors.Default
         End Try
     End Sub

@@ -96,7 +96,7 @@ Public Class frmDBBackup
         Try
 
             '======== ＶＰＮ切断 ========
-            If (Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(CStr(Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty)))) Then
                 VPNProc = New System.Diagnostics.Process()
                 With VPNProc
                     .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -123,11 +123,12 @@ Public Class frmDBBackup
         End If
 
         Cursor.Current = Cursors.WaitCursor
+        Dim mSvr As Server = Nothing
         Try
 
             Dim VPNProc As System.Diagnostics.Process
             '======== ＶＰＮ接続 ========
-            If (Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(CStr(Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty)))) Then
                 VPNProc = New System.Diagnostics.Process()
                 With VPNProc
                     .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -143,7 +144,6 @@ Public Class frmDBBackup
             '-------------------------------------
             'データベースへの接続確認
             '-------------------------------------
-            Dim mSvr As Server
 
             ' サーバー接続
             mSvr = New Server
@@ -213,9 +213,9 @@ Public Class frmDBBackup
                 End If
             End If
 
-            ' This is the four-digit year followed by MMddhhmmss. Its first eight characters are
+            ' This is the four-digit year followed by MMddHHmmss. Its first eight characters are
             ' year, month and day, which name the per-day folder.
-            Dim strBackupName As String = (Now.Year.ToString) & Now.ToString("MMddhhmmss")
+            Dim strBackupName As String = (Now.Year.ToString) & Now.ToString("MMddHHmmss")
             Dim strBackupData As String = strBackupName & "_Aldevo_" & AppVersion.ToString.Replace(".", "_") & ".bak"
             Dim strMainPath As String = String.Empty
             Dim strBackupfolder As String = String.Empty
@@ -303,6 +303,9 @@ Public Class frmDBBackup
             Dim strMe As String = "frmDBBackup - cmdBackup_Click"
             Call gErrMsg(strMe, ex.StackTrace, enmErrMsg.errResumeNext)
         Finally
+            If mSvr IsNot Nothing AndAlso mSvr.ConnectionContext.IsOpen Then
+                mSvr.ConnectionContext.Disconnect()
+            End If
             Cursor.Current = Cursors.Default
         End Try
     End Sub
@@ -313,6 +316,7 @@ Public Class frmDBBackup
             Exit Sub
         End If
 
+        Dim mSvr As Server = Nothing
         Try
             Dim strFilePath As String = String.Empty
             Dim strFileName As String
@@ -322,7 +326,7 @@ Public Class frmDBBackup
             '-------------------------------------
             Dim VPNProc As System.Diagnostics.Process
             '======== ＶＰＮ接続 ========
-            If (Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(CStr(Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty)))) Then
                 VPNProc = New System.Diagnostics.Process()
                 With VPNProc
                     .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -371,7 +375,6 @@ Public Class frmDBBackup
                 '-------------------------------------
                 'データベースへの接続確認
                 '-------------------------------------
-                Dim mSvr As Server
 
                 ' サーバー接続
                 mSvr = New Server
@@ -462,6 +465,9 @@ Public Class frmDBBackup
             Dim strMe As String = "frmDBBackup - cmdImport_Click"
             Call gErrMsg(strMe, ex.StackTrace, enmErrMsg.errResumeNext)
         Finally
+            If mSvr IsNot Nothing AndAlso mSvr.ConnectionContext.IsOpen Then
+                mSvr.ConnectionContext.Disconnect()
+            End If
             Cursor.Current = Cursors.Default
         End Try
     End Sub
@@ -544,7 +550,7 @@ Public Class frmDBBackup
         Try
             Dim VPNProc As System.Diagnostics.Process
             '======== ＶＰＮ接続 ========
-            If (Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(CStr(Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty)))) Then
                 VPNProc = New System.Diagnostics.Process()
                 With VPNProc
                     .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
@@ -729,7 +735,7 @@ Public Class frmDBBackup
 
             Dim VPNProc As System.Diagnostics.Process
             '======== ＶＰＮ接続 ========
-            If (Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty) IsNot String.Empty) Then
+            If (Not String.IsNullOrEmpty(CStr(Microsoft.Win32.Registry.GetValue(gRegKeyBase & REG_KEY_CONFIG, "VPN", String.Empty)))) Then
                 VPNProc = New System.Diagnostics.Process()
                 With VPNProc
                     .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
