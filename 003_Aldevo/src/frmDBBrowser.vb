@@ -148,6 +148,7 @@ Public Class frmDBBrowser
             Dim strSQL As String = String.Empty
             Dim strColumnNM As String = String.Empty
             Dim p As OleDbParameter
+            Dim blnSaved As Boolean = False
 
             'DB接続文字列
             cn.ConnectionString = gstrCon
@@ -175,7 +176,7 @@ Public Class frmDBBrowser
                                 strColumnNM = mds.Tables(0).Columns(i).ColumnName
                                 If strColumnNM <> "ID" Then
                                     '2件目からは","をつける
-                                    If i > 1 Then
+                                    If strColumn <> " (" Then
                                         strColumn &= ", "
                                         strValues &= ", "
                                     End If
@@ -204,7 +205,7 @@ Public Class frmDBBrowser
                                 strColumnNM = mds.Tables(0).Columns(i).ColumnName
                                 If strColumnNM <> "ID" Then
                                     '2件目からは","をつける
-                                    If i > 1 Then
+                                    If strValues <> String.Empty Then
                                         strValues &= ", "
                                     End If
 
@@ -240,6 +241,7 @@ Public Class frmDBBrowser
                 ' Commit happens only after every row succeeds. Any failure rolls back all the
                 ' rows written so far.
                 cmt.Commit()
+                blnSaved = True
 
             Catch ex As Exception
                 Call gErrMsg("frmDBBrowser - Exec_SQL", ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -252,9 +254,11 @@ Public Class frmDBBrowser
                 cmd.Dispose()
             End Try
 
-            ' This is reached after either a commit or a rollback. If the connection fails above,
-            ' this is skipped and the form stays open with the edits.
-            Me.Close()
+            ' The form closes only after a commit; after a rollback it stays open with the edits.
+            ' If the connection fails above, this is skipped and the form stays open with the edits.
+            If blnSaved Then
+                Me.Close()
+            End If
 
         Catch ex As Exception
             Call gErrMsg("frmDBBrowser - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
