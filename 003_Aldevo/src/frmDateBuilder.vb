@@ -181,15 +181,14 @@ Public Class frmDateBuilder
                                     intstartTatsu = InStr(mvarDateJP, "年") + 1
                                     intlengTatsu = Len(mvarDateJP)
 
-                                    ' This keeps the first five characters of today's era string
-                                    ' (era, two-digit year and 年). It puts them in front of the
+                                    ' This puts the current Western year and 年 in front of the
                                     ' part after 年, so month–day input gets the current year.
-                                    mvarDateJP = mclsCP.DatetoJpDateStr(Now).Substring(0, 5) & Mid(mvarDateJP, intstartTatsu, intlengTatsu)
+                                    mvarDateJP = CStr(Now.Year) & "年" & Mid(mvarDateJP, intstartTatsu, intlengTatsu)
 
                                 Else
 
 
-                                    mvarDateJP = mclsCP.DatetoJpDateStr(Now).Substring(0, 5) & mvarDateJP
+                                    mvarDateJP = CStr(Now.Year) & "年" & mvarDateJP
 
                                 End If
 
@@ -300,7 +299,7 @@ Public Class frmDateBuilder
     End Sub
 
     Private Sub txtNen_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNen.Validated
-        mAfterUpdateCheck(txtNen.Text, 1, 99, 1)
+        mAfterUpdateCheck(txtNen, 1, 99, 1)
     End Sub
 
 #Region "txtNen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNen.KeyDown"
@@ -315,7 +314,7 @@ Public Class frmDateBuilder
 #End Region
 
     Private Sub txtMon_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMon.Validated
-        mAfterUpdateCheck(txtMon.Text, 1, 12, 1)
+        mAfterUpdateCheck(txtMon, 1, 12, 1)
     End Sub
 
 #Region "txtMon_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMon.KeyDown"
@@ -328,7 +327,7 @@ Public Class frmDateBuilder
 #End Region
 
     Private Sub txtDay_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDay.Validated
-        mAfterUpdateCheck(txtDay.Text, 1, 31, 1)
+        mAfterUpdateCheck(txtDay, 1, 31, 1)
     End Sub
 
     '.Form : 02.KeyDown
@@ -611,14 +610,14 @@ cmdNenMinus.PreviewKeyDown,
     ''' Returns True when the value is empty, not a number, or outside lngMin to lngMax. Only an
     ''' in-range value makes the date be rebuilt.
     ''' </summary>
-    Private Function mAfterUpdateCheck(ByVal strValue As String, ByVal lngMin As Long, ByVal lngMax As Long, ByVal lngTempValue As Long) As Boolean
+    Private Function mAfterUpdateCheck(ByVal txtValue As TextBox, ByVal lngMin As Long, ByVal lngMax As Long, ByVal lngTempValue As Long) As Boolean
 
         Try
-            If strValue <> String.Empty Then
+            If txtValue.Text <> String.Empty Then
 
                 Dim mLong As Long
 
-                If Long.TryParse(strValue, mLong) Then
+                If Long.TryParse(txtValue.Text, mLong) Then
                     If lngMin <= mLong And
                     mLong <= lngMax Then
 
@@ -626,18 +625,18 @@ cmdNenMinus.PreviewKeyDown,
                         ' month is left to JpDateStrCheck_ResultBoolean in mMakeDate.
                         Return mMakeDate()
                     Else
-                        strValue = CStr(lngTempValue)
+                        txtValue.Text = CStr(lngTempValue)
                         Return True
 
                     End If
 
                 Else
-                    strValue = CStr(lngTempValue)
+                    txtValue.Text = CStr(lngTempValue)
                     Return True
                 End If
 
             Else
-                strValue = CStr(lngTempValue)
+                txtValue.Text = CStr(lngTempValue)
                 Return True
             End If
 
