@@ -74,8 +74,9 @@ Public Class frmAddRewriteLicense
             strSQL = "UPDATE TB_NewModModDocMain SET UpdateDate=@UpdateDate,Title=@Title,CompanyCD=@CompanyCD,Entry=@Entry WHERE ID=@ID"
          Else
             strSQL = "insert into TB_NewModModDocMain(UpdateDate,ID,Title,AddDate,CompanyCD,Entry) 
-                                            values(@UpdateDate,@ID,@Title,@AddDate,@CompanyCD,@Entry)"
-            ' A new row takes the next free ID; an edit keeps the ID passed in through pAttachCD.
+                                            select @UpdateDate,ISNULL(MAX(ID),0)+1,@Title,@AddDate,@CompanyCD,@Entry from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
+            ' A new row takes the next free ID in the insert itself, which holds a lock on the
+            ' table; an edit keeps the ID passed in through pAttachCD.
             ID = GetMaxID()
          End If
 

@@ -86,8 +86,8 @@ Public Class frmEditChiefChangeNoticeDocName
                 str = "UPDATE TB_NewModModDocMain SET Title=@Title,UpdateDate=@UpdateDate,CompanyCD=@CompanyCD,Entry=@Entry,DescribedBelow=@DescribedBelow WHERE ID=@ID"
             Else
                 str = "insert into TB_NewModModDocMain(ID,Title,AddDate,CompanyCD,Entry,DescribedBelow,UpdateDate) 
-                                            values(@ID,@Title,@AddDate,@CompanyCD,@Entry,@DescribedBelow,@UpdateDate)"
-                ' The new ID is read in a separate query before the insert runs. Example: a
+                                            select ISNULL(MAX(ID),0)+1,@Title,@AddDate,@CompanyCD,@Entry,@DescribedBelow,@UpdateDate from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
+                ' The insert itself takes the new ID while holding a lock on the table. Example: a
                 ' highest ID of 41 gives 42.
                 ID = GetMaxID()
             End If

@@ -117,7 +117,8 @@ Public Class frmEditEmployeeChangeNoticeDocName
                 strSQL = "UPDATE TB_NewModModDocMain SET Title=@Title,UpdateDate=@UpdateDate,CompanyCD=@CompanyCD,Entry=@Entry,DescribedBelow=@DescribedBelow WHERE ID=@ID"
             Else
                 strSQL = "insert into TB_NewModModDocMain(ID,Title,UpdateDate,AddDate,CompanyCD,Entry,DescribedBelow) 
-                                            values(@ID,@Title,@UpdateDate,@AddDate,@CompanyCD,@Entry,@DescribedBelow)"
+                                            select ISNULL(MAX(ID),0)+1,@Title,@UpdateDate,@AddDate,@CompanyCD,@Entry,@DescribedBelow from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
+                ' The insert itself takes the new ID while holding a lock on the table.
                 lngAttachCD = GetMaxID()
             End If
 

@@ -69,10 +69,10 @@ Public Class frmNewModDocAdd
             Else
                 strSearchSQL =
                     "insert into TB_NewModModDocMain(ID,Title,AddDate,CompanyCD,Entry,UpdateDate) " & vbCrLf &
-                    "                                            values(@ID,@Title,@AddDate,@CompanyCD,@Entry,@UpdateDate)"
+                    "                                            select ISNULL(MAX(ID),0)+1,@Title,@AddDate,@CompanyCD,@Entry,@UpdateDate from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
 
-                ' New rows take their number from GetMaxID. The ID passed in through pAttachCD is
-                ' only used when editing.
+                ' New rows take their number in the insert itself, which holds a lock on the
+                ' table. The ID passed in through pAttachCD is only used when editing.
                 lngAttachCD = GetMaxID()
             End If
 

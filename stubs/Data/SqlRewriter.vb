@@ -3,6 +3,7 @@
 ' Rewrites: ISNULL(a,b), string +, DATEADD, RIGHT and CONVERT, 'True'/'False' and -1 against bit columns, date
 ' literals and parameters (one stored form, yyyy-MM-dd HH:mm:ss), SET IDENTITY_INSERT, several statements in one
 ' command, [catalog].[dbo]. prefixes and the DDL of CREATE TABLE ... IDENTITY, ALTER TABLE ADD / ALTER COLUMN.
+' Table lock hints (WITH (UPDLOCK, HOLDLOCK)) are dropped.
 Imports System.Globalization
 Imports System.Text
 Imports Mono.Data.Sqlite
@@ -86,6 +87,7 @@ Namespace Global.SqlStandIn
             If t.Count > 1 AndAlso t(0).Is("SET") AndAlso t(1).Is("IDENTITY_INSERT") Then Return Nothing
             Dim st As New Statement With {.IsQuery = t(0).Is("SELECT"), .ChangesSchema = t(0).Is("CREATE", "ALTER", "DROP")}
             DropPrefixes(t)
+            DropLockHints(t)
             If t(0).Is("CREATE") AndAlso t.Count > 1 AndAlso t(1).Is("TABLE") Then
                 RewriteColumnDefinitions(t, 3)
             ElseIf t(0).Is("ALTER") AndAlso t.Count > 4 AndAlso t(3).Is("ADD") Then
@@ -182,6 +184,13 @@ Namespace Global.SqlStandIn
                     t.RemoveRange(i, 2)
                     If i >= 2 AndAlso t(i - 1).Text = "." AndAlso t(i - 2).Kind = "w"c Then t.RemoveRange(i - 2, 2)
                 End If
+            Next
+        End Sub
+
+        ''' <summary>Table hints WITH (UPDLOCK, HOLDLOCK) go: SQLite runs one writer at a time.</summary>
+        Private Sub DropLockHints(t As List(Of Token))
+            For i As Integer = t.Count - 3 To 0 Step -1
+                If t(i).Is("WITH") AndAlso t(i + 1).Text = "(" AndAlso t(i + 2).Is("UPDLOCK", "HOLDLOCK", "ROWLOCK", "NOLOCK", "TABLOCK", "TABLOCKX", "XLOCK") Then t.RemoveRange(i, Closing(t, i + 1) - i + 1)
             Next
         End Sub
 
