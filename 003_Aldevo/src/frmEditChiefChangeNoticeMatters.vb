@@ -125,6 +125,8 @@ Public Class frmEditChiefChangeNoticeMatters
                     Throw New EditChiefChangeNoticeMattersException()
                 End Try
             End Using
+        Catch ex As EditChiefChangeNoticeMattersException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditChiefChangeNoticeMatters - " & FUNCTION_NAME, ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditChiefChangeNoticeMattersException()
@@ -145,6 +147,8 @@ Public Class frmEditChiefChangeNoticeMatters
                     Throw New EditChiefChangeNoticeMattersException()
                 End Try
             End Using
+        Catch ex As EditChiefChangeNoticeMattersException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditChiefChangeNoticeMatters - " & FUNCTION_NAME, ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditChiefChangeNoticeMattersException()
@@ -209,6 +213,8 @@ Public Class frmEditChiefChangeNoticeMatters
 
             End If
 
+        Catch ex As EditChiefChangeNoticeMattersException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditChiefChangeNoticeMatters - Set_SubData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditChiefChangeNoticeMattersException()
@@ -258,12 +264,13 @@ Public Class frmEditChiefChangeNoticeMatters
             If Registry.GetValue(String.Concat(gRegKeyBase, "\Serial\"), "SubSerial", String.Empty) <> String.Empty Then
                 Me.Close()
             Else
-                ' updateExec reports its own errors and does not rethrow them, so the dialog
-                ' closes here whether or not the save succeeded.
+                ' updateExec reports its own errors and throws EditChiefChangeNoticeMattersException,
+                ' so the dialog closes here only after a successful save.
                 updateExec(intMsgResult)
 
                 Me.Close()
             End If
+        Catch ex As EditChiefChangeNoticeMattersException
         Catch ex As Exception
             gErrMsg("frmEditChiefChangeNoticeMatters - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -295,7 +302,7 @@ Public Class frmEditChiefChangeNoticeMatters
 
                 Dim paramList As New List(Of SqlParameter)
 
-                If mintEventValue = clsCommon.enmBtnEvent._Add Then
+                If mintEventValue <> clsCommon.enmBtnEvent._Edit Then
                     ' AddDate is written only on insert. An update leaves the stored value
                     ' unchanged.
                     paramList.AddSqlParameter(New SqlParameter("@AddDate", SqlDbType.DateTime)).Value = DateTime.Now
@@ -362,10 +369,14 @@ Public Class frmEditChiefChangeNoticeMatters
             Catch ex As EditChiefChangeNoticeMattersException
             Catch ex As DBConcurrencyException
                 gErrMsg("frmEditChiefChangeNoticeMatters - cmdSaveClose_Click", gstrDBConcurrencyException & vbNewLine & ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New EditChiefChangeNoticeMattersException()
             Catch ex As Exception
                 gErrMsg("frmEditChiefChangeNoticeMatters - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New EditChiefChangeNoticeMattersException()
             End Try
 
+        Catch ex As EditChiefChangeNoticeMattersException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditChiefChangeNoticeMatters - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
