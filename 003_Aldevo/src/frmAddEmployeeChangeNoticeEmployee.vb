@@ -137,6 +137,8 @@ Public Class frmAddEmployeeChangeNoticeEmployee
                 adp.Dispose()
             End Try
 
+        Catch ex As GroupCodeException
+            Throw New AddEmployeeChangeNoticeEmployeeException
         Catch ex As Exception
             gErrMsg("frmAddEmployeeChangeNoticeEmployee - Set_OfficeMst", ex.StackTrace)
             Throw New AddEmployeeChangeNoticeEmployeeException
@@ -162,6 +164,8 @@ Public Class frmAddEmployeeChangeNoticeEmployee
 
             End If
 
+        Catch ex As AddEmployeeChangeNoticeEmployeeException
+            Throw
         Catch ex As Exception
             gErrMsg("frmAddEmployeeChangeNoticeEmployee - Set_SubData", ex.StackTrace)
             Throw New AddEmployeeChangeNoticeEmployeeException
@@ -318,12 +322,13 @@ Public Class frmAddEmployeeChangeNoticeEmployee
                 ' Yes saves the notice and moves the staff member to this office. No saves the
                 ' notice only. Cancel keeps the dialog open.
                 If intMsgResult = MsgBoxResult.Yes Or intMsgResult = MsgBoxResult.No Then
-                    ' updateExec catches all of its own errors, so Close runs even when the write
-                    ' failed.
+                    ' updateExec reports a failed write and throws its own exception, so Close
+                    ' runs only after the notice was written.
                     updateExec(intMsgResult)
                     Close()
                 End If
             End If
+        Catch ex As AddEmployeeChangeNoticeEmployeeException
         Catch ex As Exception
             gErrMsg("frmAddEmployeeChangeNoticeEmployee - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
@@ -507,10 +512,14 @@ Public Class frmAddEmployeeChangeNoticeEmployee
             Catch exDb As DBConcurrencyException
                 gErrMsg("frmAddEmployeeChangeNoticeEmployee - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf &
                         exDb.StackTrace)
+                Throw New AddEmployeeChangeNoticeEmployeeException
             Catch ex As Exception
                 gErrMsg("frmAddEmployeeChangeNoticeEmployee - cmdSaveClose_Click", ex.StackTrace)
+                Throw New AddEmployeeChangeNoticeEmployeeException
             End Try
 
+        Catch ex As AddEmployeeChangeNoticeEmployeeException
+            Throw
         Catch ex As Exception
             gErrMsg("frmAddEmployeeChangeNoticeEmployee - entryExec", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try

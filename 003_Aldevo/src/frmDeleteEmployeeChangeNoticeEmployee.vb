@@ -140,13 +140,15 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
                 oleDbDataAdapter.SelectCommand = New OleDbCommand(mstrNewModDocSQL & " WHERE ID=" & mlngSubCD, oleDbConnection)
                 oleDbDataAdapter.Fill(mds)
                 ' Yobi4 True means the staff master was already updated for this notice. The
-                ' message is shown and the form disposed so the notice cannot be edited again. If
+                ' message is shown and the form closes so the notice cannot be edited again. If
                 ' no row exists for this ID, Rows(0) throws and the form closes through the
                 ' exception path.
                 If mds.Tables(0).Rows(0)("Yobi4") Then
                     MsgBox("すでにマスタデータが更新されました。" & vbCrLf & "顧客基本情報の職員データを確認してください。", MsgBoxStyle.Question, "確認")
-                    MyBase.Dispose()
+                    Throw New DeleteEmployeeChangeNoticeEmployeeException
                 End If
+            Catch ex As DeleteEmployeeChangeNoticeEmployeeException
+                Throw
             Catch ex As Exception
                 Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - Set_OfficeMst", ex.StackTrace)
                 ' Every failure reaches the caller as DeleteEmployeeChangeNoticeEmployeeException,
@@ -156,6 +158,8 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
                 oleDbConnection.Dispose()
                 oleDbDataAdapter.Dispose()
             End Try
+        Catch ex As DeleteEmployeeChangeNoticeEmployeeException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - Set_OfficeMst", ex.StackTrace)
             Throw New DeleteEmployeeChangeNoticeEmployeeException
@@ -190,6 +194,8 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
             End If
 
 
+        Catch ex As DeleteEmployeeChangeNoticeEmployeeException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - Set_SubData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New DeleteEmployeeChangeNoticeEmployeeException
@@ -363,6 +369,7 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
                 End If
             End If
 
+        Catch ex As DeleteEmployeeChangeNoticeEmployeeException
         Catch ex As Exception
             Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
             Exit Sub
@@ -492,10 +499,14 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
             Catch ex As DeleteEmployeeChangeNoticeEmployeeException
             Catch ex As DBConcurrencyException
                 Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New DeleteEmployeeChangeNoticeEmployeeException
             Catch ex As Exception
                 Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New DeleteEmployeeChangeNoticeEmployeeException
             End Try
 
+        Catch ex As DeleteEmployeeChangeNoticeEmployeeException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmDeleteEmployeeChangeNoticeEmployee - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try

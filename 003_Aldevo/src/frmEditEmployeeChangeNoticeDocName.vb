@@ -94,6 +94,8 @@ Public Class frmEditEmployeeChangeNoticeDocName
             ' rebuilds the title.
             mblnLoad = False
 
+        Catch eExcept As EditEmployeeChangeNoticeDocNameException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditEmployeeChangeNoticeDocName - frmEditEmployeeChangeNoticeDocName_Load", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditEmployeeChangeNoticeDocNameException()

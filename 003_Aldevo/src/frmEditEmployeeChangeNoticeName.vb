@@ -148,10 +148,12 @@ Public Class frmEditEmployeeChangeNoticeName
             If mds.Tables(0).Rows(0).Item("Yobi4") Then
                 MsgBox("すでにマスタデータが更新されました。" + vbCrLf + "顧客基本情報の職員データを確認してください。", _
                         MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "確認")
-                Dispose()
+                Throw New EditEmployeeChangeNoticeNameException
             End If
 
 
+        Catch ex As EditEmployeeChangeNoticeNameException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditEmployeeChangeNoticeName - Set_OfficeMst", ex.StackTrace)
             Throw New EditEmployeeChangeNoticeNameException
@@ -189,6 +191,8 @@ Public Class frmEditEmployeeChangeNoticeName
 
             End If
 
+        Catch ex As EditEmployeeChangeNoticeNameException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditEmployeeChangeNoticeName - Set_SubData", ex.StackTrace)
             Throw New EditEmployeeChangeNoticeNameException
@@ -239,7 +243,7 @@ Public Class frmEditEmployeeChangeNoticeName
             If Not MyT.Rows.Count > 0 Then
                 MsgBox("この事務所に従業員が存在しません。" + vbCrLf + "事務所マスタの職員データを確認してください。", _
                         MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "確認")
-                Dispose()
+                Throw New EditEmployeeChangeNoticeNameException
             End If
             '１行目に空行を追加
             MyR = MyT.NewRow
@@ -262,6 +266,8 @@ Public Class frmEditEmployeeChangeNoticeName
                 cmbStaffNM.SelectedValue = CInt(mds.Tables(0).Rows(0).Item("Yobi1"))
             End If
 
+        Catch ex As EditEmployeeChangeNoticeNameException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditEmployeeChangeNoticeName - Set_ComboBox_Office", ex.StackTrace)
             Throw New EditEmployeeChangeNoticeNameException
@@ -363,6 +369,7 @@ Public Class frmEditEmployeeChangeNoticeName
                 End If 'キャンセルクリックまたは無応答の時は、なにも処理しない
             End If
 
+        Catch ex As EditEmployeeChangeNoticeNameException
         Catch ex As Exception
             gErrMsg("frmEditEmployeeChangeNoticeName - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
@@ -521,9 +528,13 @@ Public Class frmEditEmployeeChangeNoticeName
             Catch ex As EditEmployeeChangeNoticeNameException
             Catch ex As DBConcurrencyException
                 gErrMsg("frmEditEmployeeChangeNoticeName - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace)
+                Throw New EditEmployeeChangeNoticeNameException
             Catch ex As Exception
                 gErrMsg("frmEditEmployeeChangeNoticeName - cmdSaveClose_Click", ex.StackTrace)
+                Throw New EditEmployeeChangeNoticeNameException
             End Try
+        Catch ex As EditEmployeeChangeNoticeNameException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditEmployeeChangeNoticeName - entryExec", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try

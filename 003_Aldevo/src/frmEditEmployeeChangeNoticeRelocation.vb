@@ -109,8 +109,10 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                     ' too. Such an entry is not reopened for editing.
                     If mds.Tables(0).Rows(0).Item("Yobi4") Then
                         MsgBox("すでにマスタデータが更新されました。" & vbNewLine & "顧客基本情報の職員データを確認してください。", vbQuestion, "確認")
-                        Me.Dispose()
+                        Throw New EditEmployeeChangeNoticeRelocationException
                     End If
+                Catch ex As EditEmployeeChangeNoticeRelocationException
+                    Throw
                 Catch ex As Exception
                     Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - Set_OfficeMst", ex.StackTrace, enmErrMsg.errStop)
                     Throw New GroupCodeException
@@ -120,6 +122,10 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                     oda.Dispose()
                 End Try
             End Using
+        Catch ex As EditEmployeeChangeNoticeRelocationException
+            Throw
+        Catch ex As GroupCodeException
+            Throw New EditEmployeeChangeNoticeRelocationException
         Catch ex As Exception
             Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - Set_OfficeMst", ex.StackTrace, enmErrMsg.errStop)
             Throw New EditEmployeeChangeNoticeRelocationException
@@ -146,6 +152,8 @@ Public Class frmEditEmployeeChangeNoticeRelocation
             Else
 
             End If
+        Catch ex As EditEmployeeChangeNoticeRelocationException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - Set_SubData", ex.StackTrace, enmErrMsg.errStop)
             Throw New EditEmployeeChangeNoticeRelocationException
@@ -297,6 +305,7 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                 Call updateExec(intReturn)
                 Close()
             End If
+        Catch ex As EditEmployeeChangeNoticeRelocationException
         Catch ex As Exception
             Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
@@ -406,9 +415,13 @@ Public Class frmEditEmployeeChangeNoticeRelocation
             Catch ex As EditEmployeeChangeNoticeRelocationException
             Catch ex As DBConcurrencyException
                 Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop)
+                Throw New EditEmployeeChangeNoticeRelocationException
             Catch ex As Exception
                 Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop)
+                Throw New EditEmployeeChangeNoticeRelocationException
             End Try
+        Catch ex As EditEmployeeChangeNoticeRelocationException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmEditEmployeeChangeNoticeRelocation - entryExec", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
