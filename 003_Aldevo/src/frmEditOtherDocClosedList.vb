@@ -79,15 +79,21 @@ Public Class frmEditOtherDocClosedList
     End Sub
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
-        If dgvList.RowCount > 0 Then
-            '確認メッセージ
-            If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
-                '削除
-                mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Closed")
-                ' Reloads the list so the deleted row disappears.
-                Call Set_AllData_Closed()
+        Try
+            If dgvList.RowCount > 0 Then
+                '確認メッセージ
+                If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
+                    '削除
+                    mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Closed")
+                    ' Reloads the list so the deleted row disappears.
+                    Call Set_AllData_Closed()
+                End If
             End If
-        End If
+        Catch ex As ClosedListException
+            ' The message has already been shown by Set_AllData_Closed.
+        Catch ex As Exception
+            Call gErrMsg("frmEditOtherDocClosedList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
     End Sub
 
     Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
@@ -125,7 +131,7 @@ Public Class frmEditOtherDocClosedList
 
         Try
             Dim frm As New frmEditOtherDocClosed
-            lngID = dgvList.RowCount
+            lngID = 0
 
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 lngID = dgvList.CurrentRow.Cells("ID").Value
