@@ -175,19 +175,25 @@ Public Class frmEditOtherDocCommitList
 	'************************************************************************************************
 	Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
 
-		If dgvList.RowCount > 0 Then
+		Try
+			If dgvList.RowCount > 0 Then
 
-			'削除確認
-			If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
+				'削除確認
+				If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
 
-				'削除処理
-				Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Promise")
+					'削除処理
+					Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Promise")
 
-				'データの読み込み
-				Call Set_AllData_Deposit()
+					'データの読み込み
+					Call Set_AllData_Deposit()
 
+				End If
 			End If
-		End If
+		Catch ex As EditOtherDocCommitListException
+			' The error is already shown by gErrMsg in Set_AllData_Deposit.
+		Catch ex As Exception
+			gErrMsg("frmEditOtherDocCommitList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+		End Try
 
 	End Sub
 
@@ -254,7 +260,7 @@ Public Class frmEditOtherDocCommitList
 			Dim obj As New frmEditOtherDocCommit
 
 			Dim lngID As Long
-			lngID = dgvList.RowCount
+			lngID = 0
 
 			If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
 				' Edit passes the current row's ID to the dialog. Callers check RowCount > 0
