@@ -122,6 +122,8 @@ Public Class frmEditOtherDocCommit
                     Throw New GroupCodeException
                 End Try
             End Using
+        Catch ex As GroupCodeException
+            Throw New EditOtherDocCommitException
         Catch ex As Exception
             Call gErrMsg("frmEditOtherDocCommit - Set_LicenseHolderNM", ex.StackTrace, enmErrMsg.errStop)
             Throw New EditOtherDocCommitException
@@ -140,6 +142,8 @@ Public Class frmEditOtherDocCommit
                     Throw New GroupCodeException
                 End Try
             End Using
+        Catch ex As GroupCodeException
+            Throw New EditOtherDocCommitException
         Catch ex As Exception
             Call gErrMsg("frmEditOtherDocCommit - Set_PromiseData", ex.StackTrace, enmErrMsg.errStop)
             Throw New EditOtherDocCommitException
@@ -192,6 +196,8 @@ Public Class frmEditOtherDocCommit
                 '何もしない
             End If
 
+        Catch ex As EditOtherDocCommitException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmEditOtherDocCommit - Set_Data", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditOtherDocCommitException
@@ -261,6 +267,7 @@ Public Class frmEditOtherDocCommit
                 Call Me.Close()
             End If
 
+        Catch ex As EditOtherDocCommitException
         Catch ex As Exception
             Call gErrMsg("frmEditOtherDocCommit - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -339,12 +346,16 @@ Public Class frmEditOtherDocCommit
                 Call Me.Close()
 
             Catch ex1 As EditOtherDocCommitException
-
+                Throw
             Catch ex1 As DBConcurrencyException
                 Call gErrMsg("frmEditOtherDocCommit - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex1.StackTrace, enmErrMsg.errStop, "")
+                Throw New EditOtherDocCommitException
             Catch ex As Exception
                 Call gErrMsg("frmEditOtherDocCommit - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New EditOtherDocCommitException
             End Try
+        Catch ex As EditOtherDocCommitException
+            Throw
         Catch ex As Exception
             Call gErrMsg("frmEditOtherDocCommit - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try

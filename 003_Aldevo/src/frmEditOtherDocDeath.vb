@@ -202,12 +202,15 @@ Public Class frmEditOtherDocDeath
             cmbRelation.DataSource = dt
             cmbRelation.ValueMember = "RelationshipCD"
             cmbRelation.DisplayMember = "NM"
-            cmbReason.SelectedValue = dsRelationship.Tables(0).Rows.Item(0)("RelationshipCD")
+            cmbRelation.SelectedValue = dsRelationship.Tables(0).Rows.Item(0)("RelationshipCD")
 
 
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeath - Set_ComboBox_Staff", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditOtherDocDeathException()
+        Finally
+            cn.Dispose()
+            da.Dispose()
         End Try
 
     End Sub
@@ -241,6 +244,9 @@ Public Class frmEditOtherDocDeath
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeath - Set_ComboBox_Staff", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditOtherDocDeathException()
+        Finally
+            cn.Dispose()
+            da.Dispose()
         End Try
     End Sub
 
@@ -262,6 +268,8 @@ Public Class frmEditOtherDocDeath
                 cn.Dispose()
                 da.Dispose()
             End Try
+        Catch expEx As EditOtherDocDeathException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeath - frmEditOtherDocDeath_KeyDown", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -342,7 +350,7 @@ Public Class frmEditOtherDocDeath
     End Sub
 
     Private Sub cmbReason_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbReason.SelectedIndexChanged
-        If cmbReason.Text = "死亡" Then
+        If cmbReason.Text = "死亡" AndAlso cmbRelation.SelectedIndex = mConRelationshipHeir Then
             txtHeirAddress.Enabled = True
             txtHeir.Enabled = True
         Else
@@ -356,7 +364,7 @@ Public Class frmEditOtherDocDeath
         Dim strMenkyoHolder As String
 
         Try
-            If cmbStaffNM.SelectedValue = Nothing Then
+            If cmbStaffNM.SelectedValue Is Nothing Then
                 Exit Sub
             End If
             dr = ds.Tables(0).Select("StaffCD ='" & cmbStaffNM.SelectedValue & "'")
@@ -371,7 +379,7 @@ Public Class frmEditOtherDocDeath
                 Call mclsCP.IsExistCityCD(txtCityCD.Text, txtCityNMShow.Text)
                 Call mclsCP.IsExistCityCD(txtDomicileCityCD.Text, txtDomicileCityNMShow.Text)
 
-                txtDomicile.Text = "〒" & mclsCP.gvarNullToEmpty(dr(0)("ZipCD")) & "  " & txtDomicileCityNMShow.Text & mclsCP.gvarNullToEmpty(dr(0)("Domicile"))
+                txtDomicile.Text = "〒" & mclsCP.gvarNullToEmpty(dr(0)("DomicileZipCode")) & "  " & txtDomicileCityNMShow.Text & mclsCP.gvarNullToEmpty(dr(0)("Domicile"))
                 txtAddress1.Text = "〒" & mclsCP.gvarNullToEmpty(dr(0)("ZipCD")) & "  " & txtCityNMShow.Text & mclsCP.gvarNullToEmpty(dr(0)("Address1"))
                 txtAddress2.Text = mclsCP.gvarNullToEmpty(dr(0)("Address2"))
 
@@ -419,7 +427,6 @@ Public Class frmEditOtherDocDeath
                 Me.Close()
             Else    'サブシリアルチェックANDサジェストがマイシリアルそれ以外
                 updateExec(MsgBoxResult.Yes)
-                Me.Close()
             End If
 
         Catch ex As Exception
