@@ -114,14 +114,19 @@ Public Class frmEditOtherDocDeathList
     '   備考: 
     ' ******************************************************************************
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
-        If dgvList.RowCount > 0 Then
-            ' 削除します。よろしいですか？(Msg0015)
-            If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？") Then
-                ' Deletes by the ID of the current row. After the reload, no row is reselected.
-                Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Death")
-                Call Set_AllData_Death()
+        Try
+            If dgvList.RowCount > 0 Then
+                ' 削除します。よろしいですか？(Msg0015)
+                If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？") Then
+                    ' Deletes by the ID of the current row. After the reload, no row is reselected.
+                    Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Death")
+                    Call Set_AllData_Death()
+                End If
             End If
-        End If
+        Catch ex As DeathListException
+        Catch ex As Exception
+            gErrMsg("frmEditOtherDocDeathList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext)
+        End Try
     End Sub
 
     ' ******************************************************************************
@@ -174,7 +179,7 @@ Public Class frmEditOtherDocDeathList
     Private Sub Go_Form(intBtnEvent As clsCommon.enmBtnEvent)
         Try
             Dim objForm As New frmEditOtherDocDeath
-            Dim lngRow As Long = dgvList.RowCount
+            Dim lngRow As Long = 0
 
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 ' The ID is read before the dialog opens, because the reload afterwards replaces
