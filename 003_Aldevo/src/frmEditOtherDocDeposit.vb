@@ -67,7 +67,7 @@ Public Class frmEditOtherDocDeposit
 #End Region
 
     ''' <summary>
-    ''' Raised after gErrMsg has shown the error, so that callers close the form without a second
+    ''' Raised after gErrMsg has shown the error, so that callers stop without a second
     ''' message.
     ''' </summary>
     Private Class EditOtherDocDepositException
@@ -133,6 +133,8 @@ Public Class frmEditOtherDocDeposit
                 objCn.Dispose()
                 objDa.Dispose()
             End Try
+        Catch ex As EditOtherDocDepositException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeposit - Set_SecurityDeposit", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditOtherDocDepositException
@@ -243,6 +245,8 @@ Public Class frmEditOtherDocDeposit
                 '＜詳細参照＞
             End If
 
+        Catch ex As EditOtherDocDepositException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeposit - Set_SubData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New EditOtherDocDepositException
@@ -338,7 +342,7 @@ Public Class frmEditOtherDocDeposit
 
     Private Sub txtDepositYear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDepositYear.Click
         mclsCP.Set_DateBuilder(txtDepositYear, clsCommon.DateBuilderModeEnum._Year, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
-        If Not IsDBNull(txtDepositYear.Text) Then
+        If IsDate(txtDepositYear.Text) Then
             Dim cultureJapanese As New System.Globalization.CultureInfo("ja-JP", False)
             cultureJapanese.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar
             Dim dtmDepositYear As Date = CDate(txtDepositYear.Text)
@@ -358,7 +362,11 @@ Public Class frmEditOtherDocDeposit
         ' In Add mode with no ID yet, the row is inserted first without closing this form, so the
         ' sub-form receives a real ID to link its rows to.
         If mintEventValue = clsCommon.enmBtnEvent._Add And txtID.Text = 0 Then
-            updateExec(False)
+            Try
+                updateExec(False)
+            Catch ex As EditOtherDocDepositException
+                Exit Sub
+            End Try
         End If
 
         '２次元サブフォームを呼び出す
@@ -376,7 +384,11 @@ Public Class frmEditOtherDocDeposit
         ' Same as the office button: an unsaved Add is inserted first so the conversion sub-form
         ' gets a non-zero ID.
         If mintEventValue = clsCommon.enmBtnEvent._Add And txtID.Text = 0 Then
-            updateExec(False)
+            Try
+                updateExec(False)
+            Catch ex As EditOtherDocDepositException
+                Exit Sub
+            End Try
         End If
         '２次元サブフォームを呼び出す
         Dim objSubForm As New frmEditOtherDocDepositConv     'Sub Form
@@ -399,6 +411,8 @@ Public Class frmEditOtherDocDeposit
                 Me.Close()
             End If
 
+        Catch ex As EditOtherDocDepositException
+            ' The error was already reported; the form stays open so the input is kept.
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeposit - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -457,9 +471,6 @@ Public Class frmEditOtherDocDeposit
                     ' The new ID is the largest existing ID plus one. With IDs 1 to 7 it is 8, and
                     ' on an empty table ISNULL turns MAX into 0, giving 1.
                     lngSecurityDepositID = GetSecurityDepositID()
-                    ' The new ID is written back so that later saves from this form take the
-                    ' update branch.
-                    txtID.Text = lngSecurityDepositID
                 End If
 
                 intDepositType = 0
@@ -507,6 +518,9 @@ Public Class frmEditOtherDocDeposit
 
                 'SQL実行
                 db.ExecuteScalar(strSQL, params)
+                ' The new ID is written back so that later saves from this form take the
+                ' update branch.
+                txtID.Text = lngSecurityDepositID
 
                 ' The sub-form buttons pass False so this form stays open after the insert.
                 If blnCloseFlg Then
@@ -515,12 +529,17 @@ Public Class frmEditOtherDocDeposit
 
 
             Catch ex As EditOtherDocDepositException
+                Throw
             Catch ex As DBConcurrencyException
                 gErrMsg("frmEditOtherDocDeposit - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New EditOtherDocDepositException
             Catch ex As Exception
                 gErrMsg("frmEditOtherDocDeposit - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New EditOtherDocDepositException
             End Try
 
+        Catch ex As EditOtherDocDepositException
+            Throw
         Catch ex As Exception
             gErrMsg("frmEditOtherDocDeposit - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
