@@ -163,21 +163,27 @@ Public Class frmEditOtherDocDepositList
     ''' ------------------------------------------------------------------------
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
 
-        If dgvList.RowCount > 0 Then
+        Try
+            If dgvList.RowCount > 0 Then
 
-            '削除処理
-            If (gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "")) Then
-                '※情報テーブル、各種届出書情報、届出地情報をいっぺんに削除する。
-                mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_SecurityInfo")           '情報テーブル
-                ' The detail and office rows are matched by putting the notice's ID into their
-                ' DocID column. The parent row in TB_SecurityInfo is deleted first.
-                mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "DocID", "TB_SecurityDeposit")     '営業保証金供託明細テーブル
-                mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "DocID", "TB_SecurityOffice")      '事務所テーブル
+                '削除処理
+                If (gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "")) Then
+                    '※情報テーブル、各種届出書情報、届出地情報をいっぺんに削除する。
+                    mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_SecurityInfo")           '情報テーブル
+                    ' The detail and office rows are matched by putting the notice's ID into their
+                    ' DocID column. The parent row in TB_SecurityInfo is deleted first.
+                    mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "DocID", "TB_SecurityDeposit")     '営業保証金供託明細テーブル
+                    mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "DocID", "TB_SecurityOffice")      '事務所テーブル
 
-                '全データ設定
-                Set_AllData_Deposit()
+                    '全データ設定
+                    Set_AllData_Deposit()
+                End If
             End If
-        End If
+        Catch oExcept As DepositListException
+            ' Set_AllData_Deposit has already shown the error.
+        Catch ex As Exception
+            gErrMsg("frmEditOtherDocDepositList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
 
     End Sub
 
@@ -245,10 +251,8 @@ Public Class frmEditOtherDocDepositList
         Try
             ' 画面インスタンス作成
             Dim objForm As New frmEditOtherDocDeposit
-            ' For an add, this holds the row count from before the dialog. After the reload, the
-            ' row whose ID equals that count is selected, if there is one. An empty list gives 0,
-            ' so no row is selected.
-            Dim lngId As Long = dgvList.RowCount '新規登録選択を保持する変数
+            ' For an add, this stays 0, so no row is reselected and the reload's selection stays.
+            Dim lngId As Long = 0 '選択を保持する変数
 
             '編集の場合は選択行のID値を保持する
             If intBtnEvent = enmBtnEvent._Edit Then
@@ -268,7 +272,7 @@ Public Class frmEditOtherDocDepositList
             '全データ再取得
             Set_AllData_Deposit()
 
-            'データバインドした後、追加、編集どちらかして、フォーカス設定（新規登録データの場合はIDで選択）
+            'データバインドした後、追加、編集どちらかして、フォーカス設定（編集データの場合はIDで選択）
             If (lngId > 0) Then Set_SelectDataGridView(lngId)
 
         Catch ex As Exception
