@@ -239,10 +239,9 @@ Public Class frmEditOtherDocDepositOffice
                         mprmDB.AddSqlParameter(New SqlParameter("@ID", SqlDbType.Int)).Value = dgvDepositOffice.Rows(j).Cells("txtID").Value
                         mprmDB.AddSqlParameter(New SqlParameter("@DocID", SqlDbType.Int)).Value = mlngSelectID
                         mprmDB.AddSqlParameter(New SqlParameter("@OfficeCD", SqlDbType.Int)).Value = dgvDepositOffice.Rows(j).Cells("cmbOffice").Value
-                        ' New rows take the combo display text, which is NM: the office name, four
-                        ' spaces and the address in parentheses. Updated rows take txtOfficeNM
-                        ' instead.
-                        mprmDB.AddSqlParameter(New SqlParameter("@OfficeNM", SqlDbType.NVarChar)).Value = dgvDepositOffice.Rows(j).Cells("cmbOffice").DisplayText
+                        ' New rows take the plain office name of the office chosen, without the address
+                        ' that the combo shows.
+                        mprmDB.AddSqlParameter(New SqlParameter("@OfficeNM", SqlDbType.NVarChar)).Value = mdtOfficeMst.Select("OfficeCD = " & dgvDepositOffice.Rows(j).Cells("cmbOffice").Value)(0)("OfficeNM")
                         mprmDB.AddSqlParameter(New SqlParameter("@Address", SqlDbType.NVarChar)).Value = DBNull.Value
 
                         mcnDB.ExecuteScalar(UpDateSQL, mprmDB)
@@ -253,7 +252,7 @@ Public Class frmEditOtherDocDepositOffice
                 ' branch, because the first branch handles it.
                 For q As Integer = 0 To cntmds.Tables(0).Rows.Count - 1
                     For j As Integer = 0 To dgvDepositOffice.Rows.Count - 2
-                        If cntmds.Tables(0).Rows(q).Item("ID") = dgvDepositOffice.Rows(j).Cells("txtID").Value Then
+                        If Not IsDBNull(dgvDepositOffice.Rows(j).Cells("txtID").Value) AndAlso cntmds.Tables(0).Rows(q).Item("ID") = dgvDepositOffice.Rows(j).Cells("txtID").Value Then
                             Exit For
                         Else
                             If j = dgvDepositOffice.Rows.Count - 2 Then
