@@ -117,14 +117,20 @@ Public Class frmEditOtherDocManuscriptList
   ''' <remarks></remarks>
   Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDel.Click
     ' CurrentRow is Nothing on an empty grid, so the ID is read only when rows exist.
-    If dgvList.RowCount > 0 Then
-      If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
-        mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Apology")
+    Try
+      If dgvList.RowCount > 0 Then
+        If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
+          mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Apology")
 
-        '全データの取得
-        Call Set_AllData_Deposit()
+          '全データの取得
+          Call Set_AllData_Deposit()
+        End If
       End If
-    End If
+    Catch ex As ManuscriptListException
+      ' Set_AllData_Deposit has already shown the error.
+    Catch ex As Exception
+      gErrMsg("frmEditOtherDocManuscriptList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+    End Try
   End Sub
 
   ''' <summary>
@@ -181,7 +187,7 @@ Public Class frmEditOtherDocManuscriptList
       frmObj = New frmEditOtherDocManuscript()
 
       'デフォルト値設定
-      lngID = dgvList.RowCount
+      lngID = 0
 
       '編集の場合は選択中のIDを設定
       If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
