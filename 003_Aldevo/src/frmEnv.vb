@@ -11,6 +11,7 @@ Public Class frmEnv
     Private mblnLicenseChange As Boolean = False
     Private mstrServerName As String = "" 'サーバー名
     Private mintKidouFlg As Integer     '1が起動時の設定の時、　0が通常
+    Private mblnSaved As Boolean = False '保存が完了した時True
 
     Private Sub frmEnv_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Const cstrProcName As String = "frmEnv" & " - " & "frmEnv_Load"
@@ -134,6 +135,8 @@ Public Class frmEnv
             'バックアップ用
             txtBackUpPath.Text = Microsoft.Win32.Registry.GetValue(gRegKeyBase & "\Config\", "BackUpPath", String.Empty)
             txtBackUpFolder.Text = Microsoft.Win32.Registry.GetValue(gRegKeyBase & "\Config\", "BackUpFolder", String.Empty)
+            txtPathZaimuData.Text = Microsoft.Win32.Registry.GetValue(gRegKeyBase & "\Config\", "PathZaimuData", String.Empty)
+            txtPathKeishinData.Text = Microsoft.Win32.Registry.GetValue(gRegKeyBase & "\Config\", "PathKeishinData", String.Empty)
 
             txtUpdateSitePW.Text = Microsoft.Win32.Registry.GetValue(gRegKeyBase & "\Config\", "UpdateSitePW", String.Empty)
             txtUpdateSiteID.Text = Microsoft.Win32.Registry.GetValue(gRegKeyBase & "\Config\", "UpdateSiteID", String.Empty)
@@ -209,8 +212,8 @@ Public Class frmEnv
         Const cstrProcName As String = "frmEnv" & " - " & "frmEnv_cmdClose_Click"
 
         Try
-            Me.Close()
             mSave()
+            If mblnSaved Then Me.Close()
 
         Catch ex As Exception
             gErrMsg(cstrProcName, ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -249,6 +252,7 @@ Public Class frmEnv
     End Sub
     Private Sub mSave()
         Const cstrProcName As String = "frmEnv" & " - " & "frmEnv_mSave"
+        mblnSaved = False
 
         Try
             Using clsApp As New clsApplication
@@ -269,12 +273,12 @@ Public Class frmEnv
                         txtVpnLicense.Focus()
                         Exit Sub
                     End If
-                    If txtUID.Text Is String.Empty Then
+                    If txtUID.Text = String.Empty Then
                         MsgBox("ユーザー名を入力して下さい", vbInformation, "ＶＰＮ")
                         txtUID.Focus()
                         Exit Sub
                     End If
-                    If txtPWD.Text Is String.Empty Then
+                    If txtPWD.Text = String.Empty Then
                         MsgBox("パスワードを入力して下さい", vbInformation, "ＶＰＮ")
                         txtPWD.Focus()
                         Exit Sub
@@ -314,13 +318,13 @@ Public Class frmEnv
                 If mstrServerName <> txtDBConStr.Text Then
 
                     'ID又はパスワードが未設定ならメッセージを表示して
-                    If txtUpdateSiteID.Text Is String.Empty Then
+                    If txtUpdateSiteID.Text = String.Empty Then
                         gMsgbox(enmMsgbox.msgInfo, "最新版ダウンロード用のID又はパスワードが未設定です。" & vbNewLine & "接続先を変更した場合はデータベースとアプリケーションの整合性を保つため必ず更新処理を行う必要があります。" & vbNewLine & "ID、パスワードを設定してください", "ＩＤ／パスワード入力チェック")
                         tabEnvInfo.SelectedIndex = 0
                         txtUpdateSiteID.Focus()
                         Exit Sub
                     End If
-                    If txtUpdateSitePW.Text Is String.Empty Then
+                    If txtUpdateSitePW.Text = String.Empty Then
                         gMsgbox(enmMsgbox.msgInfo, "最新版ダウンロード用のID又はパスワードが未設定です。" & vbNewLine & "接続先を変更した場合はデータベースとアプリケーションの整合性を保つため必ず更新処理を行う必要があります。" & vbNewLine & "ID、パスワードを設定してください", "ＩＤ／パスワード入力チェック")
                         tabEnvInfo.SelectedIndex = 0
                         txtUpdateSitePW.Focus()
@@ -435,6 +439,7 @@ Public Class frmEnv
                     End If
                 End If
 
+                mblnSaved = True
             End Using
 
         Catch ex As Exception
@@ -717,7 +722,7 @@ Public Class frmEnv
             strUserProfile = System.Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)
             strUserProfile &= "\AppData\Roaming\Microsoft\Network\Connections\Pbk\rasphone.pbk"
             Dim blnAppend As Boolean = False
-            If IO.File.Exists("strUserProfile") Then
+            If IO.File.Exists(strUserProfile) Then
                 strConf = vbCrLf & strConf
                 blnAppend = True
             End If
