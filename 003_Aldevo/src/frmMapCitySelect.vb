@@ -97,7 +97,7 @@ Public Class frmMapCitySelect
     End Sub
     Private Sub mcmbCity_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcmbCity.SelectedIndexChanged
         ' Skips selections made by Load; any later selection returns that city and closes.
-        If mblnLoad Then Exit Sub
+        If mblnLoad OrElse mcmbCity.SelectedItem Is Nothing Then Exit Sub
         mstrCityCD = mcmbCity.SelectedItem.ID
         mstrCityNM = mcmbCity.SelectedItem.Name
         Me.Close()
