@@ -234,7 +234,7 @@ Partial Public Class frmMdbConv
 
                             Case System.Type.GetType("System.String").ToString()
 
-                                If Len(strValue) > 1 Then
+                                If Len(strValue) > 0 Then
                                     '文字列の場合
                                     strValue = Replace(strValue, "'", "")
                                 End If
