@@ -58,6 +58,7 @@ Public Class frmMenuImport
 
 
             Dim res As DialogResult
+            mstrMDBPath = String.Empty
             res = FolderBrowserDialog1.ShowDialog()
 
             If res = Windows.Forms.DialogResult.OK Then
@@ -72,8 +73,8 @@ Public Class frmMenuImport
 
             End If
 
-            ' mstrMDBPath is a form field, so a cancelled folder dialog keeps the path from an
-            ' earlier run; this stops only when no folder was ever chosen.
+            ' mstrMDBPath is cleared before the folder dialog, so a cancelled dialog leaves it
+            ' empty and this stops the repair.
             If mstrMDBPath = String.Empty Then
                 MsgBox("取り込み元データベースを指定してください。", Microsoft.VisualBasic.MsgBoxStyle.OkOnly, "参照設定確認")
                 Exit Sub
@@ -87,15 +88,15 @@ Public Class frmMenuImport
             Dim strSQL_getCSV As String = String.Empty
             Dim cm As OleDb.OleDbCommand
             Dim cn As New OleDb.OleDbConnection(gstrCon)
-            cn.Open()
             Dim db As New AccessMdb
             Dim dt As DataTable
-            db.Connect("", -1, mstrMDBPath)
 
             Dim dbConv As New AccessMdb
             Dim dt2 As DataTable
-            dbConv.Connect("", -1, Application.StartupPath & "\Build2Conv.mdb")
             Try
+                cn.Open()
+                db.Connect("", -1, mstrMDBPath)
+                dbConv.Connect("", -1, Application.StartupPath & "\Build2Conv.mdb")
                 gLog("frmMenuImport.-データベース修正法人個人の別-")
                 dt = db.ExecuteSql("SELECT * FROM T_会社基本情報", -1)
                 If dt.Rows.Count > 0 Then
