@@ -542,19 +542,22 @@ Public Class frmNewModDocNM
                     Me.Close()
 
                 Catch eNewModDocNM As NewModDocNMException
+                    Exit Sub
                 Catch exDB As System.Data.DBConcurrencyException
                     Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
                     gErrMsg(conProcName _
                         , gstrDBConcurrencyException & vbCrLf & exDB.StackTrace _
                         , enmErrMsg.errStop, "")
+                    Exit Sub
                 Catch ex As Exception
                     Const conProcName As String = "frmNewModDocNM - cmdSaveClose_Click"
                     gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
+                    Exit Sub
                 End Try
             End If
 
             ' Only a Yes answer writes the new name and reading back to TB_StaffMst. This runs
-            ' even when the entry save above reported an error.
+            ' only after the entry save above completed.
             If intMsgResult = MsgBoxResult.Yes Then
                 '------------------------------------------------------------------------------------
                 'データベース更新分岐　職員氏名をTB_staffMstにカナも含めて更新
@@ -582,8 +585,8 @@ Public Class frmNewModDocNM
                     gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
                 End Try
             End If
-            ' Reached after both saves, including after a reported error, so the dialog closes in
-            ' every case except the missing-selection exits above.
+            ' Reached after both saves, including after an error in the name update, so the dialog
+            ' closes in every case except the missing-selection exits and a failed entry save above.
             Me.Close()
 
         Catch ex As Exception

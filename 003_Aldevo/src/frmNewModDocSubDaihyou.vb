@@ -238,7 +238,7 @@ Public Class frmNewModDocSubDaihyou
     ''' </summary>
     Private Sub Set_SubEditData()
         Try
-            txtDaihyouNM.Text = dsEdit.Tables(0).Rows(0).Item("BefMod")
+            txtDaihyouNM.Text = mclsCP.gvarNullToEmpty(dsEdit.Tables(0).Rows(0).Item("BefMod"))
             ' On a DropDownList, setting Text selects the item whose NM matches the saved name.
             cmbAftDaihyouNM.Text = dsEdit.Tables(0).Rows(0).Item("AftMod")
             cmbDaihyouExecutive.SelectedValue = CInt(Val(dsEdit.Tables(0).Rows(0).Item("Yobi1") & ""))
@@ -501,8 +501,10 @@ Public Class frmNewModDocSubDaihyou
                 Catch ex As NewModDocSubDaihyouException
                 Catch ex As DBConcurrencyException
                     gErrMsg("frmNewModDocSubDaihyou - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace)
+                    Exit Sub
                 Catch ex As Exception
                     gErrMsg("frmNewModDocSubDaihyou - cmdSaveClose_Click", ex.StackTrace)
+                    Exit Sub
                 End Try
             End If
 
@@ -641,8 +643,7 @@ Public Class frmNewModDocSubDaihyou
                 End If
             End If
         Catch ex As Exception
-            gErrMsg("frmNewModDocSubDaihyou - cmbAftDaihyouNM_SelectedIndexChanged", ex.StackTrace)
-            Throw New GroupCodeException
+            gErrMsg("frmNewModDocSubDaihyou - cmbAftDaihyouNM_SelectedIndexChanged", ex.StackTrace, enmErrMsg.errResumeNext)
         Finally
             conn.Dispose()
             staffAdp.Dispose()
