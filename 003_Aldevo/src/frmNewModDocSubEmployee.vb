@@ -443,7 +443,7 @@ Public Class frmNewModDocSubEmployee
 
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - cmbOfficeNM_SelectedIndexChanged", ex.StackTrace)
-            Throw New NewModDocSubEmployeeException
+            mblnLoad = False
         End Try
     End Sub
 
@@ -473,6 +473,8 @@ Public Class frmNewModDocSubEmployee
                 Me.Close()
             End If
 
+        Catch ex As NewModDocSubEmployeeException
+            ' 登録できなかった場合は画面を閉じない
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
@@ -594,9 +596,11 @@ Public Class frmNewModDocSubEmployee
             Catch ex As DBConcurrencyException
                 gErrMsg("frmNewModDocSubEmployee - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace)
                 ' 排他エラーはそれ以降の処理ができないため、Resume Nextしない
+                Throw New NewModDocSubEmployeeException
             Catch ex As Exception
                 gErrMsg("frmNewModDocSubEmployee - cmdSaveClose_Click", ex.StackTrace)
-                ' 不明なエラーの場合、とりあえず次処理へ
+                ' 不明なエラーの場合、使用人マスタは書き換えずに中断する
+                Throw New NewModDocSubEmployeeException
             End Try
 
             '「はい」ならば、使用人マスタのデータも書き換える
@@ -635,6 +639,8 @@ Public Class frmNewModDocSubEmployee
                 End Try
             End If
 
+        Catch ex As NewModDocSubEmployeeException
+            Throw
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - entryExec", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
@@ -743,7 +749,6 @@ Public Class frmNewModDocSubEmployee
 
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - cmbExecutiveStaffCD_SelectedIndexChanged", ex.StackTrace)
-            Throw New GroupCodeException
         Finally
             mcnTemp.Dispose()
             mcmTemp.Dispose()
@@ -804,7 +809,6 @@ Public Class frmNewModDocSubEmployee
 
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - cmbExecutiveRetireStaffCD_SelectedIndexChanged", ex.StackTrace)
-            Throw New GroupCodeException
         Finally
             mcnTemp.Dispose()
             mcmTemp.Dispose()
@@ -814,8 +818,8 @@ Public Class frmNewModDocSubEmployee
 
 #Region " ｴﾗｰ処理 "
     ''' <summary>
-    ''' This is thrown to make Load close the form, and Load catches it without showing a further
-    ''' error.
+    ''' This is thrown to make Load close the form, or a failed save keep it open, and the catcher
+    ''' shows no further error.
     ''' </summary>
     Private Class NewModDocSubEmployeeException
         Inherits System.ApplicationException
