@@ -690,7 +690,6 @@ Public Class frmNewModDocNM
                 Const conProcName As String = "frmNewModDocSubExecutive - cmbExecutiveStaffCD_SelectedIndexChanged"
 
                 gErrMsg(conProcName, ex.StackTrace, enmErrMsg.errStop, "")
-                Throw New GroupCodeException
 
             Finally
                 cnn.Dispose()

@@ -314,16 +314,16 @@ Public Class frmNewModDocSubExecutive
                         objAdapter.Fill(mds)
                     Catch ex As Exception
                         gErrMsg("frmNewModDocSubExecutive - Set_SubData", ex.StackTrace, enmErrMsg.errStop)
-                        Throw New GroupCodeException
+                        Throw New NewModDocSubExecutiveException
                     End Try
                 End Using
 
                 ' An entry saved with the Yes answer has Yobi7 "True" and has already been applied
-                ' to the staff master, so it is not reopened for editing. The form is disposed and
-                ' loading returns early.
+                ' to the staff master, so it is not reopened for editing. Loading stops and the form
+                ' is closed.
                 If mds.Tables(0).Rows(0).Item("Yobi7") = "True" Then
                     MsgBox("このデータはすでに更新済みです。" & vbCrLf & "対象のデータを確認してください。", MsgBoxStyle.Question, "確認")
-                    MyBase.Dispose()
+                    Throw New NewModDocSubExecutiveException
                     Exit Sub
                 Else
                     Set_SubEditData()
@@ -587,12 +587,12 @@ Public Class frmNewModDocSubExecutive
             cmbExecutiveRetireStaffCD.DataSource = dsExecutive.Tables("ExecutiveStaffRetire")
             cmbExecutiveRetireStaffCD.DisplayMember = "NM"
             cmbExecutiveRetireStaffCD.ValueMember = "StaffCD"
-            txtBeforeExecutiveNM.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables(0).Rows(0).Item("ExecutiveNM"))
-            txtBeforeRegistNumber1.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables(0).Rows(0).Item("RegistNumber1"))
-            txtBeforeRegistNumber2.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables(0).Rows(0).Item("RegistNumber2"))
-            txtBeforeRegistNumber3.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables(0).Rows(0).Item("RegistNumber3"))
-            txtBeforeExecutiveStaffKana.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables(0).Rows(0).Item("StaffKana"))
             If dsExecutive.Tables("ExecutiveStaffRetire").Rows.Count > 0 Then
+                txtBeforeExecutiveNM.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("ExecutiveNM"))
+                txtBeforeRegistNumber1.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("RegistNumber1"))
+                txtBeforeRegistNumber2.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("RegistNumber2"))
+                txtBeforeRegistNumber3.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("RegistNumber3"))
+                txtBeforeExecutiveStaffKana.Text = mclsCP.gvarNullToEmpty(dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("StaffKana"))
                 If Not IsDBNull(dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("Birthday")) Then
                     Dim datValue As Date
                     datValue = dsExecutive.Tables("ExecutiveStaffRetire").Rows(0).Item("Birthday")
@@ -835,16 +835,19 @@ Public Class frmNewModDocSubExecutive
 
                     Me.Close()
                 Catch ex As NewModDocSubExecutiveException
+                    Exit Sub
                 Catch ex As DBConcurrencyException
                     gErrMsg("frmNewModDocSubExecutive - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop)
+                    Exit Sub
                 Catch ex As Exception
                     gErrMsg("frmNewModDocSubExecutive - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop)
+                    Exit Sub
                 End Try
             End If
 
 
-            ' Only the Yes answer updates the staff master. This runs after the entry save,
-            ' whether that save completed or reported an error.
+            ' Only the Yes answer updates the staff master. This runs only after the entry save
+            ' completed; an error there leaves the master as it was and the dialog open.
             If intMsgResult = vbYes Then
 
                 Try
@@ -913,8 +916,8 @@ Public Class frmNewModDocSubExecutive
 
             End If
 
-            ' Closing happens after both steps, even when one of them reported an error. Only the
-            ' validation exits above keep the dialog open.
+            ' Closing happens after both steps, even when the master update reported an error.
+            ' Only the validation exits and a failed entry save above keep the dialog open.
             Me.Close()
 
         Catch ex As Exception
@@ -962,9 +965,9 @@ Public Class frmNewModDocSubExecutive
                     End If
                 End If
 
-                ' Index 0 is not looked up here, so selecting the first listed officer leaves
-                ' these boxes with whatever they already held.
-                If cmbExecutiveRetireStaffCD.SelectedIndex > 0 Then
+                ' Every selected index is looked up, except while binding still returns the row
+                ' object as the value.
+                If cmbExecutiveRetireStaffCD.SelectedIndex >= 0 AndAlso Not TypeOf cmbExecutiveRetireStaffCD.SelectedValue Is DataRowView Then
                     ' Fill appends to an existing table, so the previous lookup is cleared first
                     ' and Rows(0) is the current staff member.
                     dsBefStaffInfo.Clear()
@@ -1133,7 +1136,6 @@ Public Class frmNewModDocSubExecutive
 
             Catch ex As Exception
                 gErrMsg("frmNewModDocSubExecutive - cmbExecutiveStaffCD_SelectedIndexChanged", ex.StackTrace, enmErrMsg.errStop)
-                Throw New GroupCodeException
             Finally
                 objConnection.Dispose()
                 objFullTimeAdapter.Dispose()
