@@ -212,9 +212,8 @@ Public Class frmNewModDocSubOfficeNM
             intRtn = MsgBox("この変更内容の通りにデータを変更してよろしいですか？", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore, "確認")
             If intRtn = vbYes Or intRtn = vbNo Then
                 Call updateExec(intRtn)
-                ' updateExec reports its own errors without rethrowing, so the dialog closes
-                ' either way.
-                Me.Close()
+                ' updateExec closes the dialog once the change record is written; when that
+                ' write fails the dialog stays open.
             End If
         Catch ex As Exception
             gErrMsg(METHOD_NAME, ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -270,6 +269,8 @@ Public Class frmNewModDocSubOfficeNM
                 'そのまま
             End If
 
+        Catch ex2 As NewModDocSubOfficeNMException
+            Throw
         Catch ex As Exception
             gErrMsg("frmNewModDocSubOfficeNM - Set_DataSetTableData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New NewModDocSubOfficeNMException
@@ -299,11 +300,13 @@ Public Class frmNewModDocSubOfficeNM
 
             Catch ex As Exception
                 gErrMsg(METHOD_NAME, ex.StackTrace, enmErrMsg.errStop, "")
-                Throw New GroupCodeException
+                Throw New NewModDocSubOfficeNMException
             Finally
                 cn.Dispose()
                 da.Dispose()
             End Try
+        Catch ex2 As NewModDocSubOfficeNMException
+            Throw
         Catch ex As Exception
             gErrMsg(METHOD_NAME, ex.StackTrace, enmErrMsg.errStop, "")
             Throw New NewModDocSubOfficeNMException
@@ -427,7 +430,6 @@ Public Class frmNewModDocSubOfficeNM
 
         Catch ex As Exception
             gErrMsg(METHOD_NAME, ex.StackTrace, enmErrMsg.errStop, "")
-            Throw New NewModDocSubOfficeNMException
         End Try
     End Sub
 #End Region
@@ -537,8 +539,8 @@ Public Class frmNewModDocSubOfficeNM
                     cmd.AddSqlParameter(New SqlClient.SqlParameter("@PrtFlg", SqlDbType.Bit)).Value = System.DBNull.Value
                     cmd.AddSqlParameter(New SqlClient.SqlParameter("@Submit", SqlDbType.NVarChar)).Value = txtSubmit.Text
                     ' BefMod takes the name shown in the combo at save time, i.e. the name before
-                    ' the change.
-                    cmd.AddSqlParameter(New SqlClient.SqlParameter("@BefMod", SqlDbType.NVarChar)).Value = cmbOfficeNM.Text
+                    ' the change; editing a record for the same office keeps its stored BefMod.
+                    cmd.AddSqlParameter(New SqlClient.SqlParameter("@BefMod", SqlDbType.NVarChar)).Value = If(mintEventValue = clsCommon.enmBtnEvent._Edit AndAlso mds.Tables(0).Rows(0)("Yobi1").ToString() = CStr(cmbOfficeNM.SelectedValue), mds.Tables(0).Rows(0)("BefMod"), cmbOfficeNM.Text)
                     cmd.AddSqlParameter(New SqlClient.SqlParameter("@AftMod", SqlDbType.NVarChar)).Value = txtOfficeNMAft.Text
                     ' An unreadable change date is stored as NULL, while an unreadable before-date
                     ' falls back to the current time.
@@ -562,6 +564,7 @@ Public Class frmNewModDocSubOfficeNM
 
                     'コマンド実行
                     cn.ExecuteScalar(sql, cmd)
+                    Transaction = True
 
                     Me.Close()
 
@@ -580,7 +583,7 @@ Public Class frmNewModDocSubOfficeNM
             End If
 
             '名称の場合には事務所マスタに書き込む
-            If intMsgResult = vbYes Then
+            If intMsgResult = vbYes And Transaction Then
                 Try
                     Dim cn As New clsDatabase
                     Dim sql As String
