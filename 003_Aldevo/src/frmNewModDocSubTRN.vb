@@ -158,8 +158,7 @@ Public Class frmNewModDocSubTRN
                 Case 3
                     If oldds.Tables(0).Rows(0)("CorporatePrivate") = 1 Then
                         Dim drA As DataRow() = Nothing
-                        ' If nothing is selected, no branch assigns a value and the function
-                        ' returns an empty string.
+                        ' If nothing is selected, the bare name is used.
                         If Not (cmbCorporateType.SelectedValue = Nothing) Then
                             drA = ds.Tables(0).Select("ID = '" & cmbCorporateType.SelectedValue & "'", "ID")
                             If drA.Count > 0 Then
@@ -174,6 +173,7 @@ Public Class frmNewModDocSubTRN
                                 strNewModTRN = txtAfterTRN.Text
                             End If
                         Else
+                            strNewModTRN = txtAfterTRN.Text
                         End If
                     Else
                         strNewModTRN = txtAfterTRN.Text
@@ -191,9 +191,10 @@ Public Class frmNewModDocSubTRN
                                     strNewModTRN = txtAfterTRNKana.Text
                                 End If
                             Else
-                                strNewModTRN = txtBeforeTRNKana.Text
+                                strNewModTRN = txtAfterTRNKana.Text
                             End If
                         Else
+                            strNewModTRN = txtAfterTRNKana.Text
                         End If
                     Else
                         strNewModTRN = txtAfterTRNKana.Text
@@ -301,6 +302,7 @@ Public Class frmNewModDocSubTRN
                 Call updateExec(intMsgResult)
                 Me.Close()
             End If
+        Catch ex As NewModModDocSubTRNException
         Catch ex As Exception
             'ここにエラー発生時の処理
             gErrMsg("frmNewModDocSubTRN - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -489,8 +491,10 @@ Public Class frmNewModDocSubTRN
         Catch ex As NewModModDocSubTRNException
         Catch ex As DBConcurrencyException
             gErrMsg("frmNewModDocSubTRN - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+            Throw New NewModModDocSubTRNException
         Catch ex As Exception
             gErrMsg("frmNewModDocSubTRN - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+            Throw New NewModModDocSubTRNException
         End Try
 
         ' Only Yes also writes the change into the company master record. No keeps it in the
@@ -525,8 +529,8 @@ Public Class frmNewModDocSubTRN
         Me.Close()
     End Sub
     ''' <summary>
-    ''' Used to stop loading once an error has been reported. The catch in Load then closes the
-    ''' form.
+    ''' Used to stop loading or saving once an error has been reported. The catch in Load then
+    ''' closes the form; a failed save leaves it open.
     ''' </summary>
     Private Class NewModModDocSubTRNException
         Inherits ApplicationException
