@@ -406,12 +406,14 @@ Public Class frmNewModDocSubTrading
             ' SelectedIndexChanged events.
             If Not Me.mblnLoad Then
                 Me.mblnLoad = True
-                Me.Set_Combo_StaffMst()
-                Me.mblnLoad = False
+                Try
+                    Me.Set_Combo_StaffMst()
+                Finally
+                    Me.mblnLoad = False
+                End Try
             End If
         Catch ex As Exception
             gErrMsg("frmNewModDocSubTrading - cmbOfficeNM_SelectedIndexChanged", ex.StackTrace, enmErrMsg.errStop, "")
-            Throw New NewModDocSubTradingException
         End Try
     End Sub
 
@@ -433,6 +435,7 @@ Public Class frmNewModDocSubTrading
                 Me.Close()
             End If
 
+        Catch ex As NewModDocSubTradingException
         Catch ex As Exception
             gErrMsg("frmNewModDocSubTrading - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -571,11 +574,14 @@ Public Class frmNewModDocSubTrading
 
                 End If
             Catch ex As NewModDocSubTradingException
+                Throw
             Catch ex As DBConcurrencyException
                 gErrMsg("frmNewModDocSubTrading - cmdSaveClose_Click", _
                         gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New NewModDocSubTradingException(ex.Message, ex)
             Catch ex As Exception
                 gErrMsg("frmNewModDocSubTrading - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New NewModDocSubTradingException(ex.Message, ex)
             End Try
 
             ' The flags change only after the record has been written. The outgoing staff member
@@ -619,6 +625,8 @@ Public Class frmNewModDocSubTrading
                     gErrMsg("frmNewModDocSubTrading - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
                 End Try
             End If
+        Catch ex As NewModDocSubTradingException
+            Throw
         Catch ex As Exception
             gErrMsg("frmNewModDocSubTrading - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -723,7 +731,6 @@ Public Class frmNewModDocSubTrading
             End If
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - cmbExecutiveStaffCD_SelectedIndexChanged", ex.StackTrace, enmErrMsg.errStop, "")
-            Throw New GroupCodeException
         Finally
             dbConnect.Dispose()
             da.Dispose()
@@ -766,7 +773,6 @@ Public Class frmNewModDocSubTrading
             End If
         Catch ex As Exception
             gErrMsg("frmNewModDocSubEmployee - cmbExecutiveRetireStaffCD_SelectedIndexChanged", ex.StackTrace, enmErrMsg.errStop, "")
-            Throw New GroupCodeException
         Finally
             dbConnect.Dispose()
             da.Dispose()
