@@ -109,6 +109,8 @@ Public Class frmNoLoanOffer
 
             End If
 
+        Catch ex As BussinessGuaranteeBackException
+            Throw
         Catch ex As Exception
             gErrMsg("frmNoLoanOfer - Set_SubData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New BussinessGuaranteeBackException
@@ -181,8 +183,8 @@ Public Class frmNoLoanOffer
 
     #Region "Set_AllData txtorimasu"
     ''' <summary>
-    ''' Any failure is caught here and not rethrown, so Set_SubData carries on with whatever dsBGB
-    ''' holds.
+    ''' A failed read is reported once and passed on as BussinessGuaranteeBackException, so the
+    ''' form closes.
     ''' </summary>
     Private Sub Set_AllData()
         Try
@@ -208,6 +210,8 @@ Public Class frmNoLoanOffer
                 cn.Dispose()
                 da.Dispose()
             End Try
+        Catch ex As BussinessGuaranteeBackException
+            Throw
         Catch ex As Exception
             gErrMsg("frmNoLoanOfer - Set_AllData", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -311,6 +315,7 @@ Public Class frmNoLoanOffer
         Try
             updateExec()
             Me.Close()
+        Catch ex As BussinessGuaranteeBackException
         Catch ex As Exception
             gErrMsg("frmNoLoanOfer - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -377,9 +382,13 @@ Public Class frmNoLoanOffer
             Catch ex As BussinessGuaranteeBackException
             Catch ex As DBConcurrencyException
                 gErrMsg("frmNoLoanOfer - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New BussinessGuaranteeBackException
             Catch ex As Exception
                 gErrMsg("frmNoLoanOfer - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
+                Throw New BussinessGuaranteeBackException
             End Try
+        Catch ex As BussinessGuaranteeBackException
+            Throw
         Catch ex As Exception
             gErrMsg("frmNoLoanOfer - entryExec", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
