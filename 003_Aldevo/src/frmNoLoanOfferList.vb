@@ -72,13 +72,19 @@ Public Class frmNoLoanOfferList
     End Sub
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
-        If dgvList.RowCount > 0 Then
-            If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
-                ' レコード削除
-                mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_NoLoanOffer")
-                Call Set_AllData_NoLoanOffer()
+        Try
+            If dgvList.RowCount > 0 Then
+                If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") = True Then
+                    ' レコード削除
+                    mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_NoLoanOffer")
+                    Call Set_AllData_NoLoanOffer()
+                End If
             End If
-        End If
+        Catch ex As NoLoanOfferListException
+            ' gErrMsg has already reported the error.
+        Catch ex As Exception
+            Call gErrMsg("frmNoLoansOfferList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
     End Sub
 
     Private Sub cmdPrint_Click(sender As Object, e As EventArgs) Handles cmdPrint.Click
@@ -131,7 +137,7 @@ Public Class frmNoLoanOfferList
 
             frm = New frmNoLoanOffer
 
-            themeMoreId = dgvList.RowCount
+            themeMoreId = 0
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 ' On Edit the record's ID is kept so the same record can be reselected after the
                 ' list is reloaded.
