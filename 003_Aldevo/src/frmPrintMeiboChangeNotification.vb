@@ -122,7 +122,7 @@ Public Class frmPrintMeiboChangeNotification
 
         Catch ex As Exception
             gErrMsg("frmPrintMeiboChangeNotification - Set_Doc", ex.StackTrace, enmErrMsg.errStop, "")
-
+            Throw New PrtDocListException(ex.Message, ex)
         End Try
 
     End Sub
