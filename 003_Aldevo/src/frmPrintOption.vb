@@ -307,6 +307,8 @@ Public Class frmPrintOption
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         If MsgBox("以前作られたユーザー帳票がある場合は、上書きされますがよろしいですか？", vbYesNo, "保存") = vbYes Then
+            Dim strPrevLayoutName As String = gPrtOption.strUserLayoutName
+            Dim strPrevExcelFileName As String = gPrtOption.strExcelFileName
             If chkProxyApply.Checked = True Then
                 ' With the proxy format the layout name gets "_0" before the extension, for
                 ' example "abc.xls" becomes "abc_0.xls", and the output name is marked 代理申請.
@@ -315,6 +317,11 @@ Public Class frmPrintOption
                 gPrtOption.strExcelFileName = gPrtOption.strExcelFileName & "(代理申請)"
             End If
             Call ExcelClose()
+            If xlBook IsNot Nothing Then
+                gPrtOption.strUserLayoutName = strPrevLayoutName
+                gPrtOption.strExcelFileName = strPrevExcelFileName
+                Exit Sub
+            End If
             ' Puts the buttons back in the non-editing state and selects the user form that was
             ' just saved.
             cmdSave.Enabled = False
@@ -380,7 +387,11 @@ Public Class frmPrintOption
     ''' <summary>削除ボタンを押すとき</summary>
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
         Try
-            If System.IO.File.Exists(gstrFormFileUserPath & gPrtOption.strUserLayoutName) = True Then
+            Dim strDelLayoutName As String = gPrtOption.strUserLayoutName
+            If chkProxyApply.Checked = True Then
+                strDelLayoutName = strDelLayoutName.Replace(".xls", "_0.xls")
+            End If
+            If System.IO.File.Exists(gstrFormFileUserPath & strDelLayoutName) = True Then
                 If MsgBox("ユーザー帳票を削除してよろしいですか？", vbYesNo, "削除") <> vbYes Then
                     Exit Sub
                 End If
@@ -460,6 +471,7 @@ Public Class frmPrintOption
                 GP_ReleaseComObject(xlBook)
                 GP_ReleaseComObject(xlApp)
             Catch ex As Exception
+                flgClose = False
                 MessageBox.Show(ex.Message)
             End Try
         End If
