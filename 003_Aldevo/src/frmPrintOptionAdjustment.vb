@@ -189,6 +189,8 @@ Public Class frmPrintOptionAdjustment
             Else
                 Call gMsgbox(enmMsgbox.msgInfo, "様式が選択されていません。", "")
             End If
+        Catch ex As PrintOptionAdjustmentException
+            ' The error has already been reported where it occurred.
         Catch ex As Exception
             Call gErrMsg("frmPrintOptionAdjustment - cmdExec_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
@@ -363,6 +365,7 @@ Public Class frmPrintOptionAdjustment
             Dim res As Integer = objCmd.ExecuteNonQuery
         Catch ex As Exception
             Call gErrMsg("frmPrintOptionAdjustment - Exec_Update", ex.StackTrace, enmErrMsg.errResumeNext, "")
+            Throw New PrintOptionAdjustmentException
         Finally
             mclsDB.dbClose(objConn)
 
