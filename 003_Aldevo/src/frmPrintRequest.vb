@@ -51,6 +51,8 @@ Public Class frmPrintRequest
     Dim objCon As New OleDb.OleDbConnection
     Dim bd As OleDb.OleDbCommandBuilder
     Private mdrv As DataRowView
+    '<<< SaveDataが完了しなかった場合True >>>
+    Private mblnSaveFailed As Boolean = False
 
     '<<< ﾊﾟﾗﾒｰﾀｰ受け渡し用 >>>
     Private mlngBugID As Long
@@ -354,6 +356,7 @@ Public Class frmPrintRequest
 
             '保存する
             SaveData()
+            If mblnSaveFailed Then Exit Sub
 
             'フラグを取得
             flgds.Clear()
@@ -407,16 +410,18 @@ Public Class frmPrintRequest
 
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
         Call SaveData()     '保存してから閉じる
+        If mblnSaveFailed Then Exit Sub
         Me.Close()
     End Sub
 
     ''' <summary>
     ''' intFlg 0 saves the form contents: update in Edit, insert in Add. 1 sets flgPrint and 2 sets
-    ''' flgSend, both keyed on txtBugID.Text. Errors are reported and swallowed, so callers carry on
-    ''' after a failed save.
+    ''' flgSend, both keyed on txtBugID.Text. Errors are reported and swallowed; mblnSaveFailed is
+    ''' left True when the save did not complete.
     ''' </summary>
     Private Sub SaveData(Optional intFlg As Integer = 0)
         Try
+            mblnSaveFailed = True
             Dim clsDB As New clsDatabase
             Dim strSQL As String
 
@@ -480,6 +485,7 @@ Public Class frmPrintRequest
                 sqlParams.AddSqlParameter(New SqlParameter("@Bug_ID", SqlDbType.Int)).Value = txtBugID.Text
                 clsDB.ExecuteScalar(strSQL, sqlParams)
             End If
+            mblnSaveFailed = False
         Catch ex As Exception
             gErrMsg("frmPrintRequest - SaveData",
                        ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -541,6 +547,7 @@ Public Class frmPrintRequest
 
             ' Saves first so the row read back below carries the current symptom and type choices.
             SaveData()
+            If mblnSaveFailed Then Exit Sub
 
             'フラグ情報を取得
             flgds.Clear()
@@ -549,9 +556,13 @@ Public Class frmPrintRequest
             da.SelectCommand = New OleDb.OleDbCommand(strSQL, cn)
             da.SelectCommand.Parameters.AddWithValue("@BUG_ID", txtBugID.Text)
             da.Fill(flgds)
+            If flgds.Tables(0).Rows.Count = 0 Then
+                Call gMsgbox(enmMsgbox.msgStop, gstrDataNothing, "")
+                Exit Sub
+            End If
 
             ' Declining a resend leaves before the sent flag is written again.
-            If flgds.Tables(0).Rows(0)("flgSend") Then
+            If Not IsDBNull(flgds.Tables(0).Rows(0)("flgSend")) AndAlso flgds.Tables(0).Rows(0)("flgSend") Then
                 If gMsgbox(enmMsgbox.msgQuestion, "すでに送信済みですが、もう一度送信しますか？", "") Then
                 Else
                     Exit Sub
@@ -671,9 +682,9 @@ Public Class frmPrintRequest
                 ht("title") = System.Uri.EscapeDataString("【宅建業.NET】お問合せ")
                 'メッセージ
                 ht("text") = System.Uri.EscapeDataString(Msg2)
-                ' Title and text are percent-escaped as UTF-8, so the body is pure ASCII. The
-                ' sender address is sent as stored.
-                ht("from") = Mail
+                ' Title, text and sender address are percent-escaped as UTF-8, so the body is
+                ' pure ASCII.
+                ht("from") = System.Uri.EscapeDataString(Mail)
 
                 ' Hashtable order is not fixed, so the pairs may appear in any order. The body
                 ' always ends with a trailing "&", for example "title=...&text=...&from=...&".
