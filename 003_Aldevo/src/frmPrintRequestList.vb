@@ -224,7 +224,7 @@ Public Class frmPrintRequestList
 
         Catch ex As Exception
             Call gErrMsg("frmPrintRequest - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
-            dbtran.Rollback()
+            If dbtran IsNot Nothing Then dbtran.Rollback()
         Finally
             ' This always runs after a commit, a rollback or an error, so the list is reloaded
             ' from the database and the first row highlighted in every case.
