@@ -149,11 +149,9 @@ Public Class frmPrintResume
                     blnBack = True
                 End If
             Next
-            ' This only ever sets blnCurrent to True, and does so before the empty-selection
-            ' check. Clearing the box later in the same session does not reset Current.
-            If chkCurrent.Checked = True Then
-                blnCurrent = True
-            End If
+            ' This sets blnCurrent from the box before the empty-selection check, so Current
+            ' follows the box state at the last print.
+            blnCurrent = chkCurrent.Checked
             ' With nothing ticked, the dialog stays open and PrintList keeps its previous value.
             If Not blnBack Then
                 MsgBox("印刷対象が選択されていません。", MsgBoxStyle.Question, "確認")
@@ -184,7 +182,7 @@ Public Class frmPrintResume
         Try
             Call Set_PrintData()
         Catch ex As PrintResumeException
-            Call gErrMsg("frmPrintResume - cmdPrint_Click", ex.StackTrace)
+            ' Set_PrintData has already reported the failure through gErrMsg.
         End Try
     End Sub
 
