@@ -160,6 +160,8 @@ Public Class frmPrintViewer
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            Me.ResumeLayout()
         End Try
     End Sub
 
