@@ -148,6 +148,9 @@ Public Class frmProxy
                 da.Dispose()
             End Try
 
+        Catch exEx As EtcDocException
+            Throw
+
         Catch ex As Exception
             gErrMsg("frmProxy - frmProxy_KeyDown", ex.StackTrace, enmErrMsg.errResumeNext, "")
             Exit Sub
@@ -240,6 +243,9 @@ Public Class frmProxy
                 Try
                     UpdateData()
 
+                Catch exEx As EtcDocException
+                    Exit Sub
+
                 Catch ex As Exception
                     gErrMsg("frmProxy - cmdPrint_Click Exec_Save", ex.StackTrace, enmErrMsg.errStop, "")
                     Exit Sub
@@ -273,6 +279,9 @@ Public Class frmProxy
             UpdateData()
 
             Me.Close()
+
+        Catch exEx As EtcDocException
+            Exit Sub
 
         Catch ex As Exception
             gErrMsg("frmProxy - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
@@ -628,18 +637,18 @@ Public Class frmProxy
             Exit Sub
 
         Catch exEx As EtcDocException
-            ' Failures are shown here and not rethrown, so the callers go on after a failed save
-            ' as well.
-            Exit Sub
+            ' Failures are shown here and passed up as EtcDocException, so the callers stop
+            ' after a failed save.
+            Throw New EtcDocException
 
         Catch exDBEx As DBConcurrencyException
             ' A concurrency error gets its own message text before the stack trace.
             gErrMsg("frmProxy - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & exDBEx.StackTrace, enmErrMsg.errStop, "")
-            Exit Sub
+            Throw New EtcDocException
 
         Catch ex As Exception
             gErrMsg("frmProxy - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
-            Exit Sub
+            Throw New EtcDocException
 
         End Try
     End Sub
