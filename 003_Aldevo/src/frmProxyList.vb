@@ -108,15 +108,21 @@ Public Class frmProxyList
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
-        If dgvProxyList.RowCount > 0 Then
-            If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
-                ' Deletes by the hidden ID column of the current row, which MultiSelect False
-                ' keeps to one row.
-                mclsCP.Exec_Delete(dgvProxyList.CurrentRow.Cells("ID").Value, "ID", "TB_Proxy")
-                '全データ取得
-                Set_AllData_Proxy()
+        Try
+            If dgvProxyList.RowCount > 0 Then
+                If gMsgbox(enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
+                    ' Deletes by the hidden ID column of the current row, which MultiSelect False
+                    ' keeps to one row.
+                    mclsCP.Exec_Delete(dgvProxyList.CurrentRow.Cells("ID").Value, "ID", "TB_Proxy")
+                    '全データ取得
+                    Set_AllData_Proxy()
+                End If
             End If
-        End If
+        Catch ex As ProxyListException
+            ' Set_AllData_Proxy has already shown the error.
+        Catch ex As Exception
+            Call gErrMsg("frmProxyList - cmdDelete_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
+        End Try
     End Sub
 #End Region
 
@@ -177,7 +183,7 @@ Public Class frmProxyList
         Try
             Dim frm As New frmProxy()
             Dim lngSelectedID As Long
-            lngSelectedID = dgvProxyList.RowCount
+            lngSelectedID = 0
 
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 lngSelectedID = CLng(dgvProxyList.CurrentRow.Cells("ID").Value)
