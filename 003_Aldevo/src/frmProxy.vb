@@ -87,6 +87,7 @@ Public Class frmProxy
     '備考     ：
     '********************************************************************************
     Private Sub frmProxy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.KeyPreview = True
 
         ' The order of these calls matters. Set_AllData fills the form-level ds first, because in
         ' Edit mode Set_ComboBox_Director and Set_Bindings both read row 0 of it. Set_Bindings

@@ -58,6 +58,7 @@ Public Class frmProxyTextMst
 
 
     Private Sub frmProxyTextMst_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.KeyPreview = True
         Try
             '変更イベントだったら
             If mintEventValue = clsCommon.enmBtnEvent._Edit Then

@@ -57,6 +57,7 @@ Public Class frmUserInfo
 #End Region
 #Region "フォームの初期処理"
     Private Sub frmUserInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.KeyPreview = True
         Try
             ' In any mode other than _Edit nothing is loaded or bound, the controls start empty,
             ' and saving takes the insert path.
