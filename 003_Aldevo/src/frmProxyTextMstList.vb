@@ -227,7 +227,7 @@ Public Class frmProxyTextMstList
             '追加時の選択セルへの移動
             blnSelect = False
             For i = 0 To dgvList.RowCount - 1
-                If dgvList.Rows(i).Cells("ID").Value = lngID Then
+                If dgvList.Rows(i).Cells("ProxyTextCD").Value = lngID Then
                     dgvList.Rows(i).Selected = True
                     ' Setting CurrentCell moves CurrentRow, which Go_Form and Delete_Data read;
                     ' the current column index is kept.
