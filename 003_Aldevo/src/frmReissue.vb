@@ -154,6 +154,8 @@ Public Class frmReissue
                 Case clsCommon.enmBtnEvent._Guest
             End Select
 
+        Catch ex1 As ReissueException
+            Throw
         Catch ex As Exception
             gErrMsg("frmReissue - Set_SubData", ex.StackTrace)
             Throw New ReissueException
@@ -272,9 +274,11 @@ Public Class frmReissue
                 Adapter1.Dispose()
             End Try
 
+        Catch ex1 As ReissueException
+            Throw
         Catch ex As Exception
-            ' The inner catch's ReissueException ends up here and is resumed, so Set_AllData never
-            ' throws. A failed or empty query only surfaces later, when Set_Bindings reads dsBGB.
+            ' The inner catch's ReissueException is passed on to the caller. An empty query only
+            ' surfaces later, when Set_Bindings reads dsBGB.
             gErrMsg("frmReissue - Set_AllData", ex.StackTrace, enmErrMsg.errResumeNext)
 
         End Try
@@ -361,11 +365,12 @@ Public Class frmReissue
 
         Try
 
-            ' updateExec catches its own exceptions and does not rethrow them, so this Close is
-            ' also reached after a failed save.
+            ' updateExec reports a failed save and throws ReissueException, so this Close is
+            ' skipped after a failed save.
             updateExec()
             Me.Close()
 
+        Catch ex1 As ReissueException
         Catch ex As Exception
             gErrMsg("frmReissue - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errResumeNext)
         End Try
@@ -438,14 +443,18 @@ Public Class frmReissue
                 Call gErrMsg("frmReissue - cmdSaveClose_Click", _
                              gstrDBConcurrencyException & vbCrLf & oExcept.StackTrace, _
                              enmErrMsg.errStop)
+                Throw New ReissueException
             Catch oExcept As Exception
                 '想定外のエラー
                 Call gErrMsg("frmReissue - cmdSaveClose_Click", _
                              oExcept.StackTrace, _
                              enmErrMsg.errStop)
+                Throw New ReissueException
             End Try
             '(#75)対応 20240222 E N D -----------------------------------
 
+        Catch ex1 As ReissueException
+            Throw
         Catch ex As Exception
             gErrMsg("frmReissue - entryExec", ex.StackTrace, enmErrMsg.errResumeNext)
 
