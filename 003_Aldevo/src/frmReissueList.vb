@@ -71,13 +71,19 @@ Public Class frmReissueList
 #End Region
 #Region " 削除ボタン "
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
-        If dgvList.RowCount > 0 Then
-            If gMsgbox(mdlMassage.enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
-                ' The row is deleted by its hidden ID column, taken from CurrentRow.
-                Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Reissue")
-                Call Set_AllData_Reissue()
+        Try
+            If dgvList.RowCount > 0 Then
+                If gMsgbox(mdlMassage.enmMsgbox.msgQuestion, "削除します。よろしいですか？", "") Then
+                    ' The row is deleted by its hidden ID column, taken from CurrentRow.
+                    Call mclsCP.Exec_Delete(dgvList.CurrentRow.Cells("ID").Value, "ID", "TB_Reissue")
+                    Call Set_AllData_Reissue()
+                End If
             End If
-        End If
+        Catch evReissue As ReissueListException
+            ' Set_AllData_Reissue has already shown the error.
+        Catch ex As Exception
+            Call gErrMsg("frmReissueList - cmdDelete_Click", ex.StackTrace, mdlMassage.enmErrMsg.errResumeNext, "")
+        End Try
     End Sub
 #End Region
 #Region " 印刷ボタン "
@@ -119,7 +125,7 @@ Public Class frmReissueList
     Private Sub Go_Form(intBtnEvent As clsCommon.enmBtnEvent)
         Try
             Dim objfrmReissue As New frmReissue
-            Dim lngID As Long = dgvList.RowCount
+            Dim lngID As Long = 0
 
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then   '編集ならID
                 lngID = CLng(dgvList.CurrentRow.Cells("ID").Value)
