@@ -169,6 +169,8 @@ Public Class frmUserInfo
                     Throw New UserInfoException
                 End Try
             End If
+        Catch ex As UserInfoException
+            Throw
         Catch ex As Exception
             gErrMsg("frmUserInfo - Set_SubData", ex.StackTrace, enmErrMsg.errStop, "")
             Throw New UserInfoException
