@@ -311,6 +311,8 @@ Public Class frmUserInfoList
 
     Private Sub cmdCnvApply_Click(sender As Object, e As EventArgs) Handles cmdCnvApply.Click
 
+        Dim objLinqCon As OleDbConnection = Nothing
+
         Try
 
             'T_UserInfoテーブルのデータをTB_UserInfoテーブルに追加
@@ -335,7 +337,7 @@ Public Class frmUserInfoList
             cinfo.DateTimeFormat.Calendar = New GregorianCalendar()
 
             'オリジナルエンティティに接続
-            Dim objLinqCon As New OleDbConnection(gstrCon)
+            objLinqCon = New OleDbConnection(gstrCon)
 
             '接続オープン
             objLinqCon.Open()
@@ -437,6 +439,9 @@ Public Class frmUserInfoList
         Finally
             ' Also runs after an exception, so the wait cursor never stays on.
             Me.Cursor = Cursors.Default
+            If objLinqCon IsNot Nothing Then
+                objLinqCon.Dispose()
+            End If
         End Try
 
     End Sub
