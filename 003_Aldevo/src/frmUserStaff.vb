@@ -26,7 +26,7 @@ Public Class frmUserStaff
             Me.KeyPreview = True
             dgvUserStaff.AutoGenerateColumns = False '自動生成を無効にする
             dgvUserStaff.DataSource = mds.Tables(0)
-        Catch ex As UserStaffException
+        Catch ex As GroupCodeException
             Me.Close()
         Catch ex As Exception
             'エラーメッセージ出力
@@ -160,7 +160,7 @@ Public Class frmUserStaff
                 Next
                 For i As Integer = 0 To mdbs.Tables(0).Rows.Count - 1
                     For j As Integer = 0 To dgvUserStaff.Rows.Count - 2
-                        If mdbs.Tables(0).Rows(i).Item("ID") = dgvUserStaff.Rows(j).Cells("ID").Value Then
+                        If mdbs.Tables(0).Rows(i).Item("ID").Equals(dgvUserStaff.Rows(j).Cells("ID").Value) Then
                             Exit For
                         ElseIf j = dgvUserStaff.Rows.Count - 2 Then
                             Dim ParaDel As New List(Of SqlParameter)
