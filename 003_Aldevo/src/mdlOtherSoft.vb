@@ -60,6 +60,7 @@ Friend Module mdlOtherSoft
             '---------------------------------------------------------------------------------------------
             '--> Mod 2019/10/08 #／電子申告...住所入力の誤り(d-2004)
             mdb.Connect("", -1, gConfigOption.strPathZaimuData & "zaimu3.mdb")
+            Try
             '<-- Mod 2019/10/08
             '---------------------------------------------------------------------------------------------
 
@@ -79,7 +80,9 @@ Friend Module mdlOtherSoft
 
             mUserUpdate(mdb)
 
-            mdb.Disconnect()
+            Finally
+                mdb.Disconnect()
+            End Try
 
 
             'zwork.ini書き込み
@@ -94,8 +97,8 @@ Friend Module mdlOtherSoft
             lRet = WritePrivateProfileString("CORP", "CORPCD", gCompanyInfo.lngCompanyCD, strPath)
             lRet = WritePrivateProfileString("CORP", "CORPNAME", gCompanyInfo.strCorporateNM, strPath)
 
-            ' The helpers report their own errors through gErrMsg and do not rethrow. A failure
-            ' inside them does not by itself make this function return False.
+            ' The helpers report their own errors through gErrMsg. Only mMainDataUpdate rethrows, so
+            ' a failure in the other helpers does not by itself make this function return False.
             mblnExport = True
 
         Catch ex As Exception
@@ -204,7 +207,9 @@ Friend Module mdlOtherSoft
 
             db.CommitTransaction()
         Catch ex As Exception
+            db.RollbackTransaction()
             Call gErrMsg("mdlOtherSoft - mMainDataUpdate", ex.Message & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
+            Throw
         End Try
 
     End Sub
@@ -234,16 +239,12 @@ Friend Module mdlOtherSoft
 
             '全部削除
             db.BeginTransaction()
-            ' The delete is committed on its own before any insert, and each insert commits
-            ' separately. An error partway through therefore leaves T_User holding only the rows
-            ' copied so far.
+            ' The delete and every insert share one transaction, so an error partway through
+            ' rolls T_User back to the rows it held before.
             db.ExecuteSql("DELETE FROM T_User", -1)
-
-            db.CommitTransaction()
 
             For ix = 0 To dtblData.Rows.Count - 1
                 'Insert
-                db.BeginTransaction()
 
                 ' The keisin3 table takes fax and zip code. The other table takes DaihyouNM as
                 ' UserName2 plus the two flags.
@@ -273,10 +274,12 @@ Friend Module mdlOtherSoft
                          IIf(mclsCP.gvarNullToZero(dtvData(ix)("CorporateFlg")) = False, 0, -1) & ")", -1)
                 End If
 
-                db.CommitTransaction()
             Next
 
+            db.CommitTransaction()
+
         Catch ex As Exception
+            db.RollbackTransaction()
             Call gErrMsg("mdlOtherSoft - mMainDataUpdate", ex.Message & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
         End Try
 
@@ -291,6 +294,7 @@ Friend Module mdlOtherSoft
             'export
             Dim mdb As New AccessMdb
             mdb.Connect("", -1, gConfigOption.strPathKeishinData & "keisin3.mdb")
+            Try
 
             Dim dst As DataTable
             dst = mdb.ExecuteSql("SELECT * FROM T_MainData" &
@@ -309,7 +313,9 @@ Friend Module mdlOtherSoft
 
             mUserUpdate(mdb, True)
 
-            mdb.Disconnect()
+            Finally
+                mdb.Disconnect()
+            End Try
 
             'kwork.ini書き込み
             Dim strPath As String = ""
@@ -341,6 +347,7 @@ Friend Module mdlOtherSoft
             '   住所を設定する
             Dim db As New AccessMdb
             db.Connect("", -1, Application.StartupPath + "\Address.mdb")
+            Try
 
             '   県名
             Dim dst As DataTable
@@ -356,7 +363,9 @@ Friend Module mdlOtherSoft
                 strData = mclsCP.gvarNullToEmpty(dst.Rows(0)("都道府県名")) & mclsCP.gvarNullToEmpty(dst.Rows(0)("市区町村名")) & mclsCP.gvarNullToEmpty(dst.Rows(0)("町域名"))
             End If
 
-            db.Disconnect()
+            Finally
+                db.Disconnect()
+            End Try
 
             gstrLoadAddressFromMDB = strData
 
@@ -375,6 +384,7 @@ Friend Module mdlOtherSoft
             '   住所を設定する
             Dim db As New AccessMdb
             db.Connect("", -1, Application.StartupPath + "\Address.mdb")
+            Try
 
             '   県名
             Dim dst As DataTable
@@ -388,7 +398,9 @@ Friend Module mdlOtherSoft
                 strData = mclsCP.gvarNullToEmpty(dst.Rows(0)("都道府県名")) & mclsCP.gvarNullToEmpty(dst.Rows(0)("市区町村名")) & mclsCP.gvarNullToEmpty(dst.Rows(0)("町域名"))
             End If
 
-            db.Disconnect()
+            Finally
+                db.Disconnect()
+            End Try
 
             gstrLoadAddressFromMDB2 = strData
 
