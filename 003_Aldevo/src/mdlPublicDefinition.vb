@@ -1222,12 +1222,12 @@ Module mdlPublicDefinition
     ''' </summary>
     ''' <remarks>情報データのメインタブの「許可年月」を入力</remarks>
     Public Sub mSaveJpEra()
+        Dim objCon As OleDbConnection = Nothing
         Try
             Dim strSQL As String = String.Empty
             Dim strJpEra As String = String.Empty
             Dim dteDateWork As Date = Date.MaxValue
             Dim blnFlg As Boolean = False
-            Dim objCon As OleDbConnection = Nothing
 
             '接続
             objCon = New OleDbConnection
@@ -1287,6 +1287,8 @@ Module mdlPublicDefinition
 
         Catch ex As Exception
             Call gErrMsg("mdlPublicDefinition - mSaveJpEra", ex.StackTrace, mdlMassage.enmErrMsg.errResumeNext, "")
+        Finally
+            If Not IsNothing(objCon) Then objCon.Close()
         End Try
     End Sub
 
