@@ -217,6 +217,26 @@ Public Class CustomerJobTests
         Next
     End Sub
 
+    ''' <summary>A group and a business added on edit beside the customer's saved ones are saved too.</summary>
+    <Fact>
+    Public Sub GroupAndBusinessAddedBesideSavedOnesAreSaved()
+        NewCatalog()
+        For Each code As String In {"1", "2"}
+            OpenCustomer(If(code = "1", clsCommon.enmBtnEvent._Add, clsCommon.enmBtnEvent._Edit),
+                         Sub(f)
+                             If code = "1" Then ChooseRequired(f)
+                             For Each grid As String() In {New String() {"mrowGroup", "GroupCD"}, New String() {"mrowBusiness", "BusinessCode"}}
+                                 Dim t As DataTable = CType(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, grid(0)).DataSource, DataTable)
+                                 t.Rows.Add(t.NewRow())
+                                 t.Rows(t.Rows.Count - 1)(grid(1)) = code
+                             Next
+                             Click(f, "cmdSave")
+                         End Sub)
+        Next
+        Assert.Equal({"1", "2"}, FormsTests.Rows("TB_Group", "BelongCompanyCD", 1).Select("", "GroupCD").Select(Function(r) CStr(r("GroupCD"))))
+        Assert.Equal({"1", "2"}, FormsTests.Rows("TB_Business", "BelongCompanyCD", 1).Select("", "BusinessCode").Select(Function(r) CStr(r("BusinessCode"))))
+    End Sub
+
     ''' <summary>A date picked through the calendar into a grid's date cell is still that date when the user moves on (jobs 12, 19).</summary>
     <Fact>
     Public Sub DatePickedIntoTheBusinessHistoryIsKept()
@@ -559,6 +579,30 @@ Public Class CustomerJobTests
                                        End Function)
         Assert.Equal({"株主 一郎", "株主 一郎"}, seen)
         Assert.Equal("", Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
+    End Sub
+
+    ''' <summary>A stockholder is taken from a staff member whose birthday is not registered (job 22).</summary>
+    <Fact>
+    Public Sub StockholderIsTakenFromAStaffMemberWithoutBirthday()
+        NewCustomer()
+        Assert.True(New clsCommonProc().Exec_SQL("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM, StockHolderFlag) VALUES (1, 2, '株主 花子', 1)"))
+        Dim seen As New List(Of String)
+        OpenCustomer(clsCommon.enmBtnEvent._Edit,
+                     Sub(f) Click(f, "cmdAddStock"),
+                     "frmAddStockholder", Sub(f As Form)
+                                              ' row 0 is the blank entry for a name typed by hand
+                                              Ctl(Of ComboBox)(f, "cmbStockHolderNM").SelectedIndex = 1
+                                              seen.Add(Ctl(Of TextBox)(f, "txtPersonName").Text)
+                                              seen.Add(Ctl(Of TextBox)(f, "txtBirthday").Text)
+                                              Click(f, "cmdClose")
+                                          End Sub,
+                     "frmCompanyInfo", Function(f As Form)
+                                           If Grid(f, "dgvStockHolder").RowCount <> 1 Then Return False
+                                           f.Close()
+                                           Return True
+                                       End Function)
+        Assert.Equal({"株主 花子", ""}, seen)
+        Assert.Equal("2", Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "StaffCD"))
     End Sub
 
     ''' <summary>True once the list shows n rows (it refreshes after its dialog or message box has closed); notes n.</summary>

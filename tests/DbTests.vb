@@ -107,6 +107,21 @@ Public Class DbTests
     End Sub
 
     <Fact>
+    Public Sub OfficesComeCentralFirstAndMediationInItsOrder()
+        For Each central As Boolean In {False, True}
+            db.ExecuteScalar("INSERT INTO TB_OfficeMst (BelongCompanyCD,CentralOfficeFlg) VALUES (@B,@C)",
+                             Params("@B", SqlDbType.Int, 4, "@C", SqlDbType.Bit, central))
+        Next
+        For Each order As Integer In {2, 1}
+            db.ExecuteScalar("INSERT INTO TB_MediationInfo (BelongCompanyCD,[Order]) VALUES (@B,@O)",
+                             Params("@B", SqlDbType.Int, 4, "@O", SqlDbType.Int, order))
+        Next
+        ' The screens and prints take the first office row as the central office.
+        Assert.Equal(True, New clsApplication().GetOfficeInfoData(4)(0)("CentralOfficeFlg"))
+        Assert.Equal(1, New clsApplication().GetMediationInfoData(4)(0)("Order"))
+    End Sub
+
+    <Fact>
     Public Sub AFormNameFindsItsDocumentWhateverTrailingBlanks()
         Dim doc As DataRow = New clsApplication().GetTBDocData("A14 ")
         Assert.Equal(214, doc("ID"))

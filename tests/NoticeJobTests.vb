@@ -262,6 +262,20 @@ Public Class NoticeJobTests
         Assert.Equal({"鈴木一郎", "田中次郎"}, {filled("新_氏名"), filled("新_氏名 2")})
     End Sub
 
+    ''' <summary>A broker replaced at an office (Modtype 10) with no side chosen (Note empty) prints both the new and the former broker on form B04.</summary>
+    <Fact>
+    Public Sub ABrokerReplacedWithNoSideChosenPrintsBothBrokers()
+        FormsTests.Exec("INSERT INTO TB_NewModModDocSub (AttachCD,CompanyCD,ModType,Yobi1,Yobi2,Yobi3) VALUES (@A,@C,@M,@O,@B,@N)", "@A", 9035, "@C", 2, "@M", "10", "@O", "21", "@B", "32", "@N", "31")
+        gstrFromFilePath = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gPrtOption.strUserLayoutName = String.Empty
+        Dim doc As AdvanceSoftware.VBReport8.Document = Nothing
+        Dim printed As Boolean = False
+        Assert.Empty(FormsTests.RunUI(Sub() printed = New clsPrintDocment().PrintXlsB04(doc, 2, "B04", 9035), Sub(f) f.Close()))
+        Assert.True(printed)
+        Dim filled = doc.Book.GetSheetAt(0).Cast(Of NPOI.SS.UserModel.IRow)().Where(Function(r) r.GetCell(0) IsNot Nothing AndAlso r.GetCell(1) IsNot Nothing).ToDictionary(Function(r) r.GetCell(0).ToString(), Function(r) r.GetCell(1).ToString())
+        Assert.Equal({"鈴木一郎", "田中次郎"}, {filled("取引士1_後_氏名"), filled("取引士1_前_氏名")})
+    End Sub
+
     ''' <summary>Survey job 27: the licence application forms (group 1) are listed, and the first one prints the customer.</summary>
     <Fact>
     Public Sub LicenceApplicationFormsAreListedAndTheFirstPrintsTheCustomer()
@@ -340,5 +354,58 @@ Public Class NoticeJobTests
                                      End Sub)
         Assert.Equal("変更前あるいは変更後の職員を選択してください", boxes(0))
         Assert.Empty(FormsTests.Rows("TB_NewModModDocSub", "AttachCD", 999).Rows)
+    End Sub
+
+    ''' <summary>A trade name change for a corporation with no corporate type chosen saves the new name as entered.</summary>
+    <Fact>
+    Public Sub ACorporationWithNoTypeChosenSavesItsNewName()
+        FormsTests.Exec("UPDATE TB_CompanyInfo SET CorporatePrivate=1 WHERE CompanyCD=2")
+        Try
+            Assert.Equal("1", Change(New frmNewModDoc, "cmdTRN", "北南商事", DialogResult.No, "cmbCorporateType", 0, "txtAfterTRNKana", "ﾎｸﾅﾝｼｮｳｼﾞ", "txtAfterTRN", "北南商事"))
+        Finally
+            FormsTests.Exec("UPDATE TB_CompanyInfo SET CorporatePrivate=2 WHERE CompanyCD=2")
+        End Try
+    End Sub
+
+    ''' <summary>An office renamed with Yes keeps its old name as the name before the change when its entry is saved again.</summary>
+    <Fact>
+    Public Sub ARenamedOfficeKeepsItsOldNameWhenItsEntryIsSavedAgain()
+        Dim oldName As String = CStr(FormsTests.Rows("TB_OfficeMst", "OfficeCD", 21).Rows(0)("OfficeNM"))
+        Dim dr As DataRow = AddThroughHub(New frmNewModDoc, "cmdOfficeNM",
+                                          Sub(f)
+                                              DirectCast(f.Controls.Find("cmbOfficeNM", True)(0), ComboBox).SelectedValue = 21
+                                              f.Controls.Find("txtOfficeNMAft", True)(0).Text = oldName & "二"
+                                          End Sub,
+                                          Sub(f) DirectCast(f.Controls.Find("cmdSaveClose", True)(0), Button).PerformClick())
+        Assert.Equal(oldName, CStr(dr("BefMod")))
+    End Sub
+
+    ''' <summary>An officer change saved with Yes is not opened again for editing: its message shows and the hub carries on.</summary>
+    <Fact>
+    Public Sub AnAppliedOfficerChangeIsNotOpenedAgain()
+        Dim hub As New frmNewModDoc
+        Dim opened As Integer = 0
+        Dim click As Action(Of Form, String) = Sub(f, name) DirectCast(f.Controls.Find(name, True)(0), Button).PerformClick()
+        Try
+            Dim boxes = FormsTests.RunUI(Sub() hub.ShowDialog(),
+                  Sub(f)
+                      If f Is hub Then
+                          click(hub, "cmdNewDoc")
+                          click(hub, "cmdExecutive")
+                          click(hub, "cmdEdit")
+                          hub.Close()
+                      ElseIf f.Controls.Find("txtNewTitle", True).Length > 0 Then
+                          f.Controls.Find("txtNewTitle", True)(0).Text = "変更届"
+                          click(f, "cmdSaveClose")
+                      ElseIf opened = 0 Then
+                          opened += 1
+                          DirectCast(f.Controls.Find("cmbExecutiveStaffCD", True)(0), ComboBox).SelectedValue = 32
+                          click(f, "cmdSaveClose")
+                      End If
+                  End Sub)
+            Assert.Contains(boxes, Function(b) b.StartsWith("このデータはすでに更新済みです。"))
+        Finally
+            FormsTests.Exec("UPDATE TB_StaffMst SET ExecutiveFlg=@E,ExecutiveNM=@N,FullTimeFlg=NULL WHERE StaffCD=32", "@E", False, "@N", "")
+        End Try
     End Sub
 End Class

@@ -272,6 +272,27 @@ Public Class OtherDocJobTests
         Assert.Equal("1234", String.Concat(From i In Enumerable.Range(4, 4) Select Printed("E06", "前供託番号1_番号" & i)))
     End Sub
 
+    ' Job 62: a deposit notice with four earlier deposits prints three on its first page and the
+    ' fourth in the first slot of its second page, its era year without the year suffix.
+    <Fact>
+    Public Sub DepositNoticeCarriesItsFourthEarlierDepositOnToItsSecondPage()
+        NewCustomer()
+        Dim cp As New clsCommonProc
+        cp.Exec_SQL("INSERT INTO TB_SecurityInfo (ID, DocID, Title) VALUES (1, 1, '供託済届')")
+        For i As Integer = 1 To 4
+            cp.Exec_SQL("INSERT INTO TB_SecurityDeposit (ID, DocID, DepositType, DepositNumber, DepositYear) VALUES (" & i & ", 1, 1, " & i * 1111 & ", '平成" & i & "年度')")
+        Next
+        gstrFromFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "frm") & "\"
+        gPrtOption.strUserLayoutName = String.Empty
+        Dim doc As AdvanceSoftware.VBReport8.Document = Nothing
+        Assert.True(New clsPrintDocment().PrintXlsE06(doc, 1, "E06", 1))
+        Dim field As Func(Of String, String) = Function(label) (From r As NPOI.SS.UserModel.IRow In doc.Pages(1).Sheet Where r.GetCell(0)?.ToString() = label
+                                                                Select New NPOI.SS.UserModel.DataFormatter().FormatCellValue(r.GetCell(1))).Single()
+        Assert.Equal(2, doc.Pages.Count)
+        Assert.Equal("4444", String.Concat(From i In Enumerable.Range(4, 4) Select field("前供託番号1_番号" & i)))
+        Assert.Equal({"", "4"}, {field("前供託番号1_年1"), field("前供託番号1_年2")})
+    End Sub
+
     ' Job 78: the office guide map of the office ticked, from its button on the work menu.
     <Fact>
     Public Sub OfficeGuideMapPrintsTheHeadOfficesWay()
@@ -313,6 +334,54 @@ Public Class OtherDocJobTests
         Assert.True(closed AndAlso errors.Count = 0, String.Join(vbLf, errors.Append(editor & " closed: " & closed)))
     End Sub
 
+    ' Job 76 on a list that already holds notices: after Add, the row that edit, delete and print
+    ' act on is the new notice, listed first.
+    <Fact>
+    Public Sub NoticeAddedToAListIsTheCurrentRow()
+        NewCustomer()
+        Dim cp As New clsCommonProc
+        cp.Exec_SQL("INSERT INTO TB_502 (BelongCompanyCD, Title, AddDate) VALUES (1, '旧届出1', '2020-04-01')")
+        cp.Exec_SQL("INSERT INTO TB_502 (BelongCompanyCD, Title, AddDate) VALUES (1, '旧届出2', '2020-04-01')")
+        Dim current As String = ""
+        Dim errors = Drive(S("frmMenuWorkSelect", Sub(f) Click(f, "cmd502")),
+                           S("frm502List", Sub(f) Click(f, "cmdAdd")),
+                           S("frm502", Sub(f)
+                                           Ctl(f, "txtTitle").Text = "新届出"
+                                           Click(f, "cmdSaveClose")
+                                       End Sub),
+                           S("frm502List", Sub(f)
+                                               current = CStr(CType(Ctl(f, "dgvList"), DataGridView).CurrentRow.Cells("Title").Value)
+                                               Click(f, "cmdClose")
+                                           End Sub),
+                           S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose")))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        Assert.Equal("新届出", current)
+    End Sub
+
+    ' Job 76: a delete that cannot reach the database is reported, and the list stays open.
+    <Fact>
+    Public Sub NoticeDeletedWithoutTheDatabaseIsReported()
+        NewCustomer()
+        Dim cp As New clsCommonProc
+        cp.Exec_SQL("INSERT INTO TB_502 (BelongCompanyCD, Title, AddDate) VALUES (1, '案内所届', '2020-04-01')")
+        Dim dir As String = Environment.GetEnvironmentVariable("ALDEVO_DB_DIR")
+        Dim broken As String = Path.Combine(Path.GetTempPath(), "od" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(broken)
+        File.WriteAllText(Path.Combine(broken, "Apply10.db"), "not a database")
+        Dim errors = Drive(S("frmMenuWorkSelect", Sub(f) Click(f, "cmd502")),
+                           S("frm502List", Sub(f)
+                                               Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", broken)
+                                               Click(f, "cmdDel")
+                                           End Sub), Yes(),
+                           S("MessageBoxForm", Sub(f) f.DialogResult = DialogResult.OK),
+                           S("frm502List", Sub(f)
+                                               Environment.SetEnvironmentVariable("ALDEVO_DB_DIR", dir)
+                                               Click(f, "cmdClose")
+                                           End Sub),
+                           S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose")))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+    End Sub
+
     ' The death notice checks that a broker is chosen: saving without one says so and stores nothing.
     <Fact>
     Public Sub DeathNoticeWithoutABrokerIsNotSaved()
@@ -336,6 +405,33 @@ Public Class OtherDocJobTests
                            S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose")))
         Assert.True(errors.Count = 0, String.Join(vbLf, errors))
         Assert.Contains("職員が選択されていません", message)
+    End Sub
+
+    ' A save the database refuses (a licence number in full-width digits) is reported once, and the
+    ' editor stays open with what was typed.
+    <Fact>
+    Public Sub NoticeThatCannotBeSavedKeepsItsInput()
+        NewCustomer()
+        Dim kept As String = ""
+        Dim errors = Drive(S("frmMenuWorkSelect", Sub(f) Click(f, "cmd502")),
+                           S("frm502List", Sub(f) Click(f, "cmdAdd")),
+                           S("frm502", Sub(f)
+                                           Ctl(f, "txtTitle").Text = "案内所届"
+                                           Ctl(f, "txtSellerLicenseNumber2").Text = "１２３"
+                                           Click(f, "cmdSaveClose")
+                                       End Sub),
+                           S("MessageBoxForm", Sub(f) f.DialogResult = DialogResult.OK),
+                           S("frm502", Sub(f)
+                                           kept = Ctl(f, "txtTitle").Text
+                                           Click(f, "cmdClose")
+                                       End Sub), Yes(),
+                           S("frm502List", Sub(f)
+                                               Assert.Equal(0, Rows(f))
+                                               Click(f, "cmdClose")
+                                           End Sub),
+                           S("frmMenuWorkSelect", Sub(f) Click(f, "cmdClose")))
+        Assert.True(errors.Count = 0, String.Join(vbLf, errors))
+        Assert.Equal("案内所届", kept)
     End Sub
 
 End Class

@@ -289,4 +289,54 @@ Public Class PrintJobTests
         Assert.Equal({"宅建行政書士事務所", "代理 太郎", "東京都港区芝公園1-1", "03-1111-3333"},
                      {Field(doc, "事務所名"), Field(doc, "担当者名"), Field(doc, "住所"), Field(doc, "FAX")})
     End Sub
+
+    ' A customer whose corporate/private kind was never chosen (null): the licence application prints its name as stored.
+    <Fact>
+    Public Sub LicenceApplicationPrintsTheNameOfACustomerWithNoCorporateKind()
+        NewCompany()
+        Using con As New SqliteConnection("Data Source=" & mDb & ";Journal Mode=WAL")
+            con.Open()
+            Using cmd As New SqliteCommand("UPDATE TB_CompanyInfo SET CorporatePrivate = NULL WHERE CompanyCD = 1", con)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim doc = LicenceApplication(True)
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal("株式会社宅建不動産", Field(doc, "商号又は名称"))
+    End Sub
+
+    ' The officer change notice (B02) of a full-time officer who took office, entered with no note (null):
+    ' both sides of the officer's slot are filled and the date of taking office lands on the after side.
+    <Fact>
+    Public Sub OfficerChangeNoticePrintsAChangeWithNoNote()
+        NewCompany()
+        Insert("TB_NewModModDocSub", "AttachCD", 5, "ModType", "2", "EntryDate", New DateTime(2024, 5, 1), "Yobi3", "1", "Yobi4", "1")
+        Dim doc As AdvanceSoftware.VBReport8.Document = Nothing
+        ' A failed print reports through a message box; close it so that the failure shows in the assert.
+        Dim shown As New List(Of String)
+        Dim handler As EventHandler = Sub(s, e)
+                                          For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToArray()
+                                              shown.Add(f.Text) : f.Close()
+                                          Next
+                                      End Sub
+        AddHandler Application.Idle, handler
+        Try
+            Assert.True(New clsPrintDocment().PrintXlsB02(doc, 1, "B02", 5, "PrintSort", " ASC"), String.Join(",", shown))
+        Finally
+            RemoveHandler Application.Idle, handler
+        End Try
+        Assert.Equal({"R", "0", "6"}, {Field(doc, "役員1_後_変更年月日1"), Field(doc, "役員1_後_変更年月日2"), Field(doc, "役員1_後_変更年月日3")})
+    End Sub
+
+    ' The statement of assets (資産に関する調書, A15) of a company whose land is worth 3 billion yen.
+    <Fact>
+    Public Sub AssetStatementPrintsAmountsOfBillionsOfYen()
+        NewCompany()
+        Insert("TB_FORTUNE", "BelongCompanyCD", 1, "CashDepositPrice", 0, "SecuritiesPrice", 0, "AccountsReceivablePrice", 0, "LandPrice", 3000000000L,
+               "BuildingPrice", 0, "FixturesPrice", 0, "RightPrice", 0, "OtherPrice", 0, "LoanPrice", 0, "AccountsPayablePrice", 0,
+               "DepositPrice", 0, "AdvancePaymentPrice", 0, "OtherPrice2", 0)
+        Dim doc = LicenceApplication(True, "A15")
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"3,000,000,000円", "3,000,000,000円"}, {Field(doc, "資産_土地"), Field(doc, "資産_計")})
+    End Sub
 End Class

@@ -230,6 +230,15 @@ Public Class SettingsJobTests
     End Sub
 
     <Fact>
+    Public Sub EnvironmentSettingsKeepTheStoredDataPathsTheFormLeftAlone()
+        Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Aldevo\Config", "PathZaimuData", Dir & "\zaimu\")
+        Using f As New frmEnv(0)
+            Drive(Sub() f.ShowDialog(), DialogResult.OK, Stp("frmEnv", Sub(g) f.cmdClose.PerformClick()))
+        End Using
+        Assert.Equal(Dir & "\zaimu\", Reg("Software\Aldevo\Config", "PathZaimuData"))
+    End Sub
+
+    <Fact>
     Public Sub BackUpSettingsAreSavedAndShownAgain()
         Using f As New frmBackUp
             Drive(Sub() f.ShowDialog(), DialogResult.OK,
@@ -335,6 +344,55 @@ Public Class SettingsJobTests
         Assert.Equal("宅建協会", Sql("SELECT Name FROM MB_Group WHERE Code = 9").Rows(0)(0))
         Assert.Equal("中央区", Sql("SELECT CityName FROM TB_City WHERE CityCode = 13102").Rows(0)(0))
         Assert.Equal("担当 一郎", Sql("SELECT UserStaffNM FROM TB_UserStaff WHERE UserStaffCD = 2").Rows(0)(0))
+    End Sub
+
+    ' A staff row deleted and a new one added in the same save: the old one goes, the new one stays.
+    <Fact>
+    Public Sub UserStaffReplacedByANewRowIsDeleted()
+        Sql("INSERT INTO TB_UserStaff (UserStaffCD, UserStaffNM) VALUES (1, '担当 花子')")
+        Using f As New frmUserStaff
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmUserStaff", Sub(g)
+                                          CType(f.dgvUserStaff.DataSource, DataTable).Select("UserStaffNM = '担当 花子'")(0).Delete()
+                                          AddRow(f.dgvUserStaff, "UserStaffNM", "担当 一郎", "Pass", "pw")
+                                          f.cmdSaveClose.PerformClick()
+                                      End Sub))
+        End Using
+        Assert.Empty(Shown)
+        Assert.Equal({"未設定", "担当 一郎"}, Sql("SELECT UserStaffNM FROM TB_UserStaff ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
+    Public Sub GroupEnteredWithoutNumberGetsTheNextOne()
+        Using f As New frmMst
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmMst", Sub(g) f.cmdGroupCode.PerformClick()),
+                  Stp("frmAddGroupCode", Sub(g)
+                                             CType(Ctl(Of DataGridView)(g, "dgvGroupCode").DataSource, DataTable).Rows.Add(DBNull.Value, DBNull.Value, "宅建協会")
+                                             Click(g, "cmdSaveClose")
+                                         End Sub))
+        End Using
+        Assert.Empty(Shown)
+        Assert.Equal(4L, Sql("SELECT Code FROM MB_Group WHERE Name = '宅建協会'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub DocFormDeletedBesideANewOneIsGone()
+        Dim gone As Object = Nothing
+        Using f As New frmAddDocForm
+            Drive(Sub() f.ShowDialog(), DialogResult.Yes,
+                  Stp("frmAddDocForm", Sub(g)
+                                           ' a row the user deletes leaves the grid's table as a deleted row
+                                           Dim t As DataTable = CType(f.dgvDoc.DataSource, DataTable)
+                                           gone = t.Rows(0)("ID")
+                                           t.Rows(0).Delete()
+                                           AddRow(f.dgvDoc, "GroupID", 1, "DocName", "白紙様式", "Form", "Z90", "Invisible", False)
+                                           f.cmdSaveClose.PerformClick()
+                                       End Sub))
+        End Using
+        Assert.Empty(Shown)
+        Assert.Equal(0, Sql("SELECT ID FROM TB_Doc WHERE ID = " & CStr(gone)).Rows.Count)
+        Assert.Equal("Z90", Sql("SELECT Form FROM TB_Doc WHERE DocName = '白紙様式'").Rows(0)(0))
     End Sub
 
     <Fact>

@@ -85,6 +85,18 @@ Public Class UtilityJobTests
         Assert.Empty(Messages)
     End Sub
 
+    ' Job 111 with a query that leaves out the ID column: the new row is saved, with its columns apart.
+    <Fact>
+    Public Sub DBBrowserSavesANewRowOfAQueryWithoutID()
+        Using frm As New Aldevo.frmDBBrowser With {.SelectCommandText = "SELECT JobTitleCD, JobTitle FROM [TB_JobTitle]", .TableName = "TB_JobTitle"}
+            Show(frm)
+            CType(Field(Of DataGridView)(frm, "dgvList").DataSource, DataTable).Rows.Add(99, "監査役")
+            Click(frm, "cmdSaveClose")
+        End Using
+        Assert.Equal("99|監査役", Rows("SELECT JobTitleCD, JobTitle FROM TB_JobTitle ORDER BY ID").Last())
+        Assert.Empty(Messages)
+    End Sub
+
     ' Jobs 113 and 115: an inquiry added and edited through the list's own form, sent to the support page (here a
     ' plain HTTP server on 127.0.0.1, through the process's proxy setting), marked sent, and deleted.
     <Fact>
@@ -120,7 +132,7 @@ Public Class UtilityJobTests
                 Assert.Equal({"1|印刷が２枚目で止まる|True|True"}, Rows("SELECT BUG_ID, Symptom, Printer, flgSend FROM TB_BUG_REPORT"))
                 Assert.StartsWith("/aldevo/sendmailaldevos.php?", posted)
                 Assert.Contains(Uri.EscapeDataString("【症状】印刷が２枚目で止まる"), posted)
-                Assert.Contains("from=sato@example.jp", posted)
+                Assert.Contains("from=" & Uri.EscapeDataString("sato@example.jp"), posted)
                 Click(list, "cmdDelete")
             End Using
         End Using
