@@ -63,8 +63,6 @@ Public Class frmAddRewriteLicense
    ''' 登録して閉じる
    ''' </summary>
    Private Sub cmdSaveClose_Click(sender As Object, e As EventArgs) Handles cmdSaveClose.Click
-      ' GetMaxID shows its own error before it throws AddRewriteLicenseNException, so that catch
-      ' adds no second message and the dialog stays open.
       Try
          Dim db = New clsDatabase
          Dim strSQL As String
@@ -77,7 +75,6 @@ Public Class frmAddRewriteLicense
                                             select @UpdateDate,ISNULL(MAX(ID),0)+1,@Title,@AddDate,@CompanyCD,@Entry from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
             ' A new row takes the next free ID in the insert itself, which holds a lock on the
             ' table; an edit keeps the ID passed in through pAttachCD.
-            ID = GetMaxID()
          End If
 
          Dim paramList As New List(Of SqlClient.SqlParameter)
@@ -100,8 +97,6 @@ Public Class frmAddRewriteLicense
          ' open.
          Me.Close()
 
-      Catch ax As AddRewriteLicenseNException
-
       Catch ex As DBConcurrencyException
          gErrMsg("frmAddRewriteLicense - cmdSaveClose_Click", gstrDBConcurrencyException & vbNewLine & ex.StackTrace, enmErrMsg.errStop, "")
       Catch ex As Exception
@@ -116,44 +111,6 @@ Public Class frmAddRewriteLicense
       Me.Close()
    End Sub
 
-   ''' <summary>
-   ''' 最大のID＋１を取得
-   ''' </summary>
-   Private Function GetMaxID() As Long
-
-      Dim SqlCmd As New Data.OleDb.OleDbCommand
-      Dim SqlCon As New Data.OleDb.OleDbConnection
-
-      Try
-         '接続文字列のＳｅｔ
-         SqlCon.ConnectionString = gstrCon
-
-         'ｺﾏﾝﾄﾞの接続情報を設定
-         SqlCmd.Connection = SqlCon
-
-         'コマンドの設定
-         SqlCmd.CommandText = "SELECT ISNULL(MAX(ID),0)+1 FROM TB_NewModModDocMain"
-
-         'ｺﾈｸｼｮﾝOPEN
-         mclsDB.dbConnect(SqlCon)
-
-         ' ISNULL turns an empty table into 0, so the first ID is 1; a highest ID of 41 gives 42.
-         Return SqlCmd.ExecuteScalar()
-      Catch ex As Exception
-         gErrMsg("frmAddRewriteLicense - GetMaxID", ex.StackTrace, enmErrMsg.errStop, "")
-
-         GetMaxID = 0
-
-         Throw New AddRewriteLicenseNException
-      Finally
-         'ｺﾈｸｼｮﾝCLOSE
-         mclsDB.dbClose(SqlCon)
-
-         'ｺﾈｸｼｮﾝの開放
-         SqlCon.Dispose()
-         SqlCmd.Dispose()
-      End Try
-   End Function
 
    ''' <summary>
    ''' Signals an error that has already been shown to the user.

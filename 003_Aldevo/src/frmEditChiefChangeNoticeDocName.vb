@@ -89,7 +89,6 @@ Public Class frmEditChiefChangeNoticeDocName
                                             select ISNULL(MAX(ID),0)+1,@Title,@AddDate,@CompanyCD,@Entry,@DescribedBelow,@UpdateDate from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
                 ' The insert itself takes the new ID while holding a lock on the table. Example: a
                 ' highest ID of 41 gives 42.
-                ID = GetMaxID()
             End If
             Dim sqlPara As New List(Of SqlParameter)
             sqlPara.AddSqlParameter(New SqlParameter("@ID", SqlDbType.NVarChar)).Value = ID
@@ -108,8 +107,6 @@ Public Class frmEditChiefChangeNoticeDocName
             sqlPara.AddSqlParameter(New SqlParameter("@CompanyCD", SqlDbType.Int)).Value = gCompanyInfo.lngCompanyCD
             dbconnect.ExecuteScalar(str, sqlPara)
             Me.Close()
-        Catch ex As EditChiefChangeNoticeDocNameException
-
         Catch ex As DBConcurrencyException
             gErrMsg("frmEditChiefChangeNoticeDocName - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, mdlMassage.enmErrMsg.errStop, "")
         Catch ex As Exception
@@ -179,28 +176,6 @@ Public Class frmEditChiefChangeNoticeDocName
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub
-    ''' <summary>
-    ''' Returns MAX(ID)+1, or 1 when the table is empty.
-    ''' </summary>
-    Private Function GetMaxID() As Long
-        Dim objcom As New OleDbCommand
-        Dim objcon As New OleDbConnection
-        Try
-            objcon.ConnectionString = gstrCon
-            objcom.Connection = (objcon)
-            objcom.CommandText = "SELECT ISNULL(MAX(ID),0)+1 FROM TB_NewModModDocMain"
-            mclsDB.dbConnect(objcon)
-            Return objcom.ExecuteScalar
-        Catch ex As Exception
-            gErrMsg("frmEditChiefChangeNoticeDocName - GetMaxID", ex.StackTrace, mdlMassage.enmErrMsg.errStop, "")
-            GetMaxID = 0
-            Throw New EditChiefChangeNoticeDocNameException()
-        Finally
-            mclsDB.dbClose(objcon)
-            objcon.Dispose()
-            objcom.Dispose()
-        End Try
-    End Function
 #Region "独自例外クラス"
     ''' <summary>
     ''' This is thrown after gErrMsg has already shown the error, so cmdSaveClose_Click catches it

@@ -121,7 +121,6 @@ Public Class frmEditEmployeeChangeNoticeDocName
                 strSQL = "insert into TB_NewModModDocMain(ID,Title,UpdateDate,AddDate,CompanyCD,Entry,DescribedBelow) 
                                             select ISNULL(MAX(ID),0)+1,@Title,@UpdateDate,@AddDate,@CompanyCD,@Entry,@DescribedBelow from TB_NewModModDocMain WITH (UPDLOCK, HOLDLOCK)"
                 ' The insert itself takes the new ID while holding a lock on the table.
-                lngAttachCD = GetMaxID()
             End If
 
             Dim parameters As New List(Of SqlClient.SqlParameter)
@@ -144,8 +143,6 @@ Public Class frmEditEmployeeChangeNoticeDocName
             ' Reached only when the write succeeds. On any exception the dialog stays open.
             Me.Close()
 
-        Catch eExcept As EditEmployeeChangeNoticeDocNameException
-            '何もしない
         Catch ex As DBConcurrencyException
             gErrMsg("frmEditEmployeeChangeNoticeDocName - cmdSaveClose_Click", gstrDBConcurrencyException & vbNewLine & ex.StackTrace, enmErrMsg.errStop, "")
         Catch ex As Exception
@@ -229,38 +226,4 @@ Public Class frmEditEmployeeChangeNoticeDocName
 
     End Sub
 
-    Private Function GetMaxID() As Long
-        Dim objcmd As New OleDb.OleDbCommand
-        Dim objcon As New OleDb.OleDbConnection
-
-        Try
-            'DBに接続
-            objcon.ConnectionString = gstrCon
-
-            'SQL文を設定
-            objcmd.Connection = objcon
-            ' The next ID is the highest existing ID plus 1. For example, max 17 gives 18, and an
-            ' empty table gives 1.
-            objcmd.CommandText = "SELECT ISNULL(MAX(ID),0)+1 FROM TB_NewModModDocMain"
-
-            'SQL実行
-            mclsDB.dbConnect(objcon)
-            Return objcmd.ExecuteScalar()
-
-        Catch ex As Exception
-            gErrMsg("frmEditEmployeeChangeNoticeDocName - GetMaxID", ex.StackTrace, enmErrMsg.errStop, "")
-            GetMaxID = 0
-
-            Throw New EditEmployeeChangeNoticeDocNameException()
-        Finally
-            ' Runs on both success and failure, so the connection is always closed before it is
-            ' disposed.
-            mclsDB.dbClose(objcon)
-
-            '変数の解放
-            'Connectionの解放
-            objcon.Dispose()
-            objcmd.Dispose()
-        End Try
-    End Function
 End Class

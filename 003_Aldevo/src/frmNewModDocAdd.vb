@@ -8,23 +8,6 @@ Public Class frmNewModDocAdd
     Private mlngDocTitle As String
 
     ''' <summary>
-    ''' Marks a failure that has already been reported to the user.
-    ''' </summary>
-    Private Class NewModDocAddNException
-        Inherits ApplicationException
-        Public Sub New()
-            MyBase.New()
-        End Sub
-        Public Sub New(ByVal message As String)
-            MyBase.New(message)
-        End Sub
-        Public Sub New(ByVal message As String, _
-                       ByVal innerException As Exception)
-            MyBase.New(message, innerException)
-        End Sub
-    End Class
-
-    ''' <summary>
     ''' Set btnEvent, pAttachCD and pDocTitle before showing the form, because Load reads them.
     ''' </summary>
     WriteOnly Property btnEvent() As clsCommon.enmBtnEvent
@@ -73,7 +56,6 @@ Public Class frmNewModDocAdd
 
                 ' New rows take their number in the insert itself, which holds a lock on the
                 ' table. The ID passed in through pAttachCD is only used when editing.
-                lngAttachCD = GetMaxID()
             End If
 
             Dim sqlParams As New List(Of SqlParameter)
@@ -102,8 +84,6 @@ Public Class frmNewModDocAdd
             ' stays open.
             Me.Close()
 
-        Catch ex As NewModDocAddNException
-            Exit Sub
         Catch exDBEx As DBConcurrencyException
             Call gErrMsg("frmNewModDocAdd - cmdSaveClose_Click",
                          gstrDBConcurrencyException & vbNewLine & exDBEx.StackTrace,
@@ -121,37 +101,5 @@ Public Class frmNewModDocAdd
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
     End Sub
-
-    Private Function GetMaxID() As Long
-
-        Dim cmdSelect As New OleDb.OleDbCommand
-        Dim Con As New OleDb.OleDbConnection
-
-        Try
-            Con.ConnectionString = gstrCon
-            cmdSelect.Connection = Con
-            ' An empty table yields 1. If the highest ID is 7, the new row gets 8.
-            cmdSelect.CommandText = "SELECT ISNULL(MAX(ID),0)+1 FROM TB_NewModModDocMain"
-
-            mclsDB.dbConnect(Con)
-            Return CLng(cmdSelect.ExecuteScalar)
-
-        Catch ex As Exception
-            Call gErrMsg("frmNewModDocAdd - GetMaxID",
-                         ex.StackTrace,
-                         enmErrMsg.errStop,
-                         "")
-            GetMaxID = CLng(0)
-            ' The error has already been shown above. This exception makes the save click exit
-            ' quietly without inserting, and the dialog stays open.
-            Throw New NewModDocAddNException
-        Finally
-            ' Runs on success and on failure, so the connection is closed and released either way.
-            mclsDB.dbClose(Con)
-            Con.Dispose()
-            cmdSelect.Dispose()
-        End Try
-
-    End Function
 
 End Class
