@@ -30,6 +30,7 @@ for attempt in 1 2; do
     rc=${PIPESTATUS[0]}
     set -e
     grep -q "Test host process crashed" "$log" || break
+    rm -f "$log"
 done
 summary=$(grep -E "(Passed|Failed)! +- +Failed: " "$log" | tail -1)
 failed=$(sed -E 's/.*Failed: +([0-9]+).*/\1/' <<<"$summary")
