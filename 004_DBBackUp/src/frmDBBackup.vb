@@ -88,7 +88,7 @@ Public Class frmDBBackup
 
     ''' <summary>
     ''' ControlBox is off, so this button is the only close control. If starting the batch file
-    ''' throws, Close is skipped and the form stays open.
+    ''' throws, the error is reported and the form still closes.
     ''' </summary>
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Dim VPNProc As System.Diagnostics.Process
@@ -110,6 +110,9 @@ Public Class frmDBBackup
 
             Me.Close()
         Catch ex As Exception
+            Dim strMe As String = "frmDBBackup - cmdClose_Click"
+            Call gErrMsg(strMe, ex.StackTrace, enmErrMsg.errResumeNext)
+            Me.Close()
         End Try
     End Sub
 
@@ -654,7 +657,7 @@ Public Class frmDBBackup
             ' any table is exported.
             Dim version As Long = CType(strVersion.Replace(".", ""), Long)
             strVersion = AppVersion
-            AppVersion = strVersion.Replace(".", "")
+            strVersion = strVersion.Replace(".", "")
 
 
             Dim valEXE As String = String.Empty
@@ -669,7 +672,7 @@ Public Class frmDBBackup
                 ' This is the format step: -c character data, -x XML format file, -t, comma field
                 ' terminator. No data is exported by this run.
                 valEXE = SchemaName & TableName & " format nul -c -x -f """ & strBackupfolder & TableName & "_formatfile.xml""" & " -t, " & "-S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db
-                vaQuery = SchemaName & TableName & " out """ & strBackupfolder & TableName & ".csv""" & " -S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db & " -f """ & strBackupfolder & TableName & "_formatfile.xml""" & " -t, -o """ & strBackupfolder & TableName & "_output.log"", -e """ & strBackupfolder & TableName & "_err.log"""
+                vaQuery = SchemaName & TableName & " out """ & strBackupfolder & TableName & ".csv""" & " -S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db & " -f """ & strBackupfolder & TableName & "_formatfile.xml""" & " -t, -o """ & strBackupfolder & TableName & "_output.log"" -e """ & strBackupfolder & TableName & "_err.log"""
                 Dim app As New Process
                 app.StartInfo.FileName = "bcp"
                 app.StartInfo.Arguments = valEXE
@@ -800,7 +803,7 @@ Public Class frmDBBackup
 
             Dim version As Long = CType(strVersion.Replace(".", ""), Long)
             strVersion = AppVersion
-            AppVersion = strVersion.Replace(".", "")
+            strVersion = strVersion.Replace(".", "")
 
 
             Dim valEXE As String = String.Empty
@@ -815,7 +818,7 @@ Public Class frmDBBackup
 
                 ' The log and error file names differ from the export's, so a restore never reads
                 ' an export's error file.
-                valEXE = SchemaName & TableName & " in """ & strBackupPath & TableName & ".csv""" & " -S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db & " -f """ & strBackupPath & TableName & "_formatfile.xml""" & " -t, -o """ & strBackupPath & TableName & "_input.log"", -e """ & strBackupPath & TableName & "_err_imp.log""" & " -E"
+                valEXE = SchemaName & TableName & " in """ & strBackupPath & TableName & ".csv""" & " -S " & strMainServer & " -U " & username & " -P " & pw & " -d " & db & " -f """ & strBackupPath & TableName & "_formatfile.xml""" & " -t, -o """ & strBackupPath & TableName & "_input.log"" -e """ & strBackupPath & TableName & "_err_imp.log""" & " -E"
                 ' delete文実行用Query生成
                 Dim app As New Process
                 app.StartInfo.FileName = "sqlcmd"
