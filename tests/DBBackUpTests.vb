@@ -51,7 +51,7 @@ Public Class DBBackUpTests
     Private ReadOnly Day As String = Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture)
 
     Public Sub New()
-        For Each name As String In {"\Config\BackUpPath", "\ExportResult", "\importResult", "\AppVersion"}
+        For Each name As String In {"\Config\BackUpPath", "\Config\VPN", "\ExportResult", "\importResult", "\AppVersion"}
             Saved(name) = GetValue(AldevoKey & Path.GetDirectoryName(name), Path.GetFileName(name))
         Next
         Dim xml As New DBBackUp.XMLFunc.XmlFunctions
@@ -108,6 +108,7 @@ Public Class DBBackUpTests
         For Each folder As String In {"bk_1", "bk_2"}
             Dim dir As String = Path.Combine(Work, "宅建業_" & Day & folder)
             Assert.All(Tables, Sub(t) Assert.Equal(0, New FileInfo(Path.Combine(dir, t & "_err.log")).Length))
+            Assert.True(File.Exists(Path.Combine(dir, "TB_CompanyInfo_output.log")))
             Dim csv As String() = File.ReadAllLines(Path.Combine(dir, "TB_CompanyInfo.csv"), Text.Encoding.GetEncoding(932))
             Assert.Equal(2, csv.Length)
             Assert.StartsWith("1,1,,,,,,0,,0,0,,,,,0,,株式会社東京建物,,0,0,,,2020-04-01 00:00:00.000,,,,,,10000000.0000,", csv(0))
@@ -134,6 +135,7 @@ Public Class DBBackUpTests
         Assert.Equal({"データの復元が正常に終了しました。", "以前のバージョンを復元した場合、バージョンアップが必要になります。|バージョンアップを行ってよろしいですか？"},
                      Run(Root, "DBBackUpDriver.exe", "cmdImport", Path.Combine(Work, "宅建業_" & Day & "bk_1")))
         Assert.Equal(before, Snapshot())
+        Assert.True(File.Exists(Path.Combine(Work, "宅建業_" & Day & "bk_1", "TB_CompanyInfo_input.log")))
         Assert.Equal(Tables.Last() & " imported", GetValue(AldevoKey, "importResult"))
     End Sub
 
@@ -203,6 +205,16 @@ Public Class DBBackUpTests
     Public Sub WithoutTheDataFolderTheButtonsStayDisabled()
         Assert.Empty(Run(Work, "DBBackUpDriver.exe", "cmdBackup", Work))
         Assert.False(Directory.Exists(Path.Combine(Work, "宅建業_" & Day & "bk_1")))
+    End Sub
+
+    ' With a VPN set whose disconnect batch is missing, the close button (the form's only one) reports the failure
+    ' and still closes the form.
+    <Fact>
+    Public Sub CloseWithAMissingVPNBatchReportsItAndCloses()
+        SetValue(AldevoKey & "\Config", "VPN", "1")
+        Dim messages As List(Of String) = Run(Root, "DBBackUpDriver.exe", "cmdClose", Work)
+        Assert.StartsWith("想定していない問題が発生しました。", messages(0))
+        Assert.DoesNotContain("(still open)", messages)
     End Sub
 
     ' Starts a program of the tests' output folder in the folder given, with the stand-in's tools on the PATH

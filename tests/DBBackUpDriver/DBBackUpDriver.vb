@@ -3,7 +3,7 @@
 ' answers what that opens as a user would: the folder or .bak to pick, Yes to the switch to old mode and to
 ' 003's restore question, No to the version-up offer, OK to every other message. Each message goes to stdout as a line "msgbox: <text>",
 ' its line breaks as |.
-' Arguments: the button (cmdBackup or cmdImport), the folder or file to pick, and "old" to switch to the old
+' Arguments: the button (cmdBackup, cmdImport, or cmdClose, after which "msgbox: (still open)" tells a form it left open), the folder or file to pick, and "old" to switch to the old
 ' mode first by Ctrl + double-click on lblHidden (xdotool; near its top, as Mono shows the form's bottom cut off)
 ' or "003" to show 003's copy of the screen instead, or "003:<form>" another 003 form (Yes to frmBackUp's question whether to quit 003 and to the main menu's exit question).
 Imports System.Reflection
@@ -30,6 +30,8 @@ Module DBBackUpDriver
                     End If
                     CType(frm.Controls(args(0)), Button).PerformClick()
                 End Using
+                If frm.IsDisposed Then Exit Sub
+                If args(0) = "cmdClose" Then Console.WriteLine("msgbox: (still open)")
                 frm.Close()
             End Sub
         Application.Run(frm)
