@@ -656,8 +656,6 @@ Public Class frmDBBackup
             ' A version value that is not numeric once its points are removed throws here, before
             ' any table is exported.
             Dim version As Long = CType(strVersion.Replace(".", ""), Long)
-            strVersion = AppVersion
-            strVersion = strVersion.Replace(".", "")
 
 
             Dim valEXE As String = String.Empty
@@ -802,8 +800,6 @@ Public Class frmDBBackup
             strVersion = XMLFunction.GetNodeVal("version")
 
             Dim version As Long = CType(strVersion.Replace(".", ""), Long)
-            strVersion = AppVersion
-            strVersion = strVersion.Replace(".", "")
 
 
             Dim valEXE As String = String.Empty
