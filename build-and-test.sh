@@ -14,15 +14,16 @@ fi
 pgrep -x cupsd >/dev/null || cupsd
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
 dotnet build Aldevo.sln
+# The SQL Server stand-in's tools on the PATH.
+export PATH="$PWD/stubs/SqlTools/bin:$PATH"
 # Mono's test host has aborted with a native heap error ("double free or corruption", "free(): invalid next
 # size") in about 1 of 20 whole runs here, at a different test each time; such a run is run once more.
 for attempt in 1 2; do
     # Each run is a new machine: an empty registry of its own (Mono keeps HKEY_LOCAL_MACHINE in the folder that
     # MONO_REGISTRY_PATH names) and an empty default catalog folder for the stand-in.
     export MONO_REGISTRY_PATH=$(mktemp -d) ALDEVO_DB_DIR=$(mktemp -d)
-    # The SQL Server stand-in's setup (registry entries and folders of the instance Apply10) and its tools on the PATH.
+    # The SQL Server stand-in's setup (registry entries and folders of the instance Apply10).
     mono stubs/SqlTools/bin/SqlServerSetup.exe
-    export PATH="$PWD/stubs/SqlTools/bin:$PATH"
     log=$(mktemp)
     set +e
     # A test that waits longer than 10 minutes (a message box no one answers) ends the run as failed.
