@@ -4,7 +4,6 @@ Imports Aldevo.Extensions
 Public Class frmReissue
 
 
-    '(#75)対応 20240222 START -----------------------------------
     '------------------------------------------------------------------------
     ' 保存処理中に発生する例外
     '------------------------------------------------------------------------
@@ -39,7 +38,6 @@ Public Class frmReissue
             MyBase.New(message, innerException)
         End Sub
     End Class
-    '(#75)対応 20240222 E N D -----------------------------------
 
     Private mclsCP As New clsCommonProc
     Private mclsDB As New clsDatabase
@@ -389,7 +387,6 @@ Public Class frmReissue
 
     Private Sub updateExec()
         Try
-            '(#75)対応 20240222 START -----------------------------------
             Try
                 Dim clsADO As New clsDatabase
 
@@ -451,7 +448,6 @@ Public Class frmReissue
                              enmErrMsg.errStop)
                 Throw New ReissueException
             End Try
-            '(#75)対応 20240222 E N D -----------------------------------
 
         Catch ex1 As ReissueException
             Throw
