@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Aldevo
 
-''' <summary>The customer jobs (survey jobs 4-26) from the customer list on, as the program opens its screens.</summary>
+''' <summary>The customer jobs from the customer list on, as the program opens its screens.</summary>
 Public Class CustomerJobTests
 
     Private Shared Sub NewCatalog()
@@ -152,7 +152,7 @@ Public Class CustomerJobTests
         Assert.Equal("True", Value("TB_StaffMst", "BelongCompanyCD", 1, "ApplicantFlag"))
     End Sub
 
-    ''' <summary>A customer as an import leaves it opens and, its licence numbers 2 and 3 left empty, is saved with a governor as its licence holder (jobs 6-7).</summary>
+    ''' <summary>A customer as an import leaves it opens and, its licence numbers 2 and 3 left empty, is saved with a governor as its licence holder.</summary>
     <Fact>
     Public Sub ImportedCustomerIsSavedWithAGovernorAsLicenceHolder()
         NewCatalog()
@@ -237,7 +237,7 @@ Public Class CustomerJobTests
         Assert.Equal({"1", "2"}, FormsTests.Rows("TB_Business", "BelongCompanyCD", 1).Select("", "BusinessCode").Select(Function(r) CStr(r("BusinessCode"))))
     End Sub
 
-    ''' <summary>A date picked through the calendar into a grid's date cell is still that date when the user moves on (jobs 12, 19).</summary>
+    ''' <summary>A date picked through the calendar into a grid's date cell is still that date when the user moves on.</summary>
     <Fact>
     Public Sub DatePickedIntoTheBusinessHistoryIsKept()
         NewCustomer()
@@ -414,7 +414,7 @@ Public Class CustomerJobTests
         Assert.Equal("京都市左京区1-1", Value("TB_StaffMst", "BelongCompanyCD", 1, "Domicile"))
     End Sub
 
-    ''' <summary>The resume is saved by its print button, which reaches the print viewer and then shows the saved rows again (jobs 19-20).</summary>
+    ''' <summary>The resume is saved by its print button, which reaches the print viewer and then shows the saved rows again.</summary>
     <Fact>
     Public Sub ResumeIsSavedPrintedAndShownAgain()
         NewCustomer()
@@ -453,7 +453,7 @@ Public Class CustomerJobTests
         Assert.Equal({"A14.xls", "1:宅建株式会社 入社", "昭和 60年9月12日"}, seen)
     End Sub
 
-    ''' <summary>並べ替え saves the new periods and shows the resume again in their date order (jobs 19-20).</summary>
+    ''' <summary>並べ替え saves the new periods and shows the resume again in their date order.</summary>
     <Fact>
     Public Sub ResumeSortShowsThePeriodsInDateOrder()
         NewCustomer()
@@ -529,7 +529,7 @@ Public Class CustomerJobTests
         Assert.Equal({"宅建 花子", "宅建 花子", "宅建 花子"}, {shown, Value("TB_CompanyInfo", "CompanyCD", 1, "DaihyouNM"), Value("TB_StaffMst", "ApplicantFlag", 1, "NM")})
     End Sub
 
-    ''' <summary>The finder finds by name and by the era birthday that the date builder writes, and lists and opens it in the era (job 9).</summary>
+    ''' <summary>The finder finds by name and by the era birthday that the date builder writes, and lists and opens it in the era.</summary>
     <Fact>
     Public Sub StaffFinderOpensTheStaffMemberFound()
         NewCustomer()
@@ -581,7 +581,7 @@ Public Class CustomerJobTests
         Assert.Equal("", Value("TB_STOCKHOLDER", "BelongCompanyCD", 1, "Name"))
     End Sub
 
-    ''' <summary>A stockholder is taken from a staff member whose birthday is not registered (job 22).</summary>
+    ''' <summary>A stockholder is taken from a staff member whose birthday is not registered.</summary>
     <Fact>
     Public Sub StockholderIsTakenFromAStaffMemberWithoutBirthday()
         NewCustomer()
@@ -656,7 +656,7 @@ Public Class CustomerJobTests
         Assert.Equal("", Value("TB_StaffMst", "NM", "死亡 太郎", "ID"))
     End Sub
 
-    ''' <summary>The main menu's logo and links hand their pages to the browser command, and the logo changes its picture under the mouse (job 2).</summary>
+    ''' <summary>The main menu's logo and links hand their pages to the browser command, and the logo changes its picture under the mouse.</summary>
     <Fact>
     Public Sub WebLinksOpenTheBrowserCommand()
         ' the logo's pictures are read beside the program; under dotnet test that is the test's folder
@@ -678,7 +678,7 @@ Public Class CustomerJobTests
                      opened.OrderBy(Function(x) x))
     End Sub
 
-    ''' <summary>The work menu's version history opens, and the latest update downloads after Yes (job 28).</summary>
+    ''' <summary>The work menu's version history opens, and the latest update downloads after Yes.</summary>
     <Fact>
     Public Sub WorkMenuOpensTheVersionHistoryAndTheLatestUpdate()
         Dim opened As String() = OpenedInBrowser(2,
@@ -696,7 +696,7 @@ Public Class CustomerJobTests
         Assert.Equal({gstrUpdateSite & "verup/aldevoupdatehistory.html", gstrVersionUpFile}, opened)
     End Sub
 
-    ''' <summary>環境設定's remote-support button (its リモート tab) hands its page to the browser command (job 93).</summary>
+    ''' <summary>環境設定's remote-support button (its リモート tab) hands its page to the browser command.</summary>
     <Fact>
     Public Sub RemoteSupportButtonOpensTheBrowserCommand()
         NewCatalog()

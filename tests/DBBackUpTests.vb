@@ -97,7 +97,7 @@ Public Class DBBackUpTests
         End Try
     End Sub
 
-    ' Jobs 133 and 132: DBBackUp.exe /bg backs up every table of BackUpTable.xml to the folder BackUpPath
+    ' DBBackUp.exe /bg backs up every table of BackUpTable.xml to the folder BackUpPath
     ' names, without a dialog; a second run of the day takes the next number.
     <Fact>
     Public Sub BackgroundRunBacksUpEveryTableIntoTheNextFolderOfTheDay()
@@ -117,7 +117,7 @@ Public Class DBBackUpTests
         Assert.Equal(Tables.Last() & " Exported", GetValue(AldevoKey, "ExportResult"))
     End Sub
 
-    ' Job 133 after an import (jobs 101, 103, 107), which sets BackUpPath to C:\Aldevo\DBBackup: Mono takes that path as a
+    ' The background backup after an import, which sets BackUpPath to C:\Aldevo\DBBackup: Mono takes that path as a
     ' file name in the working folder (README), where /bg makes the day's folder and bcp writes each file under its name.
     <Fact>
     Public Sub BackgroundRunIntoTheImportsBackUpPathWritesIntoTheWorkingFolder()
@@ -126,7 +126,7 @@ Public Class DBBackUpTests
         Assert.Contains(Path.Combine(Work, "C:\Aldevo\DBBackup\宅建業_" & Day & "bk_1\TB_CompanyInfo.csv"), Directory.GetFiles(Work))
     End Sub
 
-    ' Jobs 132 and 134: back up, change rows, restore from the backup's folder: the rows are as backed up.
+    ' Back up, change rows, restore from the backup's folder: the rows are as backed up.
     <Fact>
     Public Sub RestoreFromTheBackUpFolderReturnsChangedRowsToTheirBackedUpValues()
         Dim before As List(Of String) = Snapshot()
@@ -139,7 +139,7 @@ Public Class DBBackUpTests
         Assert.Equal(Tables.Last() & " imported", GetValue(AldevoKey, "importResult"))
     End Sub
 
-    ' Jobs 135, 136 and 137: Ctrl + double-click on the hidden label switches to the old mode, whose backup is a
+    ' Ctrl + double-click on the hidden label switches to the old mode, whose backup is a
     ' .bak of the whole database (tables outside BackUpTable.xml too); restoring it returns changed rows to their
     ' backed-up values.
     <Fact>
@@ -183,7 +183,7 @@ Public Class DBBackUpTests
         Assert.Contains("not a database", messages(1))
     End Sub
 
-    ' Jobs 108 and 109: 003's older copy of the screen (frmDBBackup, opened from frmMenuUtility) backs up the whole
+    ' 003's older copy of the screen (frmDBBackup, opened from frmMenuUtility) backs up the whole
     ' database to a .bak and restores it.
     <Fact>
     Public Sub TheMainProgramsCopyBacksUpAndRestoresTheWholeDatabase()

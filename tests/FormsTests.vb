@@ -4,7 +4,7 @@ Imports Aldevo
 Imports Aldevo.Extensions
 
 ''' <summary>
-''' The screens written for issue 7, opened as their callers open them, filled and saved on a UI
+''' The screens the first commit lacked, opened as their callers open them, filled and saved on a UI
 ''' thread; message boxes are answered, and the rows are read back through clsDatabase.
 ''' </summary>
 <Collection("Forms")>

@@ -1,7 +1,7 @@
 Imports Aldevo
 
 ''' <summary>
-''' The licence-application and change-notice jobs (survey jobs 27-55), started as frmMenuWorkSelect starts
+''' The licence-application and change-notice jobs, started as frmMenuWorkSelect starts
 ''' them: each hub is opened, its own dialogs fill and save, and the rows are read back and reopened.
 ''' </summary>
 <Collection("Forms")>
@@ -94,7 +94,7 @@ Public Class NoticeJobTests
         Return CStr(dr("ModType"))
     End Function
 
-    ''' <summary>Survey jobs 31-37 (roster changes), 47-50 (employee changes), 54 (the chief's employing dealer) and 39-42 (licence rewrite).</summary>
+    ''' <summary>Roster changes, employee changes, the chief's employing dealer and the licence rewrite.</summary>
     <Theory>
     <InlineData("frmNewModDoc", "cmdTRN", "1", "テスト商事", "txtAfterTRNKana", "ﾃｽﾄｼｮｳｼﾞ", "txtAfterTRN", "テスト商事")>
     <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "港本店", "cmbOfficeNM", 21, "txtOfficeNMAft", "港本店")>
@@ -116,7 +116,7 @@ Public Class NoticeJobTests
         Assert.Equal(modType, Change(form, button, aftMod, DialogResult.No, namesValues))
     End Sub
 
-    ''' <summary>Survey jobs 46 and 53: a document renamed through its name dialog keeps the office or applicant it is for.</summary>
+    ''' <summary>A document renamed through its name dialog keeps the office or applicant it is for.</summary>
     <Theory>
     <InlineData("frmSelectEmployeeChangeNotice", "cmbOfficeNM", 21)>
     <InlineData("frmSelectChiefChangeNotice", "cmbStaffNM", 31)>
@@ -142,7 +142,7 @@ Public Class NoticeJobTests
         Assert.Equal({"届出2", CStr(code), ""}, {doc("Title"), doc("DescribedBelow"), String.Join("/", boxes)})
     End Sub
 
-    ''' <summary>Survey jobs 47, 48 and 50: an entry added to an employee-change document brings the document's 更新日 up to date.</summary>
+    ''' <summary>An entry added to an employee-change document brings the document's 更新日 up to date.</summary>
     <Theory>
     <InlineData("cmdAddEmployee", 0)>
     <InlineData("cmdDeleteEmployee", 0)>
@@ -157,7 +157,7 @@ Public Class NoticeJobTests
         Assert.Equal(Today, CDate(FormsTests.Rows("TB_NewModModDocMain", "ID", CInt(dr("AttachCD"))).Rows(0)("UpdateDate")).Date)
     End Sub
 
-    ''' <summary>Survey jobs 36 and 37: the print list preselects for a broker or a manager change the form named for it.</summary>
+    ''' <summary>The print list preselects for a broker or a manager change the form named for it.</summary>
     <Theory>
     <InlineData("cmdTrading", "専任の宅地建物取引士")>
     <InlineData("cmdEmployee", "政令使用人")>
@@ -223,7 +223,7 @@ Public Class NoticeJobTests
         Return text.ToString()
     End Function
 
-    ''' <summary>Survey jobs 43, 51, 55 and the roster change's print: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
+    ''' <summary>Each notice's print, the roster change's too: what was entered shows on the printed form (an office's new name once the office is renamed too).</summary>
     <Theory>
     <InlineData("frmNewModDoc", "cmdTRN", "1", "東西商事", "txtAfterTRNKana", "ﾄｳｻﾞｲｼｮｳｼﾞ", "txtAfterTRN", "東西商事")>
     <InlineData("frmNewModDoc", "cmdOfficeNM", "7", "芝営業所", "cmbOfficeNM", 21, "txtOfficeNMAft", "芝営業所")>
@@ -276,7 +276,7 @@ Public Class NoticeJobTests
         Assert.Equal({"鈴木一郎", "田中次郎"}, {filled("取引士1_後_氏名"), filled("取引士1_前_氏名")})
     End Sub
 
-    ''' <summary>Survey job 27: the licence application forms (group 1) are listed, and the first one prints the customer.</summary>
+    ''' <summary>The licence application forms (group 1) are listed, and the first one prints the customer.</summary>
     <Fact>
     Public Sub LicenceApplicationFormsAreListedAndTheFirstPrintsTheCustomer()
         Dim frm As New frmPrintLicenseApplicationForm
@@ -286,7 +286,7 @@ Public Class NoticeJobTests
     End Sub
 
     ''' <summary>
-    ''' Survey jobs 38 and 42: a rewrite application is made, renamed, gets an entry that is deleted again,
+    ''' A rewrite application is made, renamed, gets an entry that is deleted again,
     ''' and the document is deleted.
     ''' </summary>
     <Fact>
@@ -319,7 +319,7 @@ Public Class NoticeJobTests
         Assert.Empty(FormsTests.Rows("TB_NewModModDocMain", "CompanyCD", 2).Select("Title LIKE '書換え%'"))
     End Sub
 
-    ''' <summary>Survey job 44: the rewrite application's staff and office button opens the current customer on its third page.</summary>
+    ''' <summary>The rewrite application's staff and office button opens the current customer on its third page.</summary>
     <Fact>
     Public Sub RewriteApplicationOpensTheCustomerOnItsStaffPage()
         Dim hub As New frmSelectRewriteLicense

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Aldevo
 Imports NPOI.HSSF.UserModel
 
-' The other notices and certificates (jobs 56-78), each tried from the work menu as a user would:
+' The other notices and certificates, each tried from the work menu as a user would:
 ' add in the editor, see it in the list, print it, delete it.
 Public Class OtherDocJobTests
 
@@ -238,7 +238,7 @@ Public Class OtherDocJobTests
                        End Sub)
     End Function
 
-    ' Jobs 61-62: the deposit notice's offices and its deposit items before conversion, entered in
+    ' The deposit notice's offices and its deposit items before conversion, entered in
     ' their grids from the editor, come out on the notice and go with it.
     <Fact>
     Public Sub DepositNoticeCarriesItsOfficesAndEarlierDeposits()
@@ -272,7 +272,7 @@ Public Class OtherDocJobTests
         Assert.Equal("1234", String.Concat(From i In Enumerable.Range(4, 4) Select Printed("E06", "前供託番号1_番号" & i)))
     End Sub
 
-    ' Job 62: a deposit notice with four earlier deposits prints three on its first page and the
+    ' A deposit notice with four earlier deposits prints three on its first page and the
     ' fourth in the first slot of its second page, its era year without the year suffix.
     <Fact>
     Public Sub DepositNoticeCarriesItsFourthEarlierDepositOnToItsSecondPage()
@@ -293,7 +293,7 @@ Public Class OtherDocJobTests
         Assert.Equal({"", "4"}, {field("前供託番号1_年1"), field("前供託番号1_年2")})
     End Sub
 
-    ' Job 78: the office guide map of the office ticked, from its button on the work menu.
+    ' The office guide map of the office ticked, from its button on the work menu.
     <Fact>
     Public Sub OfficeGuideMapPrintsTheHeadOfficesWay()
         NewCustomer("Z03")
@@ -308,7 +308,7 @@ Public Class OtherDocJobTests
         Assert.Equal({"JR中央線", "新宿"}, {Printed("Z03", "線路名"), Printed("Z03", "最寄駅")})
     End Sub
 
-    ' Jobs 56 and 76: a saved notice opened again from its list saves again and closes.
+    ' A saved notice opened again from its list saves again and closes.
     <Theory>
     <InlineData("cmdDeathList", "frmEditOtherDocDeathList", "frmEditOtherDocDeath")>
     <InlineData("cmd502", "frm502List", "frm502")>
@@ -334,7 +334,7 @@ Public Class OtherDocJobTests
         Assert.True(closed AndAlso errors.Count = 0, String.Join(vbLf, errors.Append(editor & " closed: " & closed)))
     End Sub
 
-    ' Job 76 on a list that already holds notices: after Add, the row that edit, delete and print
+    ' On a list that already holds notices: after Add, the row that edit, delete and print
     ' act on is the new notice, listed first.
     <Fact>
     Public Sub NoticeAddedToAListIsTheCurrentRow()
@@ -358,7 +358,7 @@ Public Class OtherDocJobTests
         Assert.Equal("新届出", current)
     End Sub
 
-    ' Job 76: a delete that cannot reach the database is reported, and the list stays open.
+    ' A delete that cannot reach the database is reported, and the list stays open.
     <Fact>
     Public Sub NoticeDeletedWithoutTheDatabaseIsReported()
         NewCustomer()

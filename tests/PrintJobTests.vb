@@ -130,7 +130,7 @@ Public Class PrintJobTests
                      {Field(doc, "氏名"), Field(doc, "フリガナ"), Field(doc, "生年月日_元号"), Field(doc, "生年月日_年"), Field(doc, "住所1")})
     End Sub
 
-    ' Job 27: the office photo form (A13) of an office entered as the screens enter one, with no city
+    ' The office photo form (A13) of an office entered as the screens enter one, with no city
     ' code and no owner type: the company itself is the owner.
     <Fact>
     Public Sub OfficePhotoFormPrintsAnOfficeWithoutCityOrOwnerType()

@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Imports Mono.Data.Sqlite
 Imports Aldevo
 
-' Jobs 3, 85-100 and 117-118 (shared/survey/jobs.md): the exit-time backup, the renewal list, user profiles,
+' The exit-time backup, the renewal list, user profiles,
 ' environment settings, masters and backup settings, through the forms as frmMainMenu and frmMst open them, on a
 ' fresh catalog of the SQL Server stand-in. The registry keys the forms write are saved first and put back
 ' afterwards.
@@ -287,7 +287,7 @@ Public Class SettingsJobTests
         Process.GetProcessById(CInt(Path.GetFileName(started))).Kill()
     End Sub
 
-    ' Job 3: with the automatic backup on at exit, the main menu's exit asks, tells of the backup and runs
+    ' With the automatic backup on at exit, the main menu's exit asks, tells of the backup and runs
     ' DBBackUp.exe /bg beside it into BackUpPath before 003 ends (End ends the test driver's process).
     <Fact>
     Public Sub ExitRunsTheBackupIntoTheBackUpFolder()

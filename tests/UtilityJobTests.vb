@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports Mono.Data.Sqlite
 
-' Issue 15, the import and utility jobs of 003 (shared/survey/jobs.md 101-125) on the SQL Server stand-in: a
+' The import and utility jobs of 003 on the SQL Server stand-in: a
 ' catalog folder of the test's own (ALDEVO_DB_DIR) made from Apply10.sql, the screens shown in this process,
 ' their buttons pressed, and every message box answered Yes/OK (its text kept in Messages). AppPath is the test's
 ' output folder, where DBBackUp.exe sits as beside Aldevo.exe; its /bg backup goes to the work folder.
@@ -34,7 +34,7 @@ Public Class UtilityJobTests
         Directory.Delete(Work, True)
     End Sub
 
-    ' Job 103: customers of the sister product's T_ tables, with their offices and staff, come over into the TB_
+    ' Customers of the sister product's T_ tables, with their offices and staff, come over into the TB_
     ' tables: the ticked row, then all rows; the backup runs first.
     <Fact>
     Public Sub SisterProductCustomersImportTickedAndAll()
@@ -61,7 +61,7 @@ Public Class UtilityJobTests
         Assert.Equal("処理が完了しました。", Messages.Last())
     End Sub
 
-    ' Jobs 110-111: the DB browser lists the tables with their descriptions; its row editor saves a changed cell, a
+    ' The DB browser lists the tables with their descriptions; its row editor saves a changed cell, a
     ' new row and a deleted row of the table chosen, as the list's Go_Form opens it.
     <Fact>
     Public Sub DBBrowserListsTablesAndSavesEditedRows()
@@ -85,7 +85,7 @@ Public Class UtilityJobTests
         Assert.Empty(Messages)
     End Sub
 
-    ' Job 111 with a query that leaves out the ID column: the new row is saved, with its columns apart.
+    ' The row editor with a query that leaves out the ID column: the new row is saved, with its columns apart.
     <Fact>
     Public Sub DBBrowserSavesANewRowOfAQueryWithoutID()
         Using frm As New Aldevo.frmDBBrowser With {.SelectCommandText = "SELECT JobTitleCD, JobTitle FROM [TB_JobTitle]", .TableName = "TB_JobTitle"}
@@ -97,7 +97,7 @@ Public Class UtilityJobTests
         Assert.Empty(Messages)
     End Sub
 
-    ' Jobs 113 and 115: an inquiry added and edited through the list's own form, sent to the support page (here a
+    ' An inquiry added and edited through the list's own form, sent to the support page (here a
     ' plain HTTP server on 127.0.0.1, through the process's proxy setting), marked sent, and deleted.
     <Fact>
     Public Sub InquiryIsAddedEditedSentAndDeleted()
@@ -141,7 +141,7 @@ Public Class UtilityJobTests
         Assert.StartsWith("(株)jalmeto　サポートセンター宛にメールを送信しました。", Messages(1))
     End Sub
 
-    ' Job 104: a Shift-JIS CSV file imported into TB_UserStaff, its columns mapped by the table's column
+    ' A Shift-JIS CSV file imported into TB_UserStaff, its columns mapped by the table's column
     ' descriptions, inside a TransactionScope; importing before a file is chosen is refused.
     <Fact>
     Public Sub CsvFileIsImportedThroughTheColumnDescriptions()
@@ -162,7 +162,7 @@ Public Class UtilityJobTests
         Assert.Equal(before + 2, Rows("SELECT * FROM TB_UserStaff").Length)
     End Sub
 
-    ' Job 106: the template of the chosen table is a Shift-JIS CSV header of its column descriptions.
+    ' The template of the chosen table is a Shift-JIS CSV header of its column descriptions.
     <Fact>
     Public Sub CsvTemplateOfATableIsExported()
         Dim template As String = Path.Combine(Work, "template.csv")
@@ -175,7 +175,7 @@ Public Class UtilityJobTests
         Assert.Equal({"テンプレートを出力しました。"}, Messages)
     End Sub
 
-    ' Job 105: a mapping saved as a pattern file comes back, with its CSV file and table, in a new screen; saving
+    ' A mapping saved as a pattern file comes back, with its CSV file and table, in a new screen; saving
     ' before a CSV file is chosen is refused.
     <Fact>
     Public Sub CsvMappingPatternIsSavedAndLoaded()
@@ -202,7 +202,7 @@ Public Class UtilityJobTests
         Assert.Equal({"CSVファイルを選択してください。", "自動確定が終了しました。", "パラメータファイルを保存しました。"}, Messages)
     End Sub
 
-    ' Job 101 (whole and selective imports: StartTests): where the path shown holds no Build2_be.mdb, the import
+    ' The older product's import (whole and selective imports: StartTests): where the path shown holds no Build2_be.mdb, the import
     ' ends in its error message and leaves Apply10 as it was.
     <Fact>
     Public Sub OlderProductImportFromAMissingFileEndsInItsErrorMessage()
@@ -216,7 +216,7 @@ Public Class UtilityJobTests
         Assert.Equal(2, Messages.Count)
     End Sub
 
-    ' Job 102: importing from both products backs up first; closing the older product's import leads on to the
+    ' Importing from both products backs up first; closing the older product's import leads on to the
     ' sister product's import screen, whose customers then come over too.
     <Fact>
     Public Sub BothProductsImportLeadsOnToTheSisterProductsScreen()
@@ -237,7 +237,7 @@ Public Class UtilityJobTests
         Assert.Equal("引き続き、【建設業】.NETのデータ取り込み画面に移動します。", Messages(2))
     End Sub
 
-    ' Job 112: the blank-form browser lists the documents that have a form, narrows them to the one chosen, and
+    ' The blank-form browser lists the documents that have a form, narrows them to the one chosen, and
     ' shows all again.
     <Fact>
     Public Sub BlankFormBrowserSearchesAndShowsAll()
@@ -257,7 +257,7 @@ Public Class UtilityJobTests
         Assert.Empty(Messages)
     End Sub
 
-    ' Job 116: Shift + right-click (xdotool) on the bottom-left label reveals the maintenance button, which runs the
+    ' Shift + right-click (xdotool) on the bottom-left label reveals the maintenance button, which runs the
     ' repair batch of the program's folder and waits for it. The batch is not shipped: the test puts a script there.
     <Fact>
     Public Sub HiddenMaintenanceRunsTheRepairBatchAndWaits()
@@ -287,7 +287,7 @@ Public Class UtilityJobTests
         Assert.Equal("ok", File.ReadAllText(ran).Trim())
     End Sub
 
-    ' Job 107: the repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
+    ' The repair reads Build2_be.mdb of the folder picked and sets the corporate/private flag (1 or 2) and
     ' the roster rank of the customers and staff imported earlier; a cancelled folder choice stops it.
     <Fact>
     Public Sub RepairSetsCorporateFlagAndRosterRankFromTheOlderDatabase()
