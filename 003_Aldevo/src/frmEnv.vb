@@ -286,24 +286,24 @@ Public Class frmEnv
 
                     SetVPNConfig(txtVpnLicense.Text)
                     Dim strBfr As String = CStr(Microsoft.Win32.Registry.GetValue(gRegKeyBaseApplyNet & "\Config\", "VPNLicence", String.Empty))
-                    Select Case ConnectVpv("VpnConTest")
+                    Select Case ConnectVpn("VpnConTest")
                         Case 0
                             SetRegVPN()
                         Case 868    '接続を確立できません
                             SetVPNConfig(strBfr)
-                            ConnectVpv("VPNConnect")
+                            ConnectVpn("VPNConnect")
                             MsgBox("接続認証キーが正しくありません。", vbInformation, "ＶＰＮ")
                             txtVpnLicense.Focus()
                             Exit Sub
                         Case 691    'ユーザ名かパスワードが間違っている
                             SetVPNConfig(strBfr)
-                            ConnectVpv("VPNConnect")
+                            ConnectVpn("VPNConnect")
                             MsgBox("ユーザー名かパスワードが間違っています。", vbInformation, "ＶＰＮ")
                             txtUID.Focus()
                             Exit Sub
                         Case Else
                             SetVPNConfig(strBfr)
-                            ConnectVpv("VPNConnect")
+                            ConnectVpn("VPNConnect")
                             MsgBox("認証に失敗しました。" & vbNewLine & "入力内容を確認してください。", vbInformation, "ＶＰＮ")
                             txtVpnLicense.Focus()
                             Exit Sub
@@ -740,7 +740,7 @@ Public Class frmEnv
         End Try
     End Sub
 
-    Private Function ConnectVpv(strBatchName As String) As Integer
+    Private Function ConnectVpn(strBatchName As String) As Integer
         Dim process As New System.Diagnostics.Process()
         '起動するファイルのパスを指定する
         Dim intRtn As Integer = -1
