@@ -120,7 +120,7 @@ Public Module SqlParameterExtension
         ' command's collection throws.
         Dim qr = From data As SqlParameter In sqlParameters Where data.ParameterName <> key AndAlso data.Value IsNot Nothing
         For Each param In qr
-            parameters.Add(counsel(param))
+            parameters.Add(NothingToDBNull(param))
         Next
     End Sub
 
@@ -129,7 +129,7 @@ Public Module SqlParameterExtension
     ''' </summary>
     ''' <param name="parameters"></param>
     ''' <remarks>パラメータクエリのValueがnullの場合にdbnullに変換する</remarks>
-    Private Function counsel(ByVal parameters As SqlParameter) As SqlParameter
+    Private Function NothingToDBNull(ByVal parameters As SqlParameter) As SqlParameter
 
         ' Returns a new Variant parameter with DBNull in place of Nothing; other parameters are
         ' returned unchanged.
