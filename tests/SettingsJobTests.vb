@@ -10,7 +10,7 @@ Imports Aldevo
 Public Class SettingsJobTests
     Implements IDisposable
 
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "j14" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "sj" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Saved As New Dictionary(Of String, Dictionary(Of String, Object))
     Private ReadOnly Shown As New List(Of String)
 
@@ -167,7 +167,7 @@ Public Class SettingsJobTests
 
     <Fact>
     Public Sub UserProfilesAreCopiedFromTheSisterProductWhereItIsInstalled()
-        Const Uninstall As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\j14-sister"
+        Const Uninstall As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\sister-product"
         Sql("INSERT INTO T_UserInfo (UserNM, DaihyouNM, DaihyouExecutiveFlg, CorporateFlg, MemberNo, Email) VALUES ('建設事務所', '建設 次郎', 1, NULL, NULL, 'a@example.com')")
         Dim visible As New List(Of Boolean)
         Try
