@@ -5,8 +5,7 @@ Public Class AldevoTests
     ' 003 compiles its own System.Data.SqlClient (stubs/Data), as do 002 and 004, so these type names are
     ' ambiguous here: the tests make 003's objects through its assembly.
     Friend Shared Function New003(typeName As String, ParamArray args() As Object) As Object
-        Dim type As Type = GetType(SqlParameterExtension).Assembly.GetType("System.Data.SqlClient." & typeName, True)
-        Return Activator.CreateInstance(type, args)
+        Return Activator.CreateInstance(GetType(SqlParameterExtension).Assembly.GetType("System.Data.SqlClient." & typeName, True), args)
     End Function
 
     Friend Shared Function NewParameterList() As Object

@@ -102,8 +102,7 @@ Public Class DbTests
                                             Params("@AttachCD", SqlDbType.Int, 9, "@Yobi6", SqlDbType.NVarChar, yobi6))
         Next
         ' ISNUMERIC(Yobi6)=0 and '' give 999999; the rows come in the text order of Yobi6.
-        Dim rows As DataView = New clsApplication().GetDocData_B02(9)
-        Assert.Equal({999999, 10, 2, 999999}, rows.Cast(Of DataRowView).Select(Function(r) r("PrintSort")).ToArray())
+        Assert.Equal({999999, 10, 2, 999999}, New clsApplication().GetDocData_B02(9).Cast(Of DataRowView).Select(Function(r) r("PrintSort")).ToArray())
     End Sub
 
     <Fact>

@@ -209,8 +209,7 @@ Public Class FormsTests
         Assert.Equal("山田太郎", dr("BefMod"))
         Assert.Equal("山田花子", dr("AftMod"))
         Assert.Equal("ﾔﾏﾀﾞﾊﾅｺ", dr("Yobi4"))
-        Dim company As DataRow = Rows("TB_CompanyInfo", "CompanyCD", 1).Rows(0)
-        Assert.Equal("山田花子", company("DaihyouNM"))
+        Assert.Equal("山田花子", Rows("TB_CompanyInfo", "CompanyCD", 1).Rows(0)("DaihyouNM"))
         Exec("UPDATE TB_CompanyInfo SET DaihyouNM=@NM WHERE CompanyCD=@CD", "@NM", "山田太郎", "@CD", 1)
     End Sub
 

@@ -67,8 +67,7 @@ Public Class UtilityJobTests
     Public Sub DBBrowserListsTablesAndSavesEditedRows()
         Using list As New Aldevo.frmDBBrowserList
             Show(list)
-            Dim grid As DataGridView = Field(Of DataGridView)(list, "dgvList")
-            Assert.Contains("TB_JobTitle|職名マスタ", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TABLE_NAME").Value) & "|" & CStr(r.Cells("COMMENT").Value)))
+            Assert.Contains("TB_JobTitle|職名マスタ", Field(Of DataGridView)(list, "dgvList").Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TABLE_NAME").Value) & "|" & CStr(r.Cells("COMMENT").Value)))
         End Using
         Using frm As New Aldevo.frmDBBrowser With {.SelectCommandText = "SELECT * FROM [TB_JobTitle]", .TableName = "TB_JobTitle"}
             Show(frm)
@@ -247,8 +246,7 @@ Public Class UtilityJobTests
             Dim grid As DataGridView = Field(Of DataGridView)(frm, "dgvList")
             Assert.Equal(docs.Length, grid.RowCount)
             Field(Of RadioButton)(frm, "radDocList").Checked = True
-            Dim combo As ComboBox = Field(Of ComboBox)(frm, "cmbDocList")
-            combo.SelectedValue = CInt(docs.Last())
+            Field(Of ComboBox)(frm, "cmbDocList").SelectedValue = CInt(docs.Last())
             Click(frm, "cmdSearch")
             Assert.Equal({docs.Last()}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ID").Value)))
             Click(frm, "cmdAllDisp")
