@@ -42,7 +42,7 @@ Partial Public Class frmCompanyInfo
 
 #End Region
 
-#Region "novolcontest"
+#Region "マルチロウ：カスタムキャンセルアクション定義"
 #Region "カーソルの復帰"
     Private Class CustomCancelAction
         Implements IAction
