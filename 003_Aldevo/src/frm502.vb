@@ -749,7 +749,7 @@ Public Class frm502
         Dim objComboBoxColumnData As ComboBoxColumnData = New ComboBoxColumnData(2)
         Dim objConnection As OleDbConnection = New OleDbConnection()
         Dim objAdapter As OleDbDataAdapter = New OleDbDataAdapter()
-        Dim dtsAhh As New DataSet
+        Dim dtsLicenseHolders As New DataSet
 
         Try
             objComboBoxColumnData.Width(0) = 30
@@ -762,16 +762,16 @@ Public Class frm502
             ' returned, and index 0 is the one that enables the bureau list.
             objAdapter.SelectCommand = New OleDbCommand("SELECT ID, LicenseHoldersCD, LicenseHoldersNM FROM MB_LicenseHolders", objConnection)
 
-            objAdapter.Fill(dtsAhh)
+            objAdapter.Fill(dtsLicenseHolders)
 
-            Dim dttAhh As DataTable = dtsAhh.Tables(0)
-            Dim dtvAhh As DataView = dttAhh.DefaultView
+            Dim dttLicenseHolders As DataTable = dtsLicenseHolders.Tables(0)
+            Dim dtvLicenseHolders As DataView = dttLicenseHolders.DefaultView
 
             mcmbLicenseeCode.ColumnData = objComboBoxColumnData
-            For i As Integer = 0 To dtvAhh.Count - 1
+            For i As Integer = 0 To dtvLicenseHolders.Count - 1
                 ' Items are added one by one rather than bound, so DisplayMember and ValueMember
                 ' are set afterwards.
-                mcmbLicenseeCode.Items.Add(New IDName(dtvAhh.Item(i).Item("LicenseHoldersCD"), dtvAhh.Item(i).Item("LicenseHoldersNM")))
+                mcmbLicenseeCode.Items.Add(New IDName(dtvLicenseHolders.Item(i).Item("LicenseHoldersCD"), dtvLicenseHolders.Item(i).Item("LicenseHoldersNM")))
             Next
 
             mcmbLicenseeCode.DisplayMember = "ID"
