@@ -94,7 +94,7 @@ Partial Public Class frmApplyNetConvert
         Try
             ' コンボボックス設定
             Dim values() As Object = {"TRNKana", "CompanyCD"}
-            Dim okiniij() As String = {"フリガナ", "顧客ｺｰﾄﾞ"}
+            Dim names() As String = {"フリガナ", "顧客ｺｰﾄﾞ"}
 
             ' コンボボックスにデータ設定
             Dim dTable As New DataTable
@@ -104,7 +104,7 @@ Partial Public Class frmApplyNetConvert
             For iCnt1 As Integer = 0 To UBound(values)
                 dRow = dTable.NewRow
                 dRow("Value") = values(iCnt1)
-                dRow("Name") = okiniij(iCnt1)
+                dRow("Name") = names(iCnt1)
                 dTable.Rows.Add(dRow)
             Next
             cmbSort.DataSource = dTable
