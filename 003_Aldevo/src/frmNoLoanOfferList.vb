@@ -133,16 +133,16 @@ Public Class frmNoLoanOfferList
 
             Dim frm As frmNoLoanOffer
 
-            Dim themeMoreId As Long
+            Dim lngID As Long
 
             frm = New frmNoLoanOffer
 
-            themeMoreId = 0
+            lngID = 0
             If intBtnEvent = clsCommon.enmBtnEvent._Edit Then
                 ' On Edit the record's ID is kept so the same record can be reselected after the
                 ' list is reloaded.
-                themeMoreId = dgvList.CurrentRow.Cells("ID").Value
-                frm.SelectID = themeMoreId
+                lngID = dgvList.CurrentRow.Cells("ID").Value
+                frm.SelectID = lngID
             End If
 
             frm.btnEvent = intBtnEvent
@@ -154,7 +154,7 @@ Public Class frmNoLoanOfferList
             ' matches the table.
             Set_AllData_NoLoanOffer()
 
-            If themeMoreId > 0 Then Call Set_SelectDataGridView(themeMoreId)
+            If lngID > 0 Then Call Set_SelectDataGridView(lngID)
 
         Catch ex As Exception
             Call gErrMsg("frmNoLoansOfferList - Go_Form", ex.StackTrace, enmErrMsg.errResumeNext, "")
