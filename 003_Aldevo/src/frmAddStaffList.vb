@@ -144,9 +144,9 @@ Public Class frmAddStaffList
             If gMsgbox(msgstyle, gstrDelete, msgstring) = True Then
 
                 ' ID and StaffCD come from hidden grid columns of the current row.
-                Dim roundId As Long = dgvList.CurrentRow.Cells("ID").Value
+                Dim lngID As Long = dgvList.CurrentRow.Cells("ID").Value
                 Dim staffCd As Long = dgvList.CurrentRow.Cells("StaffCD").Value
-                mclsCP.Exec_Delete_StaffMstRelation(roundId, staffCd)
+                mclsCP.Exec_Delete_StaffMstRelation(lngID, staffCd)
 
                 Call Set_AllData()
                 If dgvList.RowCount > 0 Then
