@@ -60,23 +60,23 @@ Partial Public Class frmCompanyInfo
             tableSource.Rows.Add("男")
             tableSource.Rows.Add("女")
             'ComboBoxColumnの作成
-            Dim novelComboBoxSource As New DataGridViewComboBoxColumn()
+            Dim cmbSexColumn As New DataGridViewComboBoxColumn()
             'DataSourceの設定
-            novelComboBoxSource.DataPropertyName = "Sex"
-            novelComboBoxSource.DataSource = tableSource
+            cmbSexColumn.DataPropertyName = "Sex"
+            cmbSexColumn.DataSource = tableSource
             ' Value and display are the same text, so the stored Sex value is the character shown,
             ' either "男" or "女".
-            novelComboBoxSource.ValueMember = "Value"
-            novelComboBoxSource.DisplayMember = "Value"
+            cmbSexColumn.ValueMember = "Value"
+            cmbSexColumn.DisplayMember = "Value"
             'DataGridView1に追加
-            dgvStaffMst.Columns.Insert(dgvStaffMst.Columns("Sex").Index, novelComboBoxSource)
+            dgvStaffMst.Columns.Insert(dgvStaffMst.Columns("Sex").Index, cmbSexColumn)
             dgvStaffMst.Columns.Remove("Sex")
-            novelComboBoxSource.HeaderText = "性別"
+            cmbSexColumn.HeaderText = "性別"
             ' The name is set only after the old "Sex" column is gone, so later lookups by "Sex",
             ' including updStaffMst, reach this combo column.
-            novelComboBoxSource.Name = "Sex"
-            novelComboBoxSource.Width = 50
-            novelComboBoxSource.ReadOnly = False
+            cmbSexColumn.Name = "Sex"
+            cmbSexColumn.Width = 50
+            cmbSexColumn.ReadOnly = False
             dgvStaffMst.Columns("Note").DefaultCellStyle.Font = New System.Drawing.Font("ＭＳ ゴシック", 11, FontStyle.Regular)
 
         Catch oExcept As CompanyInfoException
