@@ -449,8 +449,8 @@ Public Class frmAddStockholder
             strOutBuff = strOutBuff.Replace(",", "")
             ' Commas are stripped and at most 10 characters are kept. For example,
             ' "12,345,678,901" becomes "1234567890" and is shown as "1,234,567,890".
-            Dim idxCreditCard As Integer = strOutBuff.Count
-            If idxCreditCard > 10 Then
+            Dim intLen As Integer = strOutBuff.Count
+            If intLen > 10 Then
                 strOutBuff = strOutBuff.Substring(0, 10)
             End If
             Dim lngValueChange As Long
