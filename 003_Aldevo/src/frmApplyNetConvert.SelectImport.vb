@@ -177,7 +177,7 @@ Partial Public Class frmApplyNetConvert
 
                         ' The source office code is kept to find that office's staff in the source
                         ' table; it is not written to the new office row.
-                        Dim intCusFea As Long = mclsCP.gvarNullToEmpty(dvApplyOffice(i).Item("OfficeCD"))
+                        Dim intSourceOfficeCD As Long = mclsCP.gvarNullToEmpty(dvApplyOffice(i).Item("OfficeCD"))
 
                         Dim strOfficeSQL As String =
                         "INSERT INTO TB_OfficeMst (BelongCompanyCD,OfficeCD,OfficeNM,CentralOfficeFlg,CityCD,ZipCD,Address1,Address2,Seq,Tel,Fax,OfficeNMKana,OfficeCityCD,OfficeAddress) VALUES (@BelongCompanyCD,@OfficeCD,@OfficeNM,@CentralOfficeFlg,@CityCD,@ZipCD,@Address1,@Address2,@Seq,@Tel,@Fax,@OfficeNMKana,@OfficeCityCD,@OfficeAddress)"
@@ -204,7 +204,7 @@ Partial Public Class frmApplyNetConvert
                         ' Staff are matched by the source office code alone. For example, staff
                         ' rows with OfficeCD 12 are read for the office that was copied as, say,
                         ' 305.
-                        strS = "SELECT * FROM T_StaffMst WHERE OfficeCD = " & intCusFea
+                        strS = "SELECT * FROM T_StaffMst WHERE OfficeCD = " & intSourceOfficeCD
 
                         da.SelectCommand = New OleDb.OleDbCommand(strS, cn)
                         ' Cleared so staff rows of the previous office or company are not inserted
