@@ -604,16 +604,16 @@ Public Class frmPrintRequest
                 Mail = uds.Tables(0).Rows(0)("Mail")
 
                 'チェックボックスの値取得
-                Dim Kobj As String
-                Dim Aobj As String
-                Dim Asc As String
-                Dim [Type] As String
+                Dim strOperation As String
+                Dim strDisplay As String
+                Dim strPrinter As String
+                Dim strOther As String
                 Dim mContent As String
 
-                Kobj = ""
-                Aobj = ""
-                Asc = ""
-                [Type] = ""
+                strOperation = ""
+                strDisplay = ""
+                strPrinter = ""
+                strOther = ""
                 ' The symptom is taken from the saved row, not the text box, so the message
                 ' matches what is stored.
                 mContent = flgds.Tables(0).Rows(0)("Symptom")
@@ -621,16 +621,16 @@ Public Class frmPrintRequest
                 ' Each ticked type adds its own label. The 【種類】 line joins them in a fixed order
                 ' with a trailing space.
                 If flgds.Tables(0).Rows(0)("Operation") Then
-                    Kobj = "・操作上の問題 "
+                    strOperation = "・操作上の問題 "
                 End If
                 If flgds.Tables(0).Rows(0)("Display") Then
-                    Aobj = "・表示上の問題 "
+                    strDisplay = "・表示上の問題 "
                 End If
                 If flgds.Tables(0).Rows(0)("Printer") Then
-                    Asc = "・印刷上の問題 "
+                    strPrinter = "・印刷上の問題 "
                 End If
                 If flgds.Tables(0).Rows(0)("Other") Then
-                    [Type] = "・その他 "
+                    strOther = "・その他 "
                 End If
 
                 Dim systemInfo = Environment.OSVersion
@@ -645,7 +645,7 @@ Public Class frmPrintRequest
                 Msg2 = Msg2 & "■宅建業.NET お問合せ  " & vbNewLine
                 Msg2 = Msg2 & "━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━" & vbNewLine
                 Msg2 = Msg2 & "" & vbNewLine
-                Msg2 = Msg2 & "【種類】" & Kobj & Aobj & Asc & [Type] & vbNewLine
+                Msg2 = Msg2 & "【種類】" & strOperation & strDisplay & strPrinter & strOther & vbNewLine
                 Msg2 = Msg2 & "【症状】" & mContent & vbNewLine
                 Msg2 = Msg2 & "" & vbNewLine
                 Msg2 = Msg2 & "━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━━" & vbNewLine
