@@ -741,11 +741,11 @@ Public Class frmAddResume
                 Me.Hide()
 
                 ' The print form is modal; this screen stays hidden until it is closed.
-                Dim mfrmSublet As New frmPrintLicenseApplicationForm
-                mfrmSublet.PrintDocID = intDocID
-                mfrmSublet.PrintStaffID = intStaffCD
-                mfrmSublet.ShowDialog()
-                mfrmSublet.Dispose()
+                Dim frm As New frmPrintLicenseApplicationForm
+                frm.PrintDocID = intDocID
+                frm.PrintStaffID = intStaffCD
+                frm.ShowDialog()
+                frm.Dispose()
 
                 ' A new screen for the same staff reloads the data saved just before printing.
                 Dim Menu As New frmAddResume()
