@@ -21,7 +21,7 @@ Partial Public Class frmCompanyInfo
             ' The VALUES list must name the same parameters as the column list, though not in the
             ' same order, because SqlClient binds parameters by name. [Order] is bracketed because
             ' ORDER is a reserved word in T-SQL.
-            Dim strInsightSQL As String = "INSERT INTO TB_MediationInfo (ID,BelongCompanyCD,PeriodYear1,PeriodMonth1,PeriodDay1,PeriodYear2,PeriodMonth2,PeriodDay2,
+            Dim strInsertSQL As String = "INSERT INTO TB_MediationInfo (ID,BelongCompanyCD,PeriodYear1,PeriodMonth1,PeriodDay1,PeriodYear2,PeriodMonth2,PeriodDay2,
                                           LandNumberTrade,LandNumberExchange,LandNumberLendBorrow,LandPrice,LandFeeTrade,LandFeeExchange,LandFeeLendBorrow,
                                           BuildNumberTrade,BuildNumberExchange,BuildNumberLendBorrow,BuildPrice,BuildFeeTrade,BuildFeeExchange,BuildFeeLendBorrow,
                                           LandBuildNumberTrade,LandBuildNumberExchange,LandBuildNumberLendBorrow,LandBuildPrice,LandBuildFeeTrade,LandBuildFeeExchange,
@@ -110,7 +110,7 @@ Partial Public Class frmCompanyInfo
                     paramList.AddSqlParameter(New SqlParameter("@Order", SqlDbType.Int)).Value = mrowAddAgentPerformance.Rows(i).Cells("txtOrder").Value
                     ' ExecuteScalar is used here for a statement that returns no rows, and its
                     ' result is not read.
-                    db.ExecuteScalar(strInsightSQL, paramList)
+                    db.ExecuteScalar(strInsertSQL, paramList)
                 Next
             Else
                 '保存データを更新、または追加する場合
@@ -201,7 +201,7 @@ Partial Public Class frmCompanyInfo
                         paramList.AddSqlParameter(New SqlParameter("@LandBuildFeeExchange", SqlDbType.Money)).Value = mrowAddAgentPerformance.Rows(i).Cells("txtLandBuildFeeExchange").Value
                         paramList.AddSqlParameter(New SqlParameter("@LandBuildFeeLendBorrow", SqlDbType.Money)).Value = mrowAddAgentPerformance.Rows(i).Cells("txtLandBuildFeeLendBorrow").Value
                         paramList.AddSqlParameter(New SqlParameter("@Order", SqlDbType.Int)).Value = mrowAddAgentPerformance.Rows(i).Cells("txtOrder").Value
-                        db.ExecuteScalar(strInsightSQL, paramList)
+                        db.ExecuteScalar(strInsertSQL, paramList)
                     End If
                 Next
 
