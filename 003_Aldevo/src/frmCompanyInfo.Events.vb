@@ -131,7 +131,7 @@ Partial Public Class frmCompanyInfo
 
 
             'テキストボックスに表示
-            txtCorporateTypeShow.Text = CType(mcmbCorporateType.SelectedItem, Object).Name
+            txtCorporateTypeShow.Text = mcmbCorporateType.SelectedItem.Name
 
         Catch ex As Exception
             gErrMsg("frmCompanyInfo - mcmbLicenseeCode_SelectedIndexChanged", ex.StackTrace, mdlMassage.enmErrMsg.errResumeNext, "")
@@ -144,7 +144,7 @@ Partial Public Class frmCompanyInfo
         Try
 
             'テキストボックスに表示
-            txtLicenseeCode.Text = CType(mcmbLicenseeCode.SelectedItem, Object).Name
+            txtLicenseeCode.Text = mcmbLicenseeCode.SelectedItem.Name
             If mcmbLicenseeCode.SelectedIndex = 0 Then
                 mcmbLicenseeStation.Enabled = True
             Else

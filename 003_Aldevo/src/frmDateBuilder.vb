@@ -585,8 +585,8 @@ cmdNenMinus.PreviewKeyDown,
             ' 7 gives 平成05年08月07日.
             vstring = lstJPEra.Text & txtNen.Text.PadLeft(2, "0"c) & "年" & txtMon.Text.PadLeft(2, "0"c) & "月" & txtDay.Text.PadLeft(2, "0"c) & "日"
 
-            If mclsCP.JpDateStrCheck_ResultBoolean(CStr(vstring)) Then
-                mvarDate = mclsCP.JpDateStrtoDate(CStr(vstring))
+            If mclsCP.JpDateStrCheck_ResultBoolean(vstring) Then
+                mvarDate = mclsCP.JpDateStrtoDate(vstring)
                 mSetData()
                 Return False
             Else

@@ -133,7 +133,7 @@ Public Class frmMapCitySelect
         Try
             oApbd.SelectCommand = New OleDbCommand("SELECT CityCode, CityName,PrefName1 FROM TB_City WHERE PrefCode = ? ORDER BY CityCode", Cnn)
             oApbd.SelectCommand.CommandType = CommandType.Text
-            Pam = New OleDb.OleDbParameter("@PrefCode", CInt(intPref))
+            Pam = New OleDb.OleDbParameter("@PrefCode", intPref)
             oApbd.SelectCommand.Parameters.Add(Pam)
             Cnn.ConnectionString = gstrCon
             oApbd.SelectCommand.Connection = Cnn
