@@ -472,9 +472,7 @@ Partial Public Class frmMdbConv
     ''' stored text then differs from the source.
     ''' </summary>
     Public Function SanitizeSQL(value As String) As String
-        Dim output As String
-        output = value.Replace("'", "‘")
-        Return output
+        Return value.Replace("'", "‘")
     End Function
 
     Public Delegate Sub CallbackChangeEnabled(enable As Boolean)
