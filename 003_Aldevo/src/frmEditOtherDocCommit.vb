@@ -223,10 +223,10 @@ Public Class frmEditOtherDocCommit
             If e.KeyCode = Keys.Space And txtDate.Focused Then
                 e.Handled = True
                 e.SuppressKeyPress = True
-                Call mclsCP.Set_DateBuilder(txtDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
+                Call mclsCP.Set_DateBuilder(txtDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             ElseIf e.KeyCode = Keys.Space And txtAddDate.Focused Then
                 e.Handled = True
-                Call mclsCP.Set_DateBuilder(txtAddDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
+                Call mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
 
             'Enterキー押下
@@ -241,10 +241,10 @@ Public Class frmEditOtherDocCommit
     End Sub
 
     Private Sub txtDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDate.Click
-        Call mclsCP.Set_DateBuilder(txtDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
+        Call mclsCP.Set_DateBuilder(txtDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
     End Sub
     Private Sub txtAddDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAddDate.Click
-        Call mclsCP.Set_DateBuilder(txtAddDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
+        Call mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
     End Sub
 #End Region
 

@@ -120,7 +120,7 @@ Public Class frmNewModDocNM
                 e.SuppressKeyPress = True
                 ' SuppressKeyPress stops the space from being typed into the date box while the calendar
                 ' opens.
-                mclsCP.Set_DateBuilder(txtModDate, CType(0, clsCommon.DateBuilderModeEnum), CType(1, clsCommon.enmObjectType), False, clsCommon.enmCalendarType._JpDateStr)
+                mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
             If e.KeyCode = Keys.Enter Then
                 e.Handled = True
@@ -133,7 +133,7 @@ Public Class frmNewModDocNM
         End Try
     End Sub
     Private Sub txtModDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtModDate.Click
-        mclsCP.Set_DateBuilder(txtModDate, CType(0, clsCommon.DateBuilderModeEnum), CType(1, clsCommon.enmObjectType), False, clsCommon.enmCalendarType._JpDateStr)
+        mclsCP.Set_DateBuilder(txtModDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
     End Sub
     '----------------------------
     'データを保存して閉じる

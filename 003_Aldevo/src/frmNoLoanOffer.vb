@@ -292,7 +292,7 @@ Public Class frmNoLoanOffer
             If e.KeyCode = Keys.Space And txtAddDate.Focused Then
                 e.Handled = True
                 e.SuppressKeyPress = True
-                mclsCP.Set_DateBuilder(txtAddDate, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
+                mclsCP.Set_DateBuilder(txtAddDate, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
             End If
 
             ' Enter (key code 13) moves focus to the next control, as Tab does.
@@ -403,7 +403,7 @@ Public Class frmNoLoanOffer
     ''' </summary>
     Private Sub DateBuilder_Click(sender As Object, e As EventArgs) Handles txtAddDate.Click
         Try
-            mclsCP.Set_DateBuilder(sender, 0, 1, False, clsCommon.enmCalendarType._JpDateStr)
+            mclsCP.Set_DateBuilder(sender, clsCommon.DateBuilderModeEnum.dbmYYYYMMDD, clsCommon.enmObjectType._TextBox, False, clsCommon.enmCalendarType._JpDateStr)
         Catch ex As Exception
             gErrMsg("frm502 - DateBuilder_Click", ex.StackTrace, enmErrMsg.errResumeNext, "")
         End Try
