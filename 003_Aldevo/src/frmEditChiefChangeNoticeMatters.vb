@@ -418,7 +418,7 @@ Public Class frmEditChiefChangeNoticeMatters
             End If
 
             If NorS = 1 Or NorS = 2 Then
-                If CorporateTypePos = 1 Then
+                If CorporateTypePos = clsCommon.enmCorporateTypePos._Before Then
                     TrnJapan = TrnShort & "　" & TRN
 
                 Else
@@ -426,7 +426,7 @@ Public Class frmEditChiefChangeNoticeMatters
 
                 End If
             Else
-                If CorporateTypePos = 1 Then
+                If CorporateTypePos = clsCommon.enmCorporateTypePos._Before Then
                     TrnJapan = TrnShort & TRN
 
                 Else
