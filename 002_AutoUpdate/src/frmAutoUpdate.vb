@@ -36,7 +36,7 @@ Public Class frmAutoUpdate
 
     Private Sub AutoUpdater_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
-        lblVersionInfo.Text = "自動更新アプリケーション Version " & CType(4, Decimal).ToString("0.000")
+        lblVersionInfo.Text = "自動更新アプリケーション Version " & Defaults.AutoUpdateVer.ToString("0.000")
 
         AppName = CType(Microsoft.Win32.Registry.GetValue(Defaults.gRegKeyBase, "AppName", "建設業.NET"), String)
         AppID = CType(Microsoft.Win32.Registry.GetValue(Defaults.gRegKeyBase, "AppID", "Apply10"), String)
