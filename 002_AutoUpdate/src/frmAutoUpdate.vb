@@ -34,7 +34,7 @@ Public Class frmAutoUpdate
 
     End Sub
 
-    Private Sub AutoUpdater_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub AutoUpdater_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         lblVersionInfo.Text = "自動更新アプリケーション Version " & Defaults.AutoUpdateVer.ToString("0.000")
 
@@ -51,7 +51,7 @@ Public Class frmAutoUpdate
 
     End Sub
 
-    Private Sub frmLogin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub AutoUpdater_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.Enter Then
             '
