@@ -413,18 +413,18 @@ Public Class frmDBBackup
                 dbbkupRestore.Devices.Add(dvcDataFile)
 
                 'リストア可否確認
-                Dim FirstName As String = ""
+                Dim strErrMsg As String = ""
                 Dim RestoreOk As Boolean
-                ' The backup is checked before the database is replaced. On failure, FirstName
+                ' The backup is checked before the database is replaced. On failure, strErrMsg
                 ' receives the message that is shown to the user.
-                RestoreOk = dbbkupRestore.SqlVerify(mSvr, FirstName)
+                RestoreOk = dbbkupRestore.SqlVerify(mSvr, strErrMsg)
                 Dim msgKind As enmMsgbox
                 Dim msgContents As String
                 Dim msgTitel As String
                 If RestoreOk = False Then
                     msgKind = enmMsgbox.msgStop
                     msgTitel = ""
-                    Call gMsgbox(msgKind, FirstName, msgTitel)
+                    Call gMsgbox(msgKind, strErrMsg, msgTitel)
                     Exit Sub
                 End If
 
