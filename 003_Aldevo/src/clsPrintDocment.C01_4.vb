@@ -37,7 +37,6 @@ Partial Public Class clsPrintDocment
         Dim flg1, flg2, flg3 As Boolean
         Dim blnReportOpen As Boolean = False
 
-        ''#7
         Dim icnt As Integer = 0
         Dim jcnt As Integer = 0
         Dim kcnt As Integer = 0
@@ -87,7 +86,6 @@ Partial Public Class clsPrintDocment
                 'データ取得
                 dvData = db.GetDocData(lngID)
 
-                ''#7
                 dvdata1 = db.GetDocData(lngID)
                 dvdata2 = db.GetDocData(lngID)
                 dvdata4 = db.GetDocData(lngID)

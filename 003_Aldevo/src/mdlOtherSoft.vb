@@ -58,7 +58,7 @@ Friend Module mdlOtherSoft
             'Zaimu3'zaimu3.mdb
 
             '---------------------------------------------------------------------------------------------
-            '--> Mod 2019/10/08 #／電子申告...住所入力の誤り(d-2004)
+            '--> Mod 2019/10/08 電子申告...住所入力の誤り
             mdb.Connect("", -1, gConfigOption.strPathZaimuData & "zaimu3.mdb")
             Try
             '<-- Mod 2019/10/08
