@@ -90,7 +90,7 @@ Partial Public Class clsPrintDocment
 
                 ' Agent fields are filled only when the proxy flag is set, and they come from the
                 ' first user row.
-                If CLng(mlngProxyApply) Then
+                If mlngProxyApply Then
 
                     Me.XlsReport1.Cell("**代理人_郵便番号").Value = ogicls.Item(0).Item("ZipCD")
                     Me.XlsReport1.Cell("**代理人_所在地1").Value = ogicls.Item(0).Item("Address1")
@@ -178,7 +178,7 @@ Partial Public Class clsPrintDocment
 
                 dvoffice = objclsApplication.GetOfficeData(dvCheng.Item(0).Item("Yobi2"))
                 If dvoffice.Count > 0 Then
-                    Me.XlsReport1.Cell("**事務所の名称").Value = CStr(Nz(dvoffice.Item(0).Item("OfficeNM"), ""))
+                    Me.XlsReport1.Cell("**事務所の名称").Value = Nz(dvoffice.Item(0).Item("OfficeNM"), "")
                 End If
 
                 If flg1 = False Then
@@ -194,11 +194,11 @@ Partial Public Class clsPrintDocment
                             End If
 
                             dvStaff = objclsApplication.GetStaffData(CInt(Nz(dvNewStaff.Item(docindex1).Item("Yobi1"), "")))
-                            Me.XlsReport1.Cell("**新_氏名", 0, j * 4).Value = CStr(Nz(dvStaff.Item(0).Item("NM"), ""))
-                            Me.XlsReport1.Cell("**新_証明書番号", 0, j * 4).Value = CStr(Nz(dvStaff.Item(0).Item("EmployeeNumber2"), ""))
-                            Me.XlsReport1.Cell("**新_性別", 0, j * 4).Value = CStr(Nz(dvStaff.Item(0).Item("Sex"), ""))
-                            Me.XlsReport1.Cell("**新_職務内容", 0, j * 4).Value = CStr(Nz(dvStaff.Item(0).Item("JobType"), ""))
-                            Me.XlsReport1.Cell("**新_生年月日", 0, j * 4).Value = CStr(Nz(dvStaff.Item(0).Item("Birthday"), ""))
+                            Me.XlsReport1.Cell("**新_氏名", 0, j * 4).Value = Nz(dvStaff.Item(0).Item("NM"), "")
+                            Me.XlsReport1.Cell("**新_証明書番号", 0, j * 4).Value = Nz(dvStaff.Item(0).Item("EmployeeNumber2"), "")
+                            Me.XlsReport1.Cell("**新_性別", 0, j * 4).Value = Nz(dvStaff.Item(0).Item("Sex"), "")
+                            Me.XlsReport1.Cell("**新_職務内容", 0, j * 4).Value = Nz(dvStaff.Item(0).Item("JobType"), "")
+                            Me.XlsReport1.Cell("**新_生年月日", 0, j * 4).Value = Nz(dvStaff.Item(0).Item("Birthday"), "")
 
                             If IsDBNull(dvStaff.Item(0).Item("Birthday")) = False Then
                                 Dim dateToDate As Date = CDate(mclsCP.gvarNullToEmpty(dvStaff.Item(0).Item("Birthday")))
@@ -264,7 +264,7 @@ Partial Public Class clsPrintDocment
                             If Office_cheng <> 0 Then
                                 dvoffice = objclsApplication.GetOfficeData(Office_cheng)
                                 If dvoffice.Count > 0 Then
-                                    Me.XlsReport1.Cell("**異動_名称", 0, j * 4).Value = CStr(Nz(dvoffice.Item(0).Item("OfficeNM"), ""))
+                                    Me.XlsReport1.Cell("**異動_名称", 0, j * 4).Value = Nz(dvoffice.Item(0).Item("OfficeNM"), "")
                                 End If
 
                                 dvBelongNum1 = objclsApplication.GetOfficeBelongNumData(Office_cheng)
@@ -280,7 +280,7 @@ Partial Public Class clsPrintDocment
                                     Dim dvStcode2 As DataView
                                     dvStcode2 = objclsApplication.GetStaffData(CInt(Nz(dvNewStaff.Item(k).Item("Yobi1"), "")))
                                     If Nz(dvNewStaff.Item(k).Item("Yobi4"), "") = False.ToString Then
-                                        If Not IsDBNull(dvNewStaff.Item(k).Item("Yobi3")) AndAlso dvNewStaff.Item(k).Item("Yobi3") = CStr(Nz(dvStaff.Item(0).Item("OfficeCD"), "")) Then
+                                        If Not IsDBNull(dvNewStaff.Item(k).Item("Yobi3")) AndAlso dvNewStaff.Item(k).Item("Yobi3") = Nz(dvStaff.Item(0).Item("OfficeCD"), "") Then
                                             BelongNum1 = BelongNum1 - 1
                                             If dvStcode2.Item(0).Item("FullTimeTradingChiefFlag") Then
                                                 BelongTradingNum1 = BelongTradingNum1 - 1
@@ -326,7 +326,7 @@ Partial Public Class clsPrintDocment
                                 End If
 
                                 dvStaff = objclsApplication.GetStaffData(CInt(Nz(dvParcial.Item(docindex2).Item("Yobi1"), "")))
-                                Me.XlsReport1.Cell("**旧_氏名", j * 57, k).Value = CStr(Nz(dvStaff.Item(0).Item("NM"), ""))
+                                Me.XlsReport1.Cell("**旧_氏名", j * 57, k).Value = Nz(dvStaff.Item(0).Item("NM"), "")
 
                                 If IsDBNull(dvParcial.Item(docindex2).Item("EntryDate")) = False Then
                                     Dim dateToDate As Date = CDate(mclsCP.gvarNullToEmpty(dvParcial.Item(docindex2).Item("EntryDate")))
@@ -377,8 +377,8 @@ Partial Public Class clsPrintDocment
                             End If
 
                             dvStaff = objclsApplication.GetStaffData(CInt(Nz(dvOldStaff.Item(docindex3).Item("Yobi1"), "")))
-                            Me.XlsReport1.Cell("**変更_後氏名", 0, j).Value = CStr(Nz(dvOldStaff.Item(docindex3).Item("AftMod"), ""))
-                            Me.XlsReport1.Cell("**変更_前氏名", 0, j).Value = CStr(Nz(dvOldStaff.Item(docindex3).Item("BefMod"), ""))
+                            Me.XlsReport1.Cell("**変更_後氏名", 0, j).Value = Nz(dvOldStaff.Item(docindex3).Item("AftMod"), "")
+                            Me.XlsReport1.Cell("**変更_前氏名", 0, j).Value = Nz(dvOldStaff.Item(docindex3).Item("BefMod"), "")
 
                             If IsDBNull(dvOldStaff.Item(docindex3).Item("EntryDate")) = False Then
                                 Dim dateToDate As Date = CDate(mclsCP.gvarNullToEmpty(dvOldStaff.Item(docindex3).Item("EntryDate")))

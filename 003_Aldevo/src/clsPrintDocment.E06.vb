@@ -290,7 +290,7 @@ Partial Public Class clsPrintDocment
                     Dim lngSecurities As Long = Nz(dvSecurityInfo(0)("Securities"), 0)
                     ' A null Securities value prints "0". Other values get thousands separators,
                     ' for example 1234567 becomes "1,234,567".
-                    XlsReport1.Cell("**有価証券").Value = CStr(lngSecurities.ToString("#,0"))
+                    XlsReport1.Cell("**有価証券").Value = lngSecurities.ToString("#,0")
 
                     Dim intMoneyDigit3 As Long
                     intMoneyDigit3 = Nz(dvSecurityInfo(0)("AppropriatedAmount"), "").Count

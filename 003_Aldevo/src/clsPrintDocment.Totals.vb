@@ -101,9 +101,9 @@ Partial Public Class clsPrintDocment
                     ' The sum is taken over all four slots, whether or not a work type is set
                     ' in that slot. Any fraction is rounded to a whole number when it is
                     ' stored in Int64.
-                    Tulong(i) = CDec(DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year1")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year2")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year3")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year4")))
+                    Tulong(i) = DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year1")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year2")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year3")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2 + 1) & "Year4"))
                 Else
-                    Tulong(i) = CDec(DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke1")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke2")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke3")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke4")))
+                    Tulong(i) = DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke1")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke2")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke3")) + DBNullToDec(DataSub(Rec)("TULast" & (i \ 2) & "YearMotouke4"))
                 End If
             Next
 
