@@ -23,9 +23,9 @@ Partial Public Class clsPrintDocment
             Dim strDaihyouExecutive As String = mdlPublicDefinition.gPrtOption.strDaihyouExecutive
             OleDBCon.ConnectionString = mdlPublicDefinition.gstrCon
 
-            Dim link As New DataSet
-            Dim linw As New DataTable
-            Dim linv As DataView
+            Dim dsSubstitute As New DataSet
+            Dim dtSubstitute As New DataTable
+            Dim dvSubstitute As DataView
 
             Dim BigShape As String = String.Empty
             Dim SmallShape As String = String.Empty
@@ -42,22 +42,22 @@ Partial Public Class clsPrintDocment
             ' as an empty string.
             Da.SelectCommand = New System.Data.OleDb.OleDbCommand(Sql, OleDBCon)
             Da.SelectCommand.Parameters.AddWithValue("@FromFileNM", If(strFormFileNM, String.Empty))
-            link.Clear()
+            dsSubstitute.Clear()
             ' Fill opens the closed connection and closes it again afterwards, so the connection
             ' is never opened explicitly here.
-            Da.Fill(link)
-            linw = link.Tables(0)
-            linv = linw.DefaultView
+            Da.Fill(dsSubstitute)
+            dtSubstitute = dsSubstitute.Tables(0)
+            dvSubstitute = dtSubstitute.DefaultView
             ' Only the first matching row is used. With no row for this form and page, no boxes
             ' are drawn.
-            If linv.Count > 0 Then
-                BigShape = Nz(linv.Item(0)("BigShape"))
-                SmallShape = Nz(linv.Item(0)("SmallShape"))
+            If dvSubstitute.Count > 0 Then
+                BigShape = Nz(dvSubstitute.Item(0)("BigShape"))
+                SmallShape = Nz(dvSubstitute.Item(0)("SmallShape"))
                 ' A null size becomes 0, which gives a zero-sized rectangle.
-                decBigShapeHigh = CDec(Nz(linv.Item(0)("BigShapeHigh"), 0))
-                decBigShapeWidth = CDec(Nz(linv.Item(0)("BigShapeWidth"), 0))
-                decSmallShapeHigh = CDec(Nz(linv.Item(0)("SmallShapeHigh"), 0))
-                decSmallShapeWidth = CDec(Nz(linv.Item(0)("SmallShapeWidth"), 0))
+                decBigShapeHigh = CDec(Nz(dvSubstitute.Item(0)("BigShapeHigh"), 0))
+                decBigShapeWidth = CDec(Nz(dvSubstitute.Item(0)("BigShapeWidth"), 0))
+                decSmallShapeHigh = CDec(Nz(dvSubstitute.Item(0)("SmallShapeHigh"), 0))
+                decSmallShapeWidth = CDec(Nz(dvSubstitute.Item(0)("SmallShapeWidth"), 0))
                 ' AddShape sizes are read in the current scale mode, so the stored widths and
                 ' heights are taken as points. The mode goes back to centimeters afterwards for
                 ' the cell writes that follow.

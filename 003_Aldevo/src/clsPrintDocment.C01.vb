@@ -78,10 +78,10 @@ Partial Public Class clsPrintDocment
                 Call Print_HeaderC01(CInt(lngCompanyCD), 0)
                 Call PrintFormalityAgent(strFileName, 1, True)
 
-                Dim ogicls As DataView
+                Dim dvUser As DataView
 
                 'ユーザーデータ取得
-                ogicls = objclsApplication.GetUserData(gPrtOption.lngUserInfoID)
+                dvUser = objclsApplication.GetUserData(gPrtOption.lngUserInfoID)
 
                 ' Returning here still runs the Finally below, so objclsApplication is disposed.
                 If gPrintCancel = True Then
@@ -92,12 +92,12 @@ Partial Public Class clsPrintDocment
                 ' first user row.
                 If mlngProxyApply Then
 
-                    Me.XlsReport1.Cell("**代理人_郵便番号").Value = ogicls.Item(0).Item("ZipCD")
-                    Me.XlsReport1.Cell("**代理人_所在地1").Value = ogicls.Item(0).Item("Address1")
-                    Me.XlsReport1.Cell("**代理人_所在地2").Value = ogicls.Item(0).Item("Address2")
-                    Me.XlsReport1.Cell("**代理人_氏名").Value = ogicls.Item(0).Item("DaihyouNM")
-                    Me.XlsReport1.Cell("**代理人_TEL").Value = ogicls.Item(0).Item("TEL")
-                    Me.XlsReport1.Cell("**代理人_FAX").Value = ogicls.Item(0).Item("FAX")
+                    Me.XlsReport1.Cell("**代理人_郵便番号").Value = dvUser.Item(0).Item("ZipCD")
+                    Me.XlsReport1.Cell("**代理人_所在地1").Value = dvUser.Item(0).Item("Address1")
+                    Me.XlsReport1.Cell("**代理人_所在地2").Value = dvUser.Item(0).Item("Address2")
+                    Me.XlsReport1.Cell("**代理人_氏名").Value = dvUser.Item(0).Item("DaihyouNM")
+                    Me.XlsReport1.Cell("**代理人_TEL").Value = dvUser.Item(0).Item("TEL")
+                    Me.XlsReport1.Cell("**代理人_FAX").Value = dvUser.Item(0).Item("FAX")
 
                 End If
 

@@ -407,16 +407,16 @@ Partial Public Class clsPrintDocment
                 If Not IsDBNull(ProxyView(0).Item("ProxyTerm")) Then
                     ' A stored DateTime.MinValue counts as no term, so the term cells stay blank.
                     If Not ProxyView(0).Item("ProxyTerm") = DateTime.MinValue Then
-                        Dim Alroduce As DateTime = Nz(ProxyView(0).Item("ProxyTerm"), "")
+                        Dim dateProxyTerm As DateTime = Nz(ProxyView(0).Item("ProxyTerm"), "")
                         Dim tmp As String = String.Empty
                         ''和暦
                         Dim ci As New System.Globalization.CultureInfo("ja-JP", True)
                         ci.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
 
-                        XlsReport1.Cell("**委任期間_年号").Value = Alroduce.ToString("gg", ci)
-                        XlsReport1.Cell("**委任期間_年").Value = CInt(Alroduce.ToString("yy", ci))
-                        XlsReport1.Cell("**委任期間_月").Value = CInt(Alroduce.ToString("MM", ci))
-                        XlsReport1.Cell("**委任期間_日").Value = CInt(Alroduce.ToString("dd", ci))
+                        XlsReport1.Cell("**委任期間_年号").Value = dateProxyTerm.ToString("gg", ci)
+                        XlsReport1.Cell("**委任期間_年").Value = CInt(dateProxyTerm.ToString("yy", ci))
+                        XlsReport1.Cell("**委任期間_月").Value = CInt(dateProxyTerm.ToString("MM", ci))
+                        XlsReport1.Cell("**委任期間_日").Value = CInt(dateProxyTerm.ToString("dd", ci))
                     End If
                 End If
 

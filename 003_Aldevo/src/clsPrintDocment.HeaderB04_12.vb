@@ -42,22 +42,22 @@ Partial Public Class clsPrintDocment
                 If dtAddDate <> Date.MinValue Then
                     Dim dtWork As Date
                     Dim strBefore As String
-                    Dim podateTo As Globalization.CultureInfo
+                    Dim cultureJP As Globalization.CultureInfo
 
                     dtWork = mclsCP.gvarNullToEmpty(dtAddDate)
                     strBefore = String.Empty
 
-                    podateTo = New Globalization.CultureInfo("ja-JP", True)
-                    podateTo.DateTimeFormat.Calendar = New Globalization.JapaneseCalendar
+                    cultureJP = New Globalization.CultureInfo("ja-JP", True)
+                    cultureJP.DateTimeFormat.Calendar = New Globalization.JapaneseCalendar
 
                     ' gg gives the era name from the JapaneseCalendar set on the ja-JP culture
                     ' above.
-                    XlsReport1.Cell("**提出日_元号").Value = dtWork.ToString("gg", podateTo)
+                    XlsReport1.Cell("**提出日_元号").Value = dtWork.ToString("gg", cultureJP)
                     ' The year is counted within the Japanese era, not the Gregorian year. CInt
                     ' drops the leading zero, so "05" is written as 5.
-                    XlsReport1.Cell("**提出日_年").Value = CInt(dtWork.ToString("yy", podateTo))
-                    XlsReport1.Cell("**提出日_月").Value = CInt(dtWork.ToString("MM", podateTo))
-                    XlsReport1.Cell("**提出日_日").Value = CInt(dtWork.ToString("dd", podateTo))
+                    XlsReport1.Cell("**提出日_年").Value = CInt(dtWork.ToString("yy", cultureJP))
+                    XlsReport1.Cell("**提出日_月").Value = CInt(dtWork.ToString("MM", cultureJP))
+                    XlsReport1.Cell("**提出日_日").Value = CInt(dtWork.ToString("dd", cultureJP))
                 End If
             End If
 
