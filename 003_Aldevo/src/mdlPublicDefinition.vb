@@ -669,7 +669,7 @@ Module mdlPublicDefinition
                     strSQL = "SELECT * FROM T_StaffMst " & _
                              "WHERE BelongCompanyCD = " & gCompanyInfo.lngCompanyCD & " " & _
                              "And EngineerFlg <> 0 " & _
-                             "And KeisinCalcWorkType" & lngLoop3 & "=" & IIf(lngLoop = 29, TimeOutlen, lngLoop) & " " & _
+                             "And KeisinCalcWorkType" & lngLoop3 & "=" & IIf(lngLoop = 29, 30, lngLoop) & " " & _
                              "And Prt <> 0"
 
                     adoCmd.SelectCommand = New OleDbCommand(strSQL, objCon)
@@ -685,7 +685,7 @@ Module mdlPublicDefinition
                             If mclsCP.gvarNullToEmpty(adoDr("KeisinCalcQualistr" & lngLoop3)) = "064" Then
                                 '特別教習非該当
                                 If lngLoop = 99 Then
-                                    lngEngineer(4, TimeOutlen) += 1
+                                    lngEngineer(4, 30) += 1
                                 Else
                                     lngEngineer(4, lngLoop) += 1
                                 End If
