@@ -679,9 +679,9 @@ Partial Public Class clsPrintDocment
                                 strGengoMod = String.Empty
                                 Dim ci As New System.Globalization.CultureInfo("ja-JP", True)
                                 ci.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
-                                Dim pikadon As String
-                                pikadon = dateMod.ToString("gg", ci)
-                                Select Case pikadon
+                                Dim strGengou As String
+                                strGengou = dateMod.ToString("gg", ci)
+                                Select Case strGengou
                                     Case "明治"
                                         strGengoMod = "M"
                                     Case "大正"
