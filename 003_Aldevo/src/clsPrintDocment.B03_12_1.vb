@@ -318,38 +318,38 @@ Partial Public Class clsPrintDocment
                                 XlsReport1.Cell("**事務所_後_電話番号" & j).Value = strFTel(j - 1)
                             Next
 
-                            Dim ntoppyou As String             '従事者数
+                            Dim strWorkerCount As String             '従事者数
 
                             ' The staff count comes from a separate query keyed by Yobi1. Only the
                             ' first column of its first row is used, and an empty result throws.
                             DtDataOfficeNum = selectQuery.GetOfficeBelongNumData(DtData(i).Item("Yobi1"))
-                            ntoppyou = Nz(DtDataOfficeNum(0)(0), "")
+                            strWorkerCount = Nz(DtDataOfficeNum(0)(0), "")
                             ' Digits are right-aligned into four cells with blanks to the left.
                             ' For example, "25" gives "", "", "2", "5". An empty value or one of
                             ' more than 4 digits writes nothing.
-                            Dim intCount As Integer = ntoppyou.ToString.Length
+                            Dim intCount As Integer = strWorkerCount.ToString.Length
                             If intCount > 0 Then
                                 Select Case intCount
                                     Case 1
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数2").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数3").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount
                                     Case 2
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数2").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(1)
                                     Case 3
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(1)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(2)
+                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(2)
                                     Case 4
-                                        XlsReport1.Cell("**事務所_後_従事者数1").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = ntoppyou(1)
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(2)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(3)
+                                        XlsReport1.Cell("**事務所_後_従事者数1").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = strWorkerCount(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(2)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(3)
                                 End Select
                             End If
 
@@ -635,34 +635,34 @@ Partial Public Class clsPrintDocment
                             For j As Integer = 1 To intFTel
                                 XlsReport1.Cell("**事務所_後_電話番号" & j).Value = strFTel(j - 1)
                             Next
-                            Dim ntoppyou As String             '従事者数
+                            Dim strWorkerCount As String             '従事者数
 
                             ' Same staff-count query and right-aligned fill as for a new office.
                             DtDataOfficeNum = selectQuery.GetOfficeBelongNumData(DtData(i).Item("Yobi1"))
-                            ntoppyou = Nz(DtDataOfficeNum(0)(0), "")
-                            Dim intCount As Integer = ntoppyou.ToString.Length
+                            strWorkerCount = Nz(DtDataOfficeNum(0)(0), "")
+                            Dim intCount As Integer = strWorkerCount.ToString.Length
                             If intCount > 0 Then
                                 Select Case intCount
                                     Case 1
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数2").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数3").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount
                                     Case 2
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数2").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(1)
                                     Case 3
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(1)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(2)
+                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(2)
                                     Case 4
-                                        XlsReport1.Cell("**事務所_後_従事者数1").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = ntoppyou(1)
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(2)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(3)
+                                        XlsReport1.Cell("**事務所_後_従事者数1").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = strWorkerCount(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(2)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(3)
                                 End Select
                             End If
                             '変更前名称
@@ -893,34 +893,34 @@ Partial Public Class clsPrintDocment
                                 XlsReport1.Cell("**事務所_後_電話番号" & j).Value = strFTel(j - 1)
                             Next
 
-                            Dim ntoppyou As String             '従事者数
+                            Dim strWorkerCount As String             '従事者数
 
                             ' Same staff-count query and right-aligned fill as for a new office.
                             DtDataOfficeNum = selectQuery.GetOfficeBelongNumData(DtData(i).Item("Yobi1"))
-                            ntoppyou = Nz(DtDataOfficeNum(0)(0), "")
-                            Dim intCount As Integer = ntoppyou.ToString.Length
+                            strWorkerCount = Nz(DtDataOfficeNum(0)(0), "")
+                            Dim intCount As Integer = strWorkerCount.ToString.Length
                             If intCount > 0 Then
                                 Select Case intCount
                                     Case 1
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数2").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数3").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount
                                     Case 2
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
                                         XlsReport1.Cell("**事務所_後_従事者数2").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(1)
                                     Case 3
                                         XlsReport1.Cell("**事務所_後_従事者数1").Value = ""
-                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(1)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(2)
+                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(2)
                                     Case 4
-                                        XlsReport1.Cell("**事務所_後_従事者数1").Value = ntoppyou(0)
-                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = ntoppyou(1)
-                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = ntoppyou(2)
-                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = ntoppyou(3)
+                                        XlsReport1.Cell("**事務所_後_従事者数1").Value = strWorkerCount(0)
+                                        XlsReport1.Cell("**事務所_後_従事者数2").Value = strWorkerCount(1)
+                                        XlsReport1.Cell("**事務所_後_従事者数3").Value = strWorkerCount(2)
+                                        XlsReport1.Cell("**事務所_後_従事者数4").Value = strWorkerCount(3)
                                 End Select
                             End If
                             '変更前名称
