@@ -37,7 +37,6 @@ Module mdlPublicDefinition
     Public Const VersionUpFile2018 As String = "http://updates.example/201804apply10verup/Apply10Update.exe"
     Public Const VersionUpFile2019 As String = "http://updates.example/201903aldevoverup/AldevoUpdate.exe"
     Public Const AppVersion As String = "2019.05.28.2"
-    Public Const TimeOutlen As Integer = 30
     Public Const VERUP_FNAME As String = "aldevohint.ini"
     Public Const VERUP_INFO As String = "aldevoVer.ini"
     Public Const AutoUpdateExe As String = "AutoUpdate.exe"
