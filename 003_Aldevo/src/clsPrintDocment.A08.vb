@@ -70,7 +70,7 @@ Partial Public Class clsPrintDocment
         Dim intSaleLandBuildNumber As Integer
         Dim intSaleLandBuildPrice As Integer
         Dim intSaleGokeiNumber As Integer
-        Dim intSaleGokeiPrice As Integer
+        Dim intSaleGokeiPrice As Long
 
         Dim intPurchaseLandNumber As Integer
         Dim intPurchaseLandPrice As Integer
@@ -79,7 +79,7 @@ Partial Public Class clsPrintDocment
         Dim intPurchaseLandBuildNumber As Integer
         Dim intPurchaseLandBuildPrice As Integer
         Dim intPurchaseGokeiNumber As Integer
-        Dim intPurchaseGokeiPrice As Integer
+        Dim intPurchaseGokeiPrice As Long
 
         Dim intExchangeLandNumber As Integer
         Dim intExchangeLandPrice As Integer
@@ -88,7 +88,7 @@ Partial Public Class clsPrintDocment
         Dim intExchangeLandBuildNumber As Integer
         Dim intExchangeLandBuildPrice As Integer
         Dim intExchangeGokeiNumber As Integer
-        Dim intExchangeGokeiPrice As Integer
+        Dim intExchangeGokeiPrice As Long
 
         Try
             ' データ取得
@@ -251,15 +251,13 @@ Period2:
                         XlsReport1.Cell("**売却_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildPrice"), ""))
 
                         ' The total reads the three raw column values directly, not the Nz-wrapped
-                        ' values used for the cells above. The result goes into an Integer, so a
-                        ' sum above 2,147,483,647 overflows, is caught below, and the method
-                        ' returns False.
+                        ' values used for the cells above. The count total goes into an Integer.
                         intSaleGokeiNumber = CInt(objJoutai.Item(y)("SaleLandNumber") + objJoutai.Item(y)("SaleBuildNumber") + objJoutai.Item(y)("SaleLandBuildNumber"))
                         XlsReport1.Cell("**売却_合計_件数" & CStr(intCnt)).Value = intSaleGokeiNumber
 
-                        ' The price total is summed the same way. It shares the Integer limit,
-                        ' which prices reach long before counts do.
-                        intSaleGokeiPrice = CInt(objJoutai.Item(y)("SaleLandPrice") + objJoutai.Item(y)("SaleBuildPrice") + objJoutai.Item(y)("SaleLandBuildPrice"))
+                        ' The price total is summed the same way into a Long, as prices pass the
+                        ' Integer limit (2,147,483,647) long before counts do.
+                        intSaleGokeiPrice = CLng(objJoutai.Item(y)("SaleLandPrice") + objJoutai.Item(y)("SaleBuildPrice") + objJoutai.Item(y)("SaleLandBuildPrice"))
                         XlsReport1.Cell("**売却_合計_価格" & CStr(intCnt)).Value = intSaleGokeiPrice
 
                         '**購入の場合　　①**購入_宅地_件数  ②**購入_宅地_価格   ③**購入_建物_件数　④**購入_建物_価格
@@ -276,7 +274,7 @@ Period2:
                         intPurchaseGokeiNumber = CInt(objJoutai.Item(y)("PurchaseLandNumber") + objJoutai.Item(y)("PurchaseBuildNumber") + objJoutai.Item(y)("PurchaseLandBuildNumber"))
                         XlsReport1.Cell("**購入_合計_件数" & CStr(intCnt)).Value = intPurchaseGokeiNumber
 
-                        intPurchaseGokeiPrice = CInt(objJoutai.Item(y)("PurchaseLandPrice") + objJoutai.Item(y)("PurchaseBuildPrice") + objJoutai.Item(y)("PurchaseLandBuildPrice"))
+                        intPurchaseGokeiPrice = CLng(objJoutai.Item(y)("PurchaseLandPrice") + objJoutai.Item(y)("PurchaseBuildPrice") + objJoutai.Item(y)("PurchaseLandBuildPrice"))
                         XlsReport1.Cell("**購入_合計_価格" & CStr(intCnt)).Value = intPurchaseGokeiPrice
 
                         '**交換の場合　　①**交換_宅地_件数  ②**交換_宅地_価格   ③**交換_建物_件数　④**交換_建物_価格
@@ -293,7 +291,7 @@ Period2:
                         intExchangeGokeiNumber = CInt(objJoutai.Item(y)("ExchangeLandNumber") + objJoutai.Item(y)("ExchangeBuildNumber") + objJoutai.Item(y)("ExchangeLandBuildNumber"))
                         XlsReport1.Cell("**交換_合計_件数" & CStr(intCnt)).Value = intExchangeGokeiNumber
 
-                        intExchangeGokeiPrice = CInt(objJoutai.Item(y)("ExchangeLandPrice") + objJoutai.Item(y)("ExchangeBuildPrice") + objJoutai.Item(y)("ExchangeLandBuildPrice"))
+                        intExchangeGokeiPrice = CLng(objJoutai.Item(y)("ExchangeLandPrice") + objJoutai.Item(y)("ExchangeBuildPrice") + objJoutai.Item(y)("ExchangeLandBuildPrice"))
                         XlsReport1.Cell("**交換_合計_価格" & CStr(intCnt)).Value = intExchangeGokeiPrice
 
                         ' The slot advances only after all cells of the row are written. A row
@@ -385,7 +383,7 @@ Period4:
                         intSaleGokeiNumber = CInt(objJoutai.Item(y)("SaleLandNumber") + objJoutai.Item(y)("SaleBuildNumber") + objJoutai.Item(y)("SaleLandBuildNumber"))
                         XlsReport1.Cell("**売却_合計_件数" & CStr(intCnt)).Value = intSaleGokeiNumber
 
-                        intSaleGokeiPrice = CInt(objJoutai.Item(y)("SaleLandPrice") + objJoutai.Item(y)("SaleBuildPrice") + objJoutai.Item(y)("SaleLandBuildPrice"))
+                        intSaleGokeiPrice = CLng(objJoutai.Item(y)("SaleLandPrice") + objJoutai.Item(y)("SaleBuildPrice") + objJoutai.Item(y)("SaleLandBuildPrice"))
                         XlsReport1.Cell("**売却_合計_価格" & CStr(intCnt)).Value = intSaleGokeiPrice
 
                         '**購入の場合　　①**購入_宅地_件数  ②**購入_宅地_価格   ③**購入_建物_件数　④**購入_建物_価格
@@ -402,7 +400,7 @@ Period4:
                         intPurchaseGokeiNumber = CInt(objJoutai.Item(y)("PurchaseLandNumber") + objJoutai.Item(y)("PurchaseBuildNumber") + objJoutai.Item(y)("PurchaseLandBuildNumber"))
                         XlsReport1.Cell("**購入_合計_件数" & CStr(intCnt)).Value = intPurchaseGokeiNumber
 
-                        intPurchaseGokeiPrice = CInt(objJoutai.Item(y)("PurchaseLandPrice") + objJoutai.Item(y)("PurchaseBuildPrice") + objJoutai.Item(y)("PurchaseLandBuildPrice"))
+                        intPurchaseGokeiPrice = CLng(objJoutai.Item(y)("PurchaseLandPrice") + objJoutai.Item(y)("PurchaseBuildPrice") + objJoutai.Item(y)("PurchaseLandBuildPrice"))
                         XlsReport1.Cell("**購入_合計_価格" & CStr(intCnt)).Value = intPurchaseGokeiPrice
 
                         '**交換の場合　　①**交換_宅地_件数  ②**交換_宅地_価格   ③**交換_建物_件数　④**交換_建物_価格
@@ -419,7 +417,7 @@ Period4:
                         intExchangeGokeiNumber = CInt(objJoutai.Item(y)("ExchangeLandNumber") + objJoutai.Item(y)("ExchangeBuildNumber") + objJoutai.Item(y)("ExchangeLandBuildNumber"))
                         XlsReport1.Cell("**交換_合計_件数" & CStr(intCnt)).Value = intExchangeGokeiNumber
 
-                        intExchangeGokeiPrice = CInt(objJoutai.Item(y)("ExchangeLandPrice") + objJoutai.Item(y)("ExchangeBuildPrice") + objJoutai.Item(y)("ExchangeLandBuildPrice"))
+                        intExchangeGokeiPrice = CLng(objJoutai.Item(y)("ExchangeLandPrice") + objJoutai.Item(y)("ExchangeBuildPrice") + objJoutai.Item(y)("ExchangeLandBuildPrice"))
                         XlsReport1.Cell("**交換_合計_価格" & CStr(intCnt)).Value = intExchangeGokeiPrice
 
                         intCnt = intCnt + 1
