@@ -241,57 +241,57 @@ Period2:
                         'MAX5行に達するまでの行数分回し以下の処理を行う
                         '**売却の場合   ①**売却_宅地_件数  ②**売却_宅地_価格   ③**売却_建物_件数　④**売却_建物_価格
                         '               ⑤**売却_宅建_件数  ⑥**売却_宅建_価格   ⑦**売却_合計_件数　⑧**売却_合計_価格
-                        XlsReport1.Cell("**売却_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandNumber"), ""))
-                        XlsReport1.Cell("**売却_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandPrice"), ""))
+                        XlsReport1.Cell("**売却_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandNumber"), 0))
+                        XlsReport1.Cell("**売却_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandPrice"), 0))
 
-                        XlsReport1.Cell("**売却_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildNumber"), ""))
-                        XlsReport1.Cell("**売却_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildPrice"), ""))
+                        XlsReport1.Cell("**売却_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildNumber"), 0))
+                        XlsReport1.Cell("**売却_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildPrice"), 0))
 
-                        XlsReport1.Cell("**売却_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildNumber"), ""))
-                        XlsReport1.Cell("**売却_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildPrice"), ""))
+                        XlsReport1.Cell("**売却_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildNumber"), 0))
+                        XlsReport1.Cell("**売却_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildPrice"), 0))
 
-                        ' The total reads the three raw column values directly, not the Nz-wrapped
-                        ' values used for the cells above. The count total goes into an Integer.
-                        intSaleGokeiNumber = CInt(objJoutai.Item(y)("SaleLandNumber") + objJoutai.Item(y)("SaleBuildNumber") + objJoutai.Item(y)("SaleLandBuildNumber"))
+                        ' The total takes a null column as 0, as the cells above do. The count
+                        ' total goes into an Integer.
+                        intSaleGokeiNumber = CInt(DBNullToInt(objJoutai.Item(y)("SaleLandNumber")) + DBNullToInt(objJoutai.Item(y)("SaleBuildNumber")) + DBNullToInt(objJoutai.Item(y)("SaleLandBuildNumber")))
                         XlsReport1.Cell("**売却_合計_件数" & CStr(intCnt)).Value = intSaleGokeiNumber
 
                         ' The price total is summed the same way into a Long, as prices pass the
                         ' Integer limit (2,147,483,647) long before counts do.
-                        intSaleGokeiPrice = CLng(objJoutai.Item(y)("SaleLandPrice") + objJoutai.Item(y)("SaleBuildPrice") + objJoutai.Item(y)("SaleLandBuildPrice"))
+                        intSaleGokeiPrice = CLng(DBNullToDec(objJoutai.Item(y)("SaleLandPrice")) + DBNullToDec(objJoutai.Item(y)("SaleBuildPrice")) + DBNullToDec(objJoutai.Item(y)("SaleLandBuildPrice")))
                         XlsReport1.Cell("**売却_合計_価格" & CStr(intCnt)).Value = intSaleGokeiPrice
 
                         '**購入の場合　　①**購入_宅地_件数  ②**購入_宅地_価格   ③**購入_建物_件数　④**購入_建物_価格
                         '               　　　⑤**購入_宅建_件数  ⑥**購入_宅建_価格   ⑦**購入_合計_件数　⑧**購入_合計_価格
-                        XlsReport1.Cell("**購入_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandNumber"), ""))
-                        XlsReport1.Cell("**購入_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandPrice"), ""))
+                        XlsReport1.Cell("**購入_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandNumber"), 0))
+                        XlsReport1.Cell("**購入_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandPrice"), 0))
 
-                        XlsReport1.Cell("**購入_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildNumber"), ""))
-                        XlsReport1.Cell("**購入_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildPrice"), ""))
+                        XlsReport1.Cell("**購入_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildNumber"), 0))
+                        XlsReport1.Cell("**購入_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildPrice"), 0))
 
-                        XlsReport1.Cell("**購入_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildNumber"), ""))
-                        XlsReport1.Cell("**購入_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildPrice"), ""))
+                        XlsReport1.Cell("**購入_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildNumber"), 0))
+                        XlsReport1.Cell("**購入_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildPrice"), 0))
 
-                        intPurchaseGokeiNumber = CInt(objJoutai.Item(y)("PurchaseLandNumber") + objJoutai.Item(y)("PurchaseBuildNumber") + objJoutai.Item(y)("PurchaseLandBuildNumber"))
+                        intPurchaseGokeiNumber = CInt(DBNullToInt(objJoutai.Item(y)("PurchaseLandNumber")) + DBNullToInt(objJoutai.Item(y)("PurchaseBuildNumber")) + DBNullToInt(objJoutai.Item(y)("PurchaseLandBuildNumber")))
                         XlsReport1.Cell("**購入_合計_件数" & CStr(intCnt)).Value = intPurchaseGokeiNumber
 
-                        intPurchaseGokeiPrice = CLng(objJoutai.Item(y)("PurchaseLandPrice") + objJoutai.Item(y)("PurchaseBuildPrice") + objJoutai.Item(y)("PurchaseLandBuildPrice"))
+                        intPurchaseGokeiPrice = CLng(DBNullToDec(objJoutai.Item(y)("PurchaseLandPrice")) + DBNullToDec(objJoutai.Item(y)("PurchaseBuildPrice")) + DBNullToDec(objJoutai.Item(y)("PurchaseLandBuildPrice")))
                         XlsReport1.Cell("**購入_合計_価格" & CStr(intCnt)).Value = intPurchaseGokeiPrice
 
                         '**交換の場合　　①**交換_宅地_件数  ②**交換_宅地_価格   ③**交換_建物_件数　④**交換_建物_価格
                         '               　　　⑤**交換_宅建_件数  ⑥**交換_宅建_価格   ⑦**交換_合計_件数　⑧**交換_合計_価格
-                        XlsReport1.Cell("**交換_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandNumber"), ""))
-                        XlsReport1.Cell("**交換_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandPrice"), ""))
+                        XlsReport1.Cell("**交換_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandNumber"), 0))
+                        XlsReport1.Cell("**交換_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandPrice"), 0))
 
-                        XlsReport1.Cell("**交換_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildNumber"), ""))
-                        XlsReport1.Cell("**交換_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildPrice"), ""))
+                        XlsReport1.Cell("**交換_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildNumber"), 0))
+                        XlsReport1.Cell("**交換_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildPrice"), 0))
 
-                        XlsReport1.Cell("**交換_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildNumber"), ""))
-                        XlsReport1.Cell("**交換_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildPrice"), ""))
+                        XlsReport1.Cell("**交換_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildNumber"), 0))
+                        XlsReport1.Cell("**交換_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildPrice"), 0))
 
-                        intExchangeGokeiNumber = CInt(objJoutai.Item(y)("ExchangeLandNumber") + objJoutai.Item(y)("ExchangeBuildNumber") + objJoutai.Item(y)("ExchangeLandBuildNumber"))
+                        intExchangeGokeiNumber = CInt(DBNullToInt(objJoutai.Item(y)("ExchangeLandNumber")) + DBNullToInt(objJoutai.Item(y)("ExchangeBuildNumber")) + DBNullToInt(objJoutai.Item(y)("ExchangeLandBuildNumber")))
                         XlsReport1.Cell("**交換_合計_件数" & CStr(intCnt)).Value = intExchangeGokeiNumber
 
-                        intExchangeGokeiPrice = CLng(objJoutai.Item(y)("ExchangeLandPrice") + objJoutai.Item(y)("ExchangeBuildPrice") + objJoutai.Item(y)("ExchangeLandBuildPrice"))
+                        intExchangeGokeiPrice = CLng(DBNullToDec(objJoutai.Item(y)("ExchangeLandPrice")) + DBNullToDec(objJoutai.Item(y)("ExchangeBuildPrice")) + DBNullToDec(objJoutai.Item(y)("ExchangeLandBuildPrice")))
                         XlsReport1.Cell("**交換_合計_価格" & CStr(intCnt)).Value = intExchangeGokeiPrice
 
                         ' The slot advances only after all cells of the row are written. A row
@@ -371,53 +371,53 @@ Period4:
                         XlsReport1.Cell("**実績_期間終わり" & CStr(intCnt)).Value = strPeriodNengo2 & Nz(objJoutai.Item(y)("PeriodYear2"), "") & "年" & Nz(objJoutai.Item(y)("PeriodMonth2"), "") & "月" & Nz(objJoutai.Item(y)("PeriodDay2"), "") & "日"
 
 
-                        XlsReport1.Cell("**売却_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandNumber"), ""))
-                        XlsReport1.Cell("**売却_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandPrice"), ""))
+                        XlsReport1.Cell("**売却_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandNumber"), 0))
+                        XlsReport1.Cell("**売却_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandPrice"), 0))
 
-                        XlsReport1.Cell("**売却_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildNumber"), ""))
-                        XlsReport1.Cell("**売却_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildPrice"), ""))
+                        XlsReport1.Cell("**売却_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildNumber"), 0))
+                        XlsReport1.Cell("**売却_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleBuildPrice"), 0))
 
-                        XlsReport1.Cell("**売却_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildNumber"), ""))
-                        XlsReport1.Cell("**売却_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildPrice"), ""))
+                        XlsReport1.Cell("**売却_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildNumber"), 0))
+                        XlsReport1.Cell("**売却_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("SaleLandBuildPrice"), 0))
 
-                        intSaleGokeiNumber = CInt(objJoutai.Item(y)("SaleLandNumber") + objJoutai.Item(y)("SaleBuildNumber") + objJoutai.Item(y)("SaleLandBuildNumber"))
+                        intSaleGokeiNumber = CInt(DBNullToInt(objJoutai.Item(y)("SaleLandNumber")) + DBNullToInt(objJoutai.Item(y)("SaleBuildNumber")) + DBNullToInt(objJoutai.Item(y)("SaleLandBuildNumber")))
                         XlsReport1.Cell("**売却_合計_件数" & CStr(intCnt)).Value = intSaleGokeiNumber
 
-                        intSaleGokeiPrice = CLng(objJoutai.Item(y)("SaleLandPrice") + objJoutai.Item(y)("SaleBuildPrice") + objJoutai.Item(y)("SaleLandBuildPrice"))
+                        intSaleGokeiPrice = CLng(DBNullToDec(objJoutai.Item(y)("SaleLandPrice")) + DBNullToDec(objJoutai.Item(y)("SaleBuildPrice")) + DBNullToDec(objJoutai.Item(y)("SaleLandBuildPrice")))
                         XlsReport1.Cell("**売却_合計_価格" & CStr(intCnt)).Value = intSaleGokeiPrice
 
                         '**購入の場合　　①**購入_宅地_件数  ②**購入_宅地_価格   ③**購入_建物_件数　④**購入_建物_価格
                         '               　　　⑤**購入_宅建_件数  ⑥**購入_宅建_価格   ⑦**購入_合計_件数　⑧**購入_合計_価格
-                        XlsReport1.Cell("**購入_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandNumber"), ""))
-                        XlsReport1.Cell("**購入_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandPrice"), ""))
+                        XlsReport1.Cell("**購入_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandNumber"), 0))
+                        XlsReport1.Cell("**購入_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandPrice"), 0))
 
-                        XlsReport1.Cell("**購入_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildNumber"), ""))
-                        XlsReport1.Cell("**購入_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildPrice"), ""))
+                        XlsReport1.Cell("**購入_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildNumber"), 0))
+                        XlsReport1.Cell("**購入_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseBuildPrice"), 0))
 
-                        XlsReport1.Cell("**購入_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildNumber"), ""))
-                        XlsReport1.Cell("**購入_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildPrice"), ""))
+                        XlsReport1.Cell("**購入_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildNumber"), 0))
+                        XlsReport1.Cell("**購入_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("PurchaseLandBuildPrice"), 0))
 
-                        intPurchaseGokeiNumber = CInt(objJoutai.Item(y)("PurchaseLandNumber") + objJoutai.Item(y)("PurchaseBuildNumber") + objJoutai.Item(y)("PurchaseLandBuildNumber"))
+                        intPurchaseGokeiNumber = CInt(DBNullToInt(objJoutai.Item(y)("PurchaseLandNumber")) + DBNullToInt(objJoutai.Item(y)("PurchaseBuildNumber")) + DBNullToInt(objJoutai.Item(y)("PurchaseLandBuildNumber")))
                         XlsReport1.Cell("**購入_合計_件数" & CStr(intCnt)).Value = intPurchaseGokeiNumber
 
-                        intPurchaseGokeiPrice = CLng(objJoutai.Item(y)("PurchaseLandPrice") + objJoutai.Item(y)("PurchaseBuildPrice") + objJoutai.Item(y)("PurchaseLandBuildPrice"))
+                        intPurchaseGokeiPrice = CLng(DBNullToDec(objJoutai.Item(y)("PurchaseLandPrice")) + DBNullToDec(objJoutai.Item(y)("PurchaseBuildPrice")) + DBNullToDec(objJoutai.Item(y)("PurchaseLandBuildPrice")))
                         XlsReport1.Cell("**購入_合計_価格" & CStr(intCnt)).Value = intPurchaseGokeiPrice
 
                         '**交換の場合　　①**交換_宅地_件数  ②**交換_宅地_価格   ③**交換_建物_件数　④**交換_建物_価格
                         '               　　　⑤**交換_宅建_件数  ⑥**交換_宅建_価格   ⑦**交換_合計_件数　⑧**交換_合計_価格
-                        XlsReport1.Cell("**交換_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandNumber"), ""))
-                        XlsReport1.Cell("**交換_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandPrice"), ""))
+                        XlsReport1.Cell("**交換_宅地_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandNumber"), 0))
+                        XlsReport1.Cell("**交換_宅地_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandPrice"), 0))
 
-                        XlsReport1.Cell("**交換_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildNumber"), ""))
-                        XlsReport1.Cell("**交換_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildPrice"), ""))
+                        XlsReport1.Cell("**交換_建物_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildNumber"), 0))
+                        XlsReport1.Cell("**交換_建物_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeBuildPrice"), 0))
 
-                        XlsReport1.Cell("**交換_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildNumber"), ""))
-                        XlsReport1.Cell("**交換_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildPrice"), ""))
+                        XlsReport1.Cell("**交換_宅建_件数" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildNumber"), 0))
+                        XlsReport1.Cell("**交換_宅建_価格" & CStr(intCnt)).Value = Int(Nz(objJoutai.Item(y)("ExchangeLandBuildPrice"), 0))
 
-                        intExchangeGokeiNumber = CInt(objJoutai.Item(y)("ExchangeLandNumber") + objJoutai.Item(y)("ExchangeBuildNumber") + objJoutai.Item(y)("ExchangeLandBuildNumber"))
+                        intExchangeGokeiNumber = CInt(DBNullToInt(objJoutai.Item(y)("ExchangeLandNumber")) + DBNullToInt(objJoutai.Item(y)("ExchangeBuildNumber")) + DBNullToInt(objJoutai.Item(y)("ExchangeLandBuildNumber")))
                         XlsReport1.Cell("**交換_合計_件数" & CStr(intCnt)).Value = intExchangeGokeiNumber
 
-                        intExchangeGokeiPrice = CLng(objJoutai.Item(y)("ExchangeLandPrice") + objJoutai.Item(y)("ExchangeBuildPrice") + objJoutai.Item(y)("ExchangeLandBuildPrice"))
+                        intExchangeGokeiPrice = CLng(DBNullToDec(objJoutai.Item(y)("ExchangeLandPrice")) + DBNullToDec(objJoutai.Item(y)("ExchangeBuildPrice")) + DBNullToDec(objJoutai.Item(y)("ExchangeLandBuildPrice")))
                         XlsReport1.Cell("**交換_合計_価格" & CStr(intCnt)).Value = intExchangeGokeiPrice
 
                         intCnt = intCnt + 1
