@@ -339,4 +339,28 @@ Public Class PrintJobTests
         Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
         Assert.Equal({"3,000,000,000円", "3,000,000,000円"}, {Field(doc, "資産_土地"), Field(doc, "資産_計")})
     End Sub
+
+    ' The record of transactions (取引の実績, A08) of a period whose land and building sales come to 3.5 billion yen.
+    <Fact>
+    Public Sub TransactionRecordPrintsSalesOfBillionsOfYen()
+        NewCompany()
+        Insert("TB_Trade_Info", "ID", 1, "BelongCompanyCD", 1, "PeriodYear1", "5", "PeriodMonth1", "4", "PeriodDay1", "1", "PeriodYear2", "6", "PeriodMonth2", "3", "PeriodDay2", "31",
+               "SaleLandNumber", 2, "SaleLandPrice", 2000000000L, "SaleBuildNumber", 1, "SaleBuildPrice", 1500000000L, "SaleLandBuildNumber", 0, "SaleLandBuildPrice", 0,
+               "PurchaseLandNumber", 0, "PurchaseLandPrice", 0, "PurchaseBuildNumber", 0, "PurchaseBuildPrice", 0, "PurchaseLandBuildNumber", 0, "PurchaseLandBuildPrice", 0,
+               "ExchangeLandNumber", 0, "ExchangeLandPrice", 0, "ExchangeBuildNumber", 0, "ExchangeBuildPrice", 0, "ExchangeLandBuildNumber", 0, "ExchangeLandBuildPrice", 0)
+        Dim doc = LicenceApplication(True, "A08")
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"3", "3500000000"}, {Field(doc, "売却_合計_件数1"), Field(doc, "売却_合計_価格1")})
+    End Sub
+
+    ' The record of transactions (取引の実績, A08) of a period in which only land was sold: the other counts and prices were left empty (null).
+    <Fact>
+    Public Sub TransactionRecordPrintsAPeriodWithEmptyCountsAndPrices()
+        NewCompany()
+        Insert("TB_Trade_Info", "ID", 1, "BelongCompanyCD", 1, "PeriodYear1", "5", "PeriodMonth1", "4", "PeriodDay1", "1", "PeriodYear2", "6", "PeriodMonth2", "3", "PeriodDay2", "31",
+               "SaleLandNumber", 2, "SaleLandPrice", 50000000)
+        Dim doc = LicenceApplication(True, "A08")
+        Assert.True(doc IsNot Nothing, String.Join(",", mSeen))
+        Assert.Equal({"2", "0", "2", "50000000"}, {Field(doc, "売却_宅地_件数1"), Field(doc, "売却_建物_件数1"), Field(doc, "売却_合計_件数1"), Field(doc, "売却_合計_価格1")})
+    End Sub
 End Class
