@@ -508,7 +508,7 @@ Public Class frmNewModDocNM
                     ' failing the save.
                     prmNewModDocNM.AddSqlParameter(New SqlParameter("@ModDate", SqlDbType.DateTime)).Value = IIf(IsDate(txtModDate.Text), txtModDate.Text, Date.Now)
                     prmNewModDocNM.AddSqlParameter(New SqlParameter("@Note", SqlDbType.NVarChar)).Value = "氏名"
-                    prmNewModDocNM.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = txtModDate.Text
+                    prmNewModDocNM.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = IIf(IsDate(txtModDate.Text), txtModDate.Text, Date.Now)
                     ' Indexing the table by SelectedIndex relies on the combo being bound to the
                     ' AllStaff table in its fill order (ORDER BY StaffCD). Combo item i is table
                     ' row i only while nothing re-sorts or filters that binding.
