@@ -433,9 +433,9 @@ Public Class frmAddEmployeeChangeNoticeEmployee
                                                                    Now     '変更命令OK日(ダミー入力)
                     prmList.AddSqlParameter(New SqlParameter("@Note", SqlDbType.NVarChar)).Value = DBNull.Value
                     ' The long-date text from the box is converted to DateTime when the command
-                    ' runs. Text that cannot be parsed throws, and nothing is written.
+                    ' runs. An empty box or text that is not a date saves the current date and time.
                     prmList.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value =
-                                                                   txtModDate.Text
+                                                                   IIf(IsDate(txtModDate.Text), txtModDate.Text, Now)
                     ' Yobi1 stores the StaffCD; Set_ComboBox_Office reads it back in edit mode.
                     prmList.AddSqlParameter(New SqlParameter("@Yobi1", SqlDbType.NVarChar)).Value =
                                                 cmbStaffNM.SelectedValue
