@@ -360,7 +360,7 @@ Public Class frmEditEmployeeChangeNoticeRelocation
                     prmSub.AddSqlParameter(New SqlParameter("@AftMod", SqlDbType.NVarChar)).Value = cmbOfficeNM.Text
                     prmSub.AddSqlParameter(New SqlParameter("@ModDate", SqlDbType.DateTime)).Value = DateTime.Now
                     prmSub.AddSqlParameter(New SqlParameter("@Note", SqlDbType.NVarChar)).Value = DBNull.Value
-                    prmSub.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = txtModDate.Text
+                    prmSub.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = IIf(IsDate(txtModDate.Text), txtModDate.Text, DateTime.Now)
                     prmSub.AddSqlParameter(New SqlParameter("@Yobi1", SqlDbType.NVarChar)).Value = cmbStaffNM.SelectedValue
                     ' Relies on combo index matching the row index in ds.Tables(0), which holds
                     ' because the blank row was inserted into that table.
