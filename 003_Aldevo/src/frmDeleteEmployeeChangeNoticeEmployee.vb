@@ -437,9 +437,9 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
                     prms.AddSqlParameter(New SqlParameter("@AftMod", SqlDbType.NVarChar)).Value = HENKOU_LINE
                     prms.AddSqlParameter(New SqlParameter("@ModDate", SqlDbType.DateTime)).Value = DateTime.Now
                     prms.AddSqlParameter(New SqlParameter("@Note", SqlDbType.NVarChar)).Value = DBNull.Value
-                    ' The date box holds a long date string. It must convert to DateTime when the
-                    ' command runs; otherwise the execute throws and nothing after it is written.
-                    prms.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = txtModDate.Text
+                    ' The date box holds a long date string, converted to DateTime when the command
+                    ' runs. An empty box or text that is not a date saves the current date and time.
+                    prms.AddSqlParameter(New SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = IIf(IsDate(txtModDate.Text), txtModDate.Text, DateTime.Now)
                     prms.AddSqlParameter(New SqlParameter("@Yobi1", SqlDbType.NVarChar)).Value = cmbStaffNM.SelectedValue
                     prms.AddSqlParameter(New SqlParameter("@Yobi2", SqlDbType.NVarChar)).Value = mlngOfficeCD
                     prms.AddSqlParameter(New SqlParameter("@Yobi3", SqlDbType.NVarChar)).Value = DBNull.Value
