@@ -224,10 +224,10 @@ Public Class frmDeleteEmployeeChangeNoticeEmployee
             da.Fill(ds)
 
             Dim dt As DataTable = ds.Tables(0)
-            ' With no staff in this office, the message is shown and the form is disposed.
+            ' With no staff in this office, the message is shown and the Load handler closes the form.
             If dt.Rows.Count <= 0 Then
                 MsgBox("この事務所に従業員が存在しません。" & vbCrLf & "事務所マスタの職員データを確認してください。", MsgBoxStyle.Question, "確認")
-                MyBase.Dispose()
+                Throw New DeleteEmployeeChangeNoticeEmployeeException
             End If
             '追加
             Dim dr As DataRow = dt.NewRow
