@@ -157,6 +157,26 @@ Public Class NoticeJobTests
         Assert.Equal(Today, CDate(FormsTests.Rows("TB_NewModModDocMain", "ID", CInt(dr("AttachCD"))).Rows(0)("UpdateDate")).Date)
     End Sub
 
+    ''' <summary>An entry whose change-date box is left empty is saved, dated today.</summary>
+    <Theory>
+    <InlineData("frmNewModDoc", "cmdNM", "鈴木一朗", "cmbStaffNM", 31, "txtStaffNM", "鈴木一朗")>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdAddEmployee", "田中次郎", "cmbStaffNM", 32)>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdDeleteEmployee", "──", "cmbStaffNM", 32)>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdRelocation", "横浜支店", "cmbStaffNM", 32, "cmbOfficeNM", 22)>
+    Public Sub AnEntryWithAnEmptyDateIsSavedDatedToday(hub As String, button As String, aftMod As String, ParamArray namesValues() As Object)
+        Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
+        Change(form, button, aftMod, DialogResult.No, New Object() {"txtModDate", ""}.Concat(namesValues).ToArray())
+        Assert.Equal(Today, CDate(FormsTests.Rows("TB_NewModModDocSub", "CompanyCD", 2).Select("", "ID DESC")(0)("EntryDate")).Date)
+    End Sub
+
+    ''' <summary>An employee's leaving, entered for an office with no staff, shows its message and opens no form.</summary>
+    <Fact>
+    Public Sub LeavingForAnOfficeWithoutStaffIsRefusedWithItsMessage()
+        Dim frm As New frmDeleteEmployeeChangeNoticeEmployee With {.btnEvent = clsCommon.enmBtnEvent._Add, .pAttachCD = 999, .pOfficeCD = 22}
+        Assert.Equal({"この事務所に従業員が存在しません。" & vbCrLf & "事務所マスタの職員データを確認してください。"},
+                     FormsTests.RunUI(Sub() frm.ShowDialog(), Sub(f) f.Close()))
+    End Sub
+
     ''' <summary>The print list preselects for a broker or a manager change the form named for it.</summary>
     <Theory>
     <InlineData("cmdTrading", "専任の宅地建物取引士")>
