@@ -482,9 +482,9 @@ Public Class frmEditEmployeeChangeNoticeName
                     EditList.AddSqlParameter(New SqlClient.SqlParameter("@ModDate", SqlDbType.DateTime)).Value = Date.Now
                     EditList.AddSqlParameter(New SqlClient.SqlParameter("@Note", SqlDbType.NVarChar)).Value = DBNull.Value
                     ' The text is the long date string written by Set_SubData or chosen in the
-                    ' date builder. It must convert to DateTime, or the save fails and gErrMsg
-                    ' reports it.
-                    EditList.AddSqlParameter(New SqlClient.SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = Me.txtModDate.Text
+                    ' date builder. An empty box or text that is not a date saves the current
+                    ' date and time.
+                    EditList.AddSqlParameter(New SqlClient.SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = IIf(IsDate(Me.txtModDate.Text), Me.txtModDate.Text, Date.Now)
                     ' Yobi1 holds the staff code, Yobi2 the office code and Yobi3 the reading.
                     ' Set_SubData and Set_ComboBox_Office read these back on edit.
                     EditList.AddSqlParameter(New SqlClient.SqlParameter("@Yobi1", SqlDbType.NVarChar)).Value = Me.cmbStaffNM.SelectedValue

@@ -542,7 +542,7 @@ Public Class frmEditRewriteLicenseShogo
             VBCM.AddSqlParameter(New SqlClient.SqlParameter("@Note", SqlDbType.NVarChar)).Value = String.Empty
             ' The change date the user chose, as a long date string. ModDate above gets the save
             ' time instead.
-            VBCM.AddSqlParameter(New SqlClient.SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = txtModDate.Text
+            VBCM.AddSqlParameter(New SqlClient.SqlParameter("@EntryDate", SqlDbType.DateTime)).Value = IIf(IsDate(txtModDate.Text), txtModDate.Text, DateTime.Now)
             VBCM.AddSqlParameter(New SqlClient.SqlParameter("@Yobi1", SqlDbType.NVarChar)).Value = cmbCorporateType.SelectedValue
             ' The designer puts both radio buttons in one panel, so at most one of these two adds
             ' @Yobi2.
