@@ -163,6 +163,8 @@ Public Class NoticeJobTests
     <InlineData("frmSelectEmployeeChangeNotice", "cmdAddEmployee", "田中次郎", "cmbStaffNM", 32)>
     <InlineData("frmSelectEmployeeChangeNotice", "cmdDeleteEmployee", "──", "cmbStaffNM", 32)>
     <InlineData("frmSelectEmployeeChangeNotice", "cmdRelocation", "横浜支店", "cmbStaffNM", 32, "cmbOfficeNM", 22)>
+    <InlineData("frmSelectEmployeeChangeNotice", "cmdName", "田中二郎", "cmbStaffNM", 32, "txtStaffNM", "田中二郎")>
+    <InlineData("frmSelectRewriteLicense", "cmdTRN", "新日本商事", "txtTRNKana", "ｼﾝﾆﾎﾝｼｮｳｼﾞ", "txtTRN", "新日本商事")>
     Public Sub AnEntryWithAnEmptyDateIsSavedDatedToday(hub As String, button As String, aftMod As String, ParamArray namesValues() As Object)
         Dim form As Form = Activator.CreateInstance(GetType(frmSelectNoticeBase).Assembly.GetType("Aldevo." & hub, True))
         Change(form, button, aftMod, DialogResult.No, New Object() {"txtModDate", ""}.Concat(namesValues).ToArray())
