@@ -136,8 +136,8 @@ Public Class frmCSVImport2
                     result = True
                     ' ReadLine returns Nothing at end of file, and in VB Nothing equals "", so the
                     ' loop stops there. It also stops at the first blank line, and rows after a
-                    ' blank line are not imported.
-                    Do Until strCSV = ""
+                    ' blank line are not imported. It stops as well after the first rejected row.
+                    Do Until strCSV = "" Or Not result
                         'カーソル表示設定
                         Cursor.Current = Cursors.WaitCursor
 
@@ -169,8 +169,8 @@ Public Class frmCSVImport2
                             End If
                         Next
 
-                        ' A row whose conversion failed is not added, and the loop still goes on
-                        ' to read the following rows.
+                        ' A row whose conversion failed is not added, and the loop stops after it,
+                        ' so result stays False and nothing is written.
                         If result Then
                             'データテーブルの行追加
                             dsTemp.Tables(0).Rows.Add(mInsertRow)
@@ -265,7 +265,7 @@ Public Class frmCSVImport2
         ' Converts one mapped CSV field into mInsertRow, dispatching on the column's .NET type
         ' name. Only Int32, Boolean, Decimal and DateTime have their own check. Every other type,
         ' Int16, Int64 and Double among them, goes through the text rules of checkCharColumnData.
-        ' It returns False after showing its message, and the caller then drops the row.
+        ' It returns False after showing its message, and the caller then stops the import.
         Dim CsvImportConnection As New OleDb.OleDbConnection
         Dim CsvImportDataAdopter As New OleDb.OleDbDataAdapter
         Dim result As Boolean = True
@@ -523,9 +523,7 @@ Public Class frmCSVImport2
                             ' The CSV office code is kept in CsvOfficeCD for
                             ' AttachOfficeStaffCode, and OfficeCD gets the next number from a
                             ' counter that starts at the table's maximum plus one. Example: if
-                            ' MAX(OfficeCD) is 120, three imported offices get 121, 122 and 123. A
-                            ' row rejected after this column still uses up its number, so the
-                            ' stored codes can skip.
+                            ' MAX(OfficeCD) is 120, three imported offices get 121, 122 and 123.
                             mInsertRow(mColumnId) = mMaxOfficeCode
                             mMaxOfficeCode += 1
                         ElseIf (columnname = "StaffCD") Then
