@@ -899,11 +899,11 @@ Public Class frmCSVImport2
     ''' <summary>
     ''' Turns the CSV-side codes into the generated ones. It reads every row of both masters, not
     ''' only this run's rows, so links left open by an earlier import of the other table are filled
-    ''' in now. Staff rows with null OfficeCD get the OfficeCD of the first office with the same
-    ''' company and the same CsvOfficeCD. Offices with null DirectorCD get the StaffCD of the first
-    ''' staff row with the same company whose CsvStaffCD equals their CsvDirectorCD. Rows without a
-    ''' match stay null. Any exception is logged and gives False, and the caller then leaves the
-    ''' transaction uncompleted.
+    ''' in now. Staff rows with null OfficeCD and a CsvOfficeCD get the OfficeCD of the first office
+    ''' with the same company and the same CsvOfficeCD. Offices with null DirectorCD get the StaffCD
+    ''' of the first staff row with the same company whose CsvStaffCD equals their CsvDirectorCD.
+    ''' Rows without a match stay null. Any exception is logged and gives False, and the caller then
+    ''' leaves the transaction uncompleted.
     ''' </summary>
     Private Function AttachOfficeStaffCode() As Boolean
         Dim dsConnection As New OleDb.OleDbConnection
@@ -937,7 +937,7 @@ Public Class frmCSVImport2
             daAdapter.Fill(dtOffice)
 
             '職員マスタからまだ事務所コードがセットされていない行を抽出
-            Dim dtStaffOfcCnd = "OfficeCD IS NULL"
+            Dim dtStaffOfcCnd = "OfficeCD IS NULL AND CsvOfficeCD IS NOT NULL"
             Dim drStaff() As DataRow = dtStaff.Select(dtStaffOfcCnd)
             For Each drs As DataRow In drStaff
                 '抽出した職員レコードから事務所レコードを検索
