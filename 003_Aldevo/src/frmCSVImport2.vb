@@ -900,10 +900,10 @@ Public Class frmCSVImport2
     ''' Turns the CSV-side codes into the generated ones. It reads every row of both masters, not
     ''' only this run's rows, so links left open by an earlier import of the other table are filled
     ''' in now. Staff rows with null OfficeCD and a CsvOfficeCD get the OfficeCD of the first office
-    ''' with the same company and the same CsvOfficeCD. Offices with null DirectorCD get the StaffCD
-    ''' of the first staff row with the same company whose CsvStaffCD equals their CsvDirectorCD.
-    ''' Rows without a match stay null. Any exception is logged and gives False, and the caller then
-    ''' leaves the transaction uncompleted.
+    ''' with the same company and the same CsvOfficeCD. Offices with null DirectorCD and a
+    ''' CsvDirectorCD get the StaffCD of the first staff row with the same company whose CsvStaffCD
+    ''' equals their CsvDirectorCD. Rows without a CSV code or a match stay null. Any exception
+    ''' is logged and gives False, and the caller then leaves the transaction uncompleted.
     ''' </summary>
     Private Function AttachOfficeStaffCode() As Boolean
         Dim dsConnection As New OleDb.OleDbConnection
@@ -968,7 +968,7 @@ Public Class frmCSVImport2
 
             ''クエリ：代表者CD「DirectorCD」を確定する。
             '事務所マスタからまだ代表者がセットされていない行を抽出
-            Dim dtOfficeStaffDrctrCnd = "DirectorCD IS NULL"
+            Dim dtOfficeStaffDrctrCnd = "DirectorCD IS NULL AND CsvDirectorCD IS NOT NULL"
             ' dtOffice is not reloaded because the first pass changed only staff rows.
             Dim drOfc() As DataRow = dtOffice.Select(dtOfficeStaffDrctrCnd)
             For Each drOf As DataRow In drOfc
