@@ -657,7 +657,7 @@ Public Class frmCSVImport2
         Dim columnname As String
         ' Over-long text is cut to the column's limit rather than rejected. Lengths count .NET
         ' characters, so "東京都" has length 3. A column name matched by none of the branches below,
-        ' other than Note, is never set, and its CSV value is dropped.
+        ' Note among them, is stored as it is.
         Dim setValue As String
         '"セットする値"がおかしくなるので型はString
         setValue = mCsvData(mCsvIndex).ToString
@@ -889,7 +889,7 @@ Public Class frmCSVImport2
                             Else
                                 mInsertRow(mColumnId) = setValue
                             End If
-                        ElseIf columnname = "Note" Then
+                        Else
                             mInsertRow(mColumnId) = setValue
                         End If
                 End Select
