@@ -526,6 +526,10 @@ Public Class frmCSVImport2
                             ' MAX(OfficeCD) is 120, three imported offices get 121, 122 and 123.
                             mInsertRow(mColumnId) = mMaxOfficeCode
                             mMaxOfficeCode += 1
+                        ElseIf (mTableName = OfficeMstName) And (columnname = "CompanyCD") Then
+                            'CSVインポート時「会社CD」は、他画面が事務所を探す「BelongCompanyCD」にもセットする
+                            mInsertRow("BelongCompanyCD") = setValue
+                            mInsertRow(mColumnId) = setValue
                         ElseIf (columnname = "StaffCD") Then
                             'CSVインポート時「職員CD」を「CsvStaffCD」に変換し最大職員CDをセットしてをカウントアップさせておく
                             mInsertRow("CsvStaffCD") = setValue
