@@ -161,6 +161,32 @@ Public Class UtilityJobTests
         Assert.Equal(before + 2, Rows("SELECT * FROM TB_UserStaff").Length)
     End Sub
 
+    ' A CSV file with a rejected row in the middle imports none of its rows, not even the good ones after it.
+    <Fact>
+    Public Sub CsvFileWithARejectedRowImportsNothing()
+        ImportCsv("TB_UserStaff", "担当職員コード,担当職員名" & vbCrLf & "21,鈴木一郎" & vbCrLf & "22," & vbCrLf & "23,高橋花子" & vbCrLf)
+        Assert.Equal({"自動確定が終了しました。", "事務所職員名が入力されていません。CSVデータを修正してください。" & vbNewLine & "エラー位置行番号 = 3 、エラー項目名 = 担当職員名"}, Messages)
+        Assert.Empty(Rows("SELECT * FROM TB_UserStaff WHERE UserStaffCD > 20"))
+    End Sub
+
+    ' Offices come in from a CSV file for their company: a new office code, the file's code kept beside it.
+    <Fact>
+    Public Sub OfficeCsvFileIsImportedForItsCompany()
+        ImportCsv("TB_OfficeMst", "会社コード,事務所コード,事務所名,市区町村コード" & vbCrLf & "1,5,本店,13101" & vbCrLf)
+        Assert.Equal({"自動確定が終了しました。", "インポートが終了しました。"}, Messages)
+        Assert.Equal({"1|1|1|5|本店"}, Rows("SELECT BelongCompanyCD, CompanyCD, OfficeCD, CsvOfficeCD, OfficeNM FROM TB_OfficeMst"))
+    End Sub
+
+    ' Staff come in from a CSV file beside a staff row saved by the company screen, which has no office,
+    ' with their telephone number and job title.
+    <Fact>
+    Public Sub StaffCsvFileIsImportedBesideStaffWithoutAnOffice()
+        Sql("INSERT INTO TB_StaffMst (BelongCompanyCD, StaffCD, NM, ApplicantFlag) VALUES (1, 1, '山田太郎', 1)")
+        ImportCsv("TB_StaffMst", "職員コード,事務所コード,会社コード,氏名,電話番号,職名" & vbCrLf & "7,5,1,佐藤次郎,03-1111-2222,主任" & vbCrLf)
+        Assert.Equal({"自動確定が終了しました。", "インポートが終了しました。"}, Messages)
+        Assert.Equal({"1|NULL|NULL|山田太郎|NULL|NULL", "2|7|5|佐藤次郎|03-1111-2222|主任"}, Rows("SELECT StaffCD, CsvStaffCD, CsvOfficeCD, NM, Tel, JobTitle FROM TB_StaffMst ORDER BY StaffCD"))
+    End Sub
+
     ' The template of the chosen table is a Shift-JIS CSV header of its column descriptions.
     <Fact>
     Public Sub CsvTemplateOfATableIsExported()
@@ -347,6 +373,19 @@ Public Class UtilityJobTests
     Private Sub ChooseTable(frm As Form, table As String)
         Using Answering()
             Field(Of ComboBox)(frm, "cmbTable").SelectedValue = table
+        End Using
+    End Sub
+
+    ' Imports lines, written as a Shift-JIS CSV file, into the table, its columns mapped by the automatic match.
+    Private Sub ImportCsv(table As String, lines As String)
+        Dim csv As String = Path.Combine(Work, table & ".csv")
+        File.WriteAllText(csv, lines, Text.Encoding.GetEncoding(932))
+        Using frm As New Aldevo.frmCSVImport2
+            Show(frm)
+            ChooseTable(frm, table)
+            Click(frm, "cmdOpenPath", Sub(dlg) Pick(dlg, csv))
+            Click(frm, "cmdAutoSelect")
+            Click(frm, "cmdImport")
         End Using
     End Sub
 
