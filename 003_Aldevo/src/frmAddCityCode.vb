@@ -87,6 +87,9 @@ Public Class frmAddCityCode
         End Try
     End Sub
     Private Sub cmdSaveClose_Click(sender As Object, e As EventArgs) Handles cmdSaveClose.Click
+        ' Every statement below joins this scope. It is completed only after the last one, so a
+        ' failure rolls back the rows already written when Finally disposes it.
+        Dim Tscope As New Transactions.TransactionScope()
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim sql As New clsDatabase
@@ -145,15 +148,16 @@ Public Class frmAddCityCode
                     Next
                 Next
             End If
+            Tscope.Complete()
+            Me.Close()
         Catch ex As System.Data.DBConcurrencyException
             gErrMsg("frmAddCityCode - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex.StackTrace, enmErrMsg.errStop, "")
         Catch ex As Exception
             gErrMsg("frmAddCityCode - cmdSaveClose_Click", ex.StackTrace, enmErrMsg.errStop, "")
         Finally
             Me.Cursor = Cursors.Default
-            ' The form closes even after a failed save, so rows already written stay and the rest
-            ' are lost.
-            Me.Close()
+            ' A failed save leaves the form open with the edits, and nothing of it written.
+            Tscope.Dispose()
         End Try
     End Sub
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
