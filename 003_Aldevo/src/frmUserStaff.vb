@@ -86,6 +86,8 @@ Public Class frmUserStaff
     'ーーーーーーーーーーー
     Private Sub cmdSaveClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveClose.Click
 
+        '全ての更新を一つのトランザクションで行い、途中で失敗した時は書いた分も取り消す
+        Dim Tscope As New Transactions.TransactionScope()
         Try
             Dim clsDB As New clsDatabase
             Dim strinsert As String = "INSERT INTO TB_UserStaff (UserStaffCD,UserStaffNM,ZipCD,Address,Tel,Fax,Pass) VALUES " &
@@ -173,13 +175,16 @@ Public Class frmUserStaff
                     Next
                 Next
             End If
+            Tscope.Complete()
+            Me.Close()
         Catch ex2 As DBConcurrencyException
             gErrMsg("frmUserStaff - cmdSaveClose_Click", gstrDBConcurrencyException & vbCrLf & ex2.StackTrace)
         Catch ex As Exception
             'エラーメッセージ出力
             gErrMsg("frmUserStaff - cmdSaveClose_Click", ex.StackTrace)
         Finally
-            Me.Close()
+            '失敗した時は画面を閉じず、入力内容を残す
+            Tscope.Dispose()
         End Try
 
     End Sub
