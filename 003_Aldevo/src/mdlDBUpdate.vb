@@ -31,7 +31,7 @@ Module mdlDBUpdate
 
                 ' The statements built above are joined by semicolons and sent as one command,
                 ' so a failure is reported with the whole batch text.
-                strErr = gstrDoSQL(strSQLDB, cnCon)
+                strErr &= gstrDoSQL(strSQLDB, cnCon)
 
             End If
 
@@ -40,11 +40,11 @@ Module mdlDBUpdate
 
                 '販売代理証明書の帳票名称の変更
                 strSQLDB = "UPDATE T_AD_MakeDocMst SET DocNM = '販売証明書' WHERE FromFileNM='F208T33';"
-                strErr = gstrDoSQL(strSQLDB, cnCon)
+                strErr &= gstrDoSQL(strSQLDB, cnCon)
 
                 '代理申請者マスターの変更
                 strSQLDB = "UPDATE T_ApplicantRelation SET ApplicantRelation = '法定代理人の役員等' WHERE ID = 4;"
-                strErr = gstrDoSQL(strSQLDB, cnCon)
+                strErr &= gstrDoSQL(strSQLDB, cnCon)
 
             End If
 
@@ -62,7 +62,7 @@ Module mdlDBUpdate
                 strSQLDB = strSQLDB & " UPDATE T_PrefMst SET GovernorNM = '山口　祥義',UpdDate='2015/06/03' WHERE PrefCD=41;"
                 strSQLDB = strSQLDB & " UPDATE T_PrefMst SET GovernorNM = '翁長　雄志',UpdDate='2015/06/03' WHERE PrefCD=47;"
 
-                strErr = gstrDoSQL(strSQLDB, cnCon)
+                strErr &= gstrDoSQL(strSQLDB, cnCon)
 
             End If
 
@@ -70,40 +70,40 @@ Module mdlDBUpdate
             If Convert.ToDouble(decAppVersion) <= 3.8 Then
 
                 'データの更新処理
-                strErr = mDoSelectSQL(cnCon, "T_CompanyInfo", "LicenseWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_CompanyInfo", "LicenseWorkType")
                 ' Each call extends 28-character codes in one column to 29 characters. A
                 ' column left out of this list keeps its 28-character values.
-                strErr = mDoSelectSQL(cnCon, "T_LicenseApply", "ApplyCD")
-                strErr = mDoSelectSQL(cnCon, "T_LicenseApply", "AftApplyCD")
-                strErr = mDoSelectSQL(cnCon, "T_LicenseApply", "UpdCD")
-                strErr = mDoSelectSQL(cnCon, "T_ManageAdminCert", "ApplyWorkTypeCD")
-                strErr = mDoSelectSQL(cnCon, "T_ManageReviewApply", "ReviewTargetConst")
-                strErr = mDoSelectSQL(cnCon, "T_OfficeMst", "Const")
-                strErr = mDoSelectSQL(cnCon, "T_OfficeMst", "AddApplyConst")
-                strErr = mDoSelectSQL(cnCon, "T_NewModModDocSub2", "BefModWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_NewModModDocSub2", "AftModWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "FullTimeWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "ChiefWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali001")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali002")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali003")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali004")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali099")
-                strErr = mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali064")
-                strErr = mDoSelectSQL(cnCon, "T_NewModFullTimeEngineerSub", "BefModWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_NewModFullTimeEngineerSub", "AftModWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_NewModNationalQualiSub", "BefModWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_NewModNationalQualiSub", "AftModWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_ModManegeAdminModAdd", "ApplyWorkTypeCD")
-                strErr = mDoSelectSQL(cnCon, "T_NewModCloseDoc", "ClosedWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_NewModCloseDoc", "LicenseWorkType")
-                strErr = mDoSelectSQL(cnCon, "T_OfficeList", "ConstPrtData")
+                strErr &= mDoSelectSQL(cnCon, "T_LicenseApply", "ApplyCD")
+                strErr &= mDoSelectSQL(cnCon, "T_LicenseApply", "AftApplyCD")
+                strErr &= mDoSelectSQL(cnCon, "T_LicenseApply", "UpdCD")
+                strErr &= mDoSelectSQL(cnCon, "T_ManageAdminCert", "ApplyWorkTypeCD")
+                strErr &= mDoSelectSQL(cnCon, "T_ManageReviewApply", "ReviewTargetConst")
+                strErr &= mDoSelectSQL(cnCon, "T_OfficeMst", "Const")
+                strErr &= mDoSelectSQL(cnCon, "T_OfficeMst", "AddApplyConst")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModModDocSub2", "BefModWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModModDocSub2", "AftModWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "FullTimeWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "ChiefWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali001")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali002")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali003")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali004")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali099")
+                strErr &= mDoSelectSQL(cnCon, "T_StaffMst", "WorkExpWorkTypeQuali064")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModFullTimeEngineerSub", "BefModWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModFullTimeEngineerSub", "AftModWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModNationalQualiSub", "BefModWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModNationalQualiSub", "AftModWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_ModManegeAdminModAdd", "ApplyWorkTypeCD")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModCloseDoc", "ClosedWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_NewModCloseDoc", "LicenseWorkType")
+                strErr &= mDoSelectSQL(cnCon, "T_OfficeList", "ConstPrtData")
 
                 '申請者関係マスターの設定(Insert)
                 strSQLDB = "DELETE FROM T_ApplicantRelation;"
                 ' The table is emptied first so the fixed IDs 1 to 4 below are written without
                 ' duplicating existing rows.
-                strErr = gstrDoSQL(strSQLDB, cnCon)
+                strErr &= gstrDoSQL(strSQLDB, cnCon)
 
                 ' IDENTITY_INSERT lets explicit ID values go into the identity column. It must
                 ' be switched OFF again, since only one table per session may have it ON.
@@ -113,14 +113,15 @@ Module mdlDBUpdate
                 strSQLDB = strSQLDB & "(3,'法定代理人'),"
                 strSQLDB = strSQLDB & "(4,'法定代理人の役員等');"
                 strSQLDB = strSQLDB & "SET IDENTITY_INSERT T_ApplicantRelation OFF;"
-                strErr = gstrDoSQL(strSQLDB, cnCon)
+                strErr &= gstrDoSQL(strSQLDB, cnCon)
 
             End If
 
+            If strErr <> String.Empty Then Throw New ApplicationException(strErr)
 
         Catch ex As Exception
-            ' strErr holds only the latest step's result: empty after success, or the failing
-            ' SQL text.
+            ' strErr holds the failing SQL text of every step that failed, each after
+            ' "UPDATE文エラー:", or is empty when the exception came from elsewhere.
             Call gErrMsg("mdlDBUpdate - gUpdateRecordCDE", strErr & "エラーが発生しました。処理を中断します", mdlMassage.enmErrMsg.errStop, "")
         Finally
             ' Runs whether or not a step threw, so the connection opened above is released.
@@ -203,7 +204,7 @@ Module mdlDBUpdate
                         strKigon = strKigon & "0"
 
                         strSQL = "UPDATE " & strTableName & " SET " & strFieldName & " = '" & strKigon & "' WHERE ID = " & mclsCP.gvarNullToZero(dvDat.Item(intCount).Item("ID")) & ";"
-                        strSQLDB = gstrDoSQL(strSQL, objCon)
+                        strSQLDB &= gstrDoSQL(strSQL, objCon)
 
                     End If
 
