@@ -91,9 +91,14 @@ Public Class frmMainMenu
         Dim str As String
         str = Application.StartupPath & "\aldevohint.ini"
         If NetworkInterface.GetIsNetworkAvailable Then
-            Dim wc As New WebClient
-            wc.DownloadFile(gstrUpdateSite & "/aldevohint.ini", str)
-            wc.Dispose()
+            'サーバーに届かない、フォルダーに書けない時はダウンロードせずに続ける
+            '(届かない時は DownloadFile が前回のファイルも消すので、ヒントは表示されない)
+            Try
+                Using wc As New WebClient
+                    wc.DownloadFile(gstrUpdateSite & "/aldevohint.ini", str)
+                End Using
+            Catch ex As WebException
+            End Try
         End If
 
         Dim sr As StreamReader
