@@ -139,6 +139,15 @@ Public Class DbTests
         Assert.Equal(29, CStr(DLookup("LicenseWorkType", "T_CompanyInfo", "CompanyCD=1")).Length)
     End Sub
 
+    ' A data file whose T_OfficeList lacks ConstPrtData: the step that reads it fails, and the patch says so.
+    <Fact>
+    Public Sub VersionPatchReportsAStepThatFails()
+        db.ExecuteScalar("ALTER TABLE T_OfficeList DROP COLUMN ConstPrtData", Params())
+        mdlDBUpdate.gUpdateRecordCDE(2.0D)
+        Assert.Equal({"エラーが発生しました"}, _boxes)
+        _boxes.Clear()
+    End Sub
+
     <Fact>
     Public Sub TheDBBrowserListsEveryTableByItsDescription()
         Using form As New frmDBBrowserList

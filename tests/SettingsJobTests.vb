@@ -362,6 +362,41 @@ Public Class SettingsJobTests
         Assert.Equal({"未設定", "担当 一郎"}, Sql("SELECT UserStaffNM FROM TB_UserStaff ORDER BY ID").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
     End Sub
 
+    ' Adds rows (each column, value, ...) to the grid dgv of f and saves: the save fails with one error message and
+    ' f stays open.
+    Private Sub SaveFailsAndStaysOpen(f As Form, dgv As DataGridView, save As Button, ParamArray rows As Object()())
+        Dim open As Boolean
+        Drive(Sub() f.ShowDialog(), DialogResult.OK,
+              Stp(f.Name, Sub(g)
+                              For Each r As Object() In rows
+                                  AddRow(dgv, r)
+                              Next
+                              save.PerformClick()
+                              open = f.Visible
+                          End Sub))
+        Assert.True(open)
+        Assert.Contains("エラーが発生しました", Shown.Single())
+    End Sub
+
+    ' A save that fails at a row without a city code writes none of the rows before it.
+    <Fact>
+    Public Sub CitySaveThatFailsWritesNothingAndStaysOpen()
+        Using f As New frmAddCityCode
+            SaveFailsAndStaysOpen(f, f.dgvCity, f.cmdSaveClose, {"PrefCode", 13, "CityCode", 13102, "CityName", "中央区"}, {"PrefCode", 13, "CityName", "港区"})
+        End Using
+        Assert.Equal(0, Sql("SELECT CityName FROM TB_City WHERE CityCode = 13102").Rows.Count)
+    End Sub
+
+    ' With a staff code the database holds only once, a save whose second new row repeats one writes none of them.
+    <Fact>
+    Public Sub UserStaffSaveThatFailsWritesNothingAndStaysOpen()
+        Sql("CREATE UNIQUE INDEX UX_UserStaffCD ON TB_UserStaff (UserStaffCD)")
+        Using f As New frmUserStaff
+            SaveFailsAndStaysOpen(f, f.dgvUserStaff, f.cmdSaveClose, {"UserStaffNM", "担当 一郎", "Pass", "pw"}, {"UserStaffCD", 0, "UserStaffNM", "担当 二郎", "Pass", "pw"})
+        End Using
+        Assert.Equal({"未設定"}, Sql("SELECT UserStaffNM FROM TB_UserStaff").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+    End Sub
+
     <Fact>
     Public Sub GroupEnteredWithoutNumberGetsTheNextOne()
         Using f As New frmMst

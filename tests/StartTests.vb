@@ -67,6 +67,26 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' The network is up but the update site cannot be reached: the menu still loads.
+    <Fact>
+    Public Sub MainMenuLoadsWhenTheUpdateSiteCannotBeReached()
+        Dim closed As New TcpListener(IPAddress.Loopback, 0)
+        closed.Start()
+        Dim port As Integer = CType(closed.LocalEndpoint, IPEndPoint).Port
+        closed.Stop()
+        Dim saved As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & port)
+        Try
+            Aldevo.mdlPublicDefinition.gLoadReg()
+            Using frm As New Aldevo.frmMainMenu
+                frm.Show()
+                Assert.True(frm.Visible)
+            End Using
+        Finally
+            WebRequest.DefaultWebProxy = saved
+        End Try
+    End Sub
+
     ' A first exit saves no connection (""): the next start keeps the default one; a connection saved by the settings
     ' screen is read and written back, and so is the chosen user information (UserInfoID).
     <Fact>
